@@ -1,0 +1,383 @@
+Namespace TeldeLio
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmCnt_ManCtaDiot
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents cmnuCatCta As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuConCatCta As System.Windows.Forms.MenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents lblNomMes As System.Windows.Forms.Label
+    Friend WithEvents btbaSep1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton12 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents tbaPrincipal As System.Windows.Forms.ToolBar
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ErrorProv As System.Windows.Forms.ErrorProvider
+    Friend WithEvents Grabar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Limpiar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents fraCta As System.Windows.Forms.GroupBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents fraCuenta As System.Windows.Forms.GroupBox
+    Friend WithEvents txtCc1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtCc4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtCc3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtCc2 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMsgBD As System.Windows.Forms.Label
+    Friend WithEvents lblDesc As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cmbDiot As System.Windows.Forms.ComboBox
+    Friend WithEvents mnuAltCtaContab As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCtasDiot As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Borrar As System.Windows.Forms.ToolBarButton
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCnt_ManCtaDiot))
+        Me.cmnuCatCta = New System.Windows.Forms.ContextMenu
+        Me.mnuConCatCta = New System.Windows.Forms.MenuItem
+        Me.mnuAltCtaContab = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.mnuCtasDiot = New System.Windows.Forms.MenuItem
+        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.Grabar = New System.Windows.Forms.ToolBarButton
+        Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
+        Me.lblNomMes = New System.Windows.Forms.Label
+        Me.btbaSep1 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton12 = New System.Windows.Forms.ToolBarButton
+        Me.tbaPrincipal = New System.Windows.Forms.ToolBar
+        Me.Limpiar = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton
+        Me.Borrar = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton
+        Me.imlToolBar = New System.Windows.Forms.ImageList(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.txtCc1 = New System.Windows.Forms.TextBox
+        Me.txtCc4 = New System.Windows.Forms.TextBox
+        Me.txtCc3 = New System.Windows.Forms.TextBox
+        Me.txtCc2 = New System.Windows.Forms.TextBox
+        Me.lblMsgBD = New System.Windows.Forms.Label
+        Me.lblDesc = New System.Windows.Forms.Label
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.cmbDiot = New System.Windows.Forms.ComboBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.ErrorProv = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.PicLogo = New System.Windows.Forms.PictureBox
+        Me.fraCta = New System.Windows.Forms.GroupBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.fraCuenta = New System.Windows.Forms.GroupBox
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.fraCta.SuspendLayout()
+        Me.fraCuenta.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'cmnuCatCta
+        '
+        Me.cmnuCatCta.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuConCatCta, Me.mnuAltCtaContab, Me.MenuItem2, Me.mnuCtasDiot, Me.MenuItem3})
+        '
+        'mnuConCatCta
+        '
+        Me.mnuConCatCta.Index = 0
+        Me.mnuConCatCta.Text = "&Consultar catálogo de cuentas"
+        '
+        'mnuAltCtaContab
+        '
+        Me.mnuAltCtaContab.Index = 1
+        Me.mnuAltCtaContab.Text = "&Alta de cuentas contables"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Index = 2
+        Me.MenuItem2.Text = "-"
+        '
+        'mnuCtasDiot
+        '
+        Me.mnuCtasDiot.Index = 3
+        Me.mnuCtasDiot.Text = "Consultar cuentas para &Diot"
+        '
+        'MenuItem3
+        '
+        Me.MenuItem3.Index = 4
+        Me.MenuItem3.Text = "-"
+        '
+        'Timer1
+        '
+        Me.Timer1.Interval = 10
+        '
+        'Grabar
+        '
+        Me.Grabar.ImageIndex = 2
+        Me.Grabar.Name = "Grabar"
+        Me.Grabar.ToolTipText = "Grabar "
+        '
+        'Timer2
+        '
+        Me.Timer2.Interval = 1000
+        '
+        'lblNomMes
+        '
+        Me.lblNomMes.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblNomMes.ForeColor = System.Drawing.Color.Red
+        Me.lblNomMes.Location = New System.Drawing.Point(264, 112)
+        Me.lblNomMes.Name = "lblNomMes"
+        Me.lblNomMes.Size = New System.Drawing.Size(128, 24)
+        Me.lblNomMes.TabIndex = 63
+        Me.lblNomMes.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.ToolTip1.SetToolTip(Me.lblNomMes, "Mes de operación")
+        '
+        'btbaSep1
+        '
+        Me.btbaSep1.Name = "btbaSep1"
+        Me.btbaSep1.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'ToolBarButton12
+        '
+        Me.ToolBarButton12.Name = "ToolBarButton12"
+        Me.ToolBarButton12.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'tbaPrincipal
+        '
+        Me.tbaPrincipal.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.btbaSep1, Me.ToolBarButton12, Me.Limpiar, Me.ToolBarButton3, Me.Borrar, Me.ToolBarButton1, Me.Grabar})
+        Me.tbaPrincipal.DropDownArrows = True
+        Me.tbaPrincipal.ImageList = Me.imlToolBar
+        Me.tbaPrincipal.Location = New System.Drawing.Point(0, 0)
+        Me.tbaPrincipal.Name = "tbaPrincipal"
+        Me.tbaPrincipal.ShowToolTips = True
+        Me.tbaPrincipal.Size = New System.Drawing.Size(630, 28)
+        Me.tbaPrincipal.TabIndex = 57
+        '
+        'Limpiar
+        '
+        Me.Limpiar.ImageIndex = 3
+        Me.Limpiar.Name = "Limpiar"
+        Me.Limpiar.ToolTipText = "Limpiar registro"
+        '
+        'ToolBarButton3
+        '
+        Me.ToolBarButton3.Name = "ToolBarButton3"
+        Me.ToolBarButton3.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'Borrar
+        '
+        Me.Borrar.ImageIndex = 1
+        Me.Borrar.Name = "Borrar"
+        Me.Borrar.ToolTipText = "Borrar"
+        '
+        'ToolBarButton1
+        '
+        Me.ToolBarButton1.Name = "ToolBarButton1"
+        Me.ToolBarButton1.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        '
+        'imlToolBar
+        '
+        Me.imlToolBar.ImageStream = CType(resources.GetObject("imlToolBar.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imlToolBar.TransparentColor = System.Drawing.Color.Transparent
+        Me.imlToolBar.Images.SetKeyName(0, "")
+        Me.imlToolBar.Images.SetKeyName(1, "")
+        Me.imlToolBar.Images.SetKeyName(2, "")
+        Me.imlToolBar.Images.SetKeyName(3, "")
+        '
+        'txtCc1
+        '
+        Me.txtCc1.ContextMenu = Me.cmnuCatCta
+        Me.txtCc1.Location = New System.Drawing.Point(8, 8)
+        Me.txtCc1.MaxLength = 4
+        Me.txtCc1.Name = "txtCc1"
+        Me.txtCc1.Size = New System.Drawing.Size(32, 20)
+        Me.txtCc1.TabIndex = 0
+        Me.ToolTip1.SetToolTip(Me.txtCc1, "Clic derecho para consultar cuentas")
+        '
+        'txtCc4
+        '
+        Me.txtCc4.Location = New System.Drawing.Point(104, 8)
+        Me.txtCc4.MaxLength = 4
+        Me.txtCc4.Name = "txtCc4"
+        Me.txtCc4.Size = New System.Drawing.Size(32, 20)
+        Me.txtCc4.TabIndex = 3
+        Me.ToolTip1.SetToolTip(Me.txtCc4, "SubCuenta3")
+        '
+        'txtCc3
+        '
+        Me.txtCc3.Location = New System.Drawing.Point(72, 8)
+        Me.txtCc3.MaxLength = 4
+        Me.txtCc3.Name = "txtCc3"
+        Me.txtCc3.Size = New System.Drawing.Size(32, 20)
+        Me.txtCc3.TabIndex = 2
+        Me.ToolTip1.SetToolTip(Me.txtCc3, "SubCuenta2")
+        '
+        'txtCc2
+        '
+        Me.txtCc2.Location = New System.Drawing.Point(40, 8)
+        Me.txtCc2.MaxLength = 4
+        Me.txtCc2.Name = "txtCc2"
+        Me.txtCc2.Size = New System.Drawing.Size(32, 20)
+        Me.txtCc2.TabIndex = 1
+        Me.ToolTip1.SetToolTip(Me.txtCc2, "SubCuenta1")
+        '
+        'lblMsgBD
+        '
+        Me.lblMsgBD.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lblMsgBD.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMsgBD.ForeColor = System.Drawing.Color.Red
+        Me.lblMsgBD.Location = New System.Drawing.Point(464, 109)
+        Me.lblMsgBD.Name = "lblMsgBD"
+        Me.lblMsgBD.Size = New System.Drawing.Size(160, 27)
+        Me.lblMsgBD.TabIndex = 115
+        Me.lblMsgBD.Text = "Interfase a Contabilidad inactivada.  BDCnt_000999_2008 sin conexión."
+        Me.ToolTip1.SetToolTip(Me.lblMsgBD, "Interfase a Contabilidad inactivada.")
+        Me.lblMsgBD.Visible = False
+        '
+        'lblDesc
+        '
+        Me.lblDesc.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lblDesc.Location = New System.Drawing.Point(160, 32)
+        Me.lblDesc.Name = "lblDesc"
+        Me.lblDesc.Size = New System.Drawing.Size(360, 20)
+        Me.lblDesc.TabIndex = 64
+        Me.lblDesc.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ToolTip1.SetToolTip(Me.lblDesc, "Iva sobre compras")
+        '
+        'Label10
+        '
+        Me.Label10.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label10.Location = New System.Drawing.Point(8, 8)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(144, 16)
+        Me.Label10.TabIndex = 63
+        Me.Label10.Text = "Cuenta Contable "
+        Me.Label10.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ToolTip1.SetToolTip(Me.Label10, "Cuenta contable de Iva")
+        '
+        'cmbDiot
+        '
+        Me.cmbDiot.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbDiot.Items.AddRange(New Object() {"Compras", "Pagos"})
+        Me.cmbDiot.Location = New System.Drawing.Point(8, 24)
+        Me.cmbDiot.Name = "cmbDiot"
+        Me.cmbDiot.Size = New System.Drawing.Size(72, 21)
+        Me.cmbDiot.TabIndex = 0
+        Me.ToolTip1.SetToolTip(Me.cmbDiot, "Exhibir pantalla Diot")
+        '
+        'Label2
+        '
+        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label2.Location = New System.Drawing.Point(8, 8)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(72, 16)
+        Me.Label2.TabIndex = 117
+        Me.Label2.Text = "Diot"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.ToolTip1.SetToolTip(Me.Label2, "Exhibir pantalla Diot")
+        '
+        'ErrorProv
+        '
+        Me.ErrorProv.ContainerControl = Me
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Location = New System.Drawing.Point(8, 104)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(92, 32)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PicLogo.TabIndex = 70
+        Me.PicLogo.TabStop = False
+        '
+        'fraCta
+        '
+        Me.fraCta.Controls.Add(Me.Label1)
+        Me.fraCta.Controls.Add(Me.lblDesc)
+        Me.fraCta.Controls.Add(Me.Label10)
+        Me.fraCta.Controls.Add(Me.fraCuenta)
+        Me.fraCta.Location = New System.Drawing.Point(8, 32)
+        Me.fraCta.Name = "fraCta"
+        Me.fraCta.Size = New System.Drawing.Size(528, 56)
+        Me.fraCta.TabIndex = 0
+        Me.fraCta.TabStop = False
+        '
+        'Label1
+        '
+        Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label1.Location = New System.Drawing.Point(160, 8)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(360, 20)
+        Me.Label1.TabIndex = 65
+        Me.Label1.Text = "Cuenta para Diot"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'fraCuenta
+        '
+        Me.fraCuenta.Controls.Add(Me.txtCc1)
+        Me.fraCuenta.Controls.Add(Me.txtCc4)
+        Me.fraCuenta.Controls.Add(Me.txtCc3)
+        Me.fraCuenta.Controls.Add(Me.txtCc2)
+        Me.fraCuenta.Location = New System.Drawing.Point(8, 19)
+        Me.fraCuenta.Name = "fraCuenta"
+        Me.fraCuenta.Size = New System.Drawing.Size(144, 32)
+        Me.fraCuenta.TabIndex = 0
+        Me.fraCuenta.TabStop = False
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.cmbDiot)
+        Me.GroupBox1.Location = New System.Drawing.Point(536, 32)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(88, 56)
+        Me.GroupBox1.TabIndex = 1
+        Me.GroupBox1.TabStop = False
+        '
+        'frmCnt_ManCtaDiot
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(630, 140)
+        Me.Controls.Add(Me.lblMsgBD)
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.lblNomMes)
+        Me.Controls.Add(Me.tbaPrincipal)
+        Me.Controls.Add(Me.fraCta)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmCnt_ManCtaDiot"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sistema de Contabilidad - Definir Cuentas para Diot"
+        CType(Me.ErrorProv, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.fraCta.ResumeLayout(False)
+        Me.fraCuenta.ResumeLayout(False)
+        Me.fraCuenta.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+End Class
+End Namespace
