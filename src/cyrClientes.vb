@@ -1,0 +1,35 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+Namespace TeldeLio
+''' <summary>
+''' Typed report cyrClientes.rpt, shown by frmCnt_ImpReportes for modRep 10 / mTipRep 3.
+''' </summary>
+Public Class cyrClientes
+    Inherits ReportClass
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "cyrClientes.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "TeldeLio.cyrClientes.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+End Class
+End Namespace

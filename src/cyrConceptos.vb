@@ -1,0 +1,35 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+Namespace TeldeLio
+''' <summary>
+''' Typed report cyrConceptos.rpt, shown by frmCnt_ImpReportes for modRep 5 / mRep 0.
+''' </summary>
+Public Class cyrConceptos
+    Inherits ReportClass
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "cyrConceptos.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "TeldeLio.cyrConceptos.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+End Class
+End Namespace

@@ -1,0 +1,35 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+Namespace TeldeLio
+''' <summary>
+''' Typed report cyrCuentas2.rpt, shown by frmCnt_ImpReportes for modRep 4.
+''' </summary>
+Public Class cyrCuentas2
+    Inherits ReportClass
+
+    Public Overrides Property ResourceName() As String
+        Get
+            Return "cyrCuentas2.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+    Public Overrides Property NewGenerator() As Boolean
+        Get
+            Return True
+        End Get
+        Set(ByVal value As Boolean)
+        End Set
+    End Property
+
+    Public Overrides Property FullResourceName() As String
+        Get
+            Return "TeldeLio.cyrCuentas2.rpt"
+        End Get
+        Set(ByVal value As String)
+        End Set
+    End Property
+
+End Class
+End Namespace
