@@ -46,25 +46,27 @@ Namespace CrystalDecisions.CrystalReports.Engine
             mParametros(name) = val
         End Sub
 
-        ' Prints the report's name, its parameters and its rows, one line each, on the default printer.
+        ' Prints the report's name, its parameters and its rows, one line each with tab-separated columns, on the default printer.
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
-            Dim lineas As New List(Of String())
+            Dim lineas As New List(Of String)
+            Dim columnas As Integer = 2
             Dim sig As Integer = 0
             Dim doc As New PrintDocument
 
-            lineas.Add(New String() {Me.GetType.Name})
+            lineas.Add(Me.GetType.Name)
             For Each nombre As String In mParametros.Keys
-                lineas.Add(New String() {nombre, Convert.ToString(mParametros(nombre))})
+                lineas.Add(nombre & vbTab & Convert.ToString(mParametros(nombre)))
             Next
             If Not mDatos Is Nothing Then
                 Dim celdas(mDatos.Columns.Count - 1) As String
                 For i As Integer = 0 To celdas.Length - 1
                     celdas(i) = mDatos.Columns(i).ColumnName
                 Next
-                lineas.Add(celdas)
+                lineas.Add(String.Join(vbTab, celdas))
                 For Each renglon As DataRow In mDatos.Rows
-                    lineas.Add(Array.ConvertAll(renglon.ItemArray, Function(v) Convert.ToString(v)))
+                    lineas.Add(String.Join(vbTab, Array.ConvertAll(renglon.ItemArray, Function(v) Convert.ToString(v))))
                 Next
+                columnas = Math.Max(columnas, celdas.Length)
             End If
 
             doc.DocumentName = Me.GetType.Name
@@ -72,14 +74,16 @@ Namespace CrystalDecisions.CrystalReports.Engine
             doc.PrinterSettings.Collate = collated
             AddHandler doc.PrintPage,
                 Sub(sender As Object, e As PrintPageEventArgs)
-                    Using fuente As New Font("Arial", 8)
+                    Using fuente As New Font("Arial", 8), formato As New StringFormat
                         Dim alto As Single = fuente.GetHeight(e.Graphics)
                         Dim y As Single = e.MarginBounds.Top
+                        Dim tabs(columnas - 1) As Single
+                        For i As Integer = 0 To tabs.Length - 1
+                            tabs(i) = e.MarginBounds.Width / columnas
+                        Next
+                        formato.SetTabStops(0, tabs)
                         Do While sig < lineas.Count AndAlso y + alto <= e.MarginBounds.Bottom
-                            Dim ancho As Single = e.MarginBounds.Width / Math.Max(lineas(sig).Length, 1)
-                            For i As Integer = 0 To lineas(sig).Length - 1
-                                e.Graphics.DrawString(lineas(sig)(i), fuente, Brushes.Black, New RectangleF(e.MarginBounds.Left + i * ancho, y, ancho, alto))
-                            Next
+                            e.Graphics.DrawString(lineas(sig), fuente, Brushes.Black, e.MarginBounds.Left, y, formato)
                             y += alto
                             sig += 1
                         Loop
