@@ -7,7 +7,7 @@ Partial Public Class frmCnt_AltaPresup
     Inherits System.Windows.Forms.Form
 #Region "Load y Closed"
     Private Sub frmCnt_AltaCtaContab_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call clase_ExhibeLogo()
+        Call claExhibeLogo.clase_ExhibeLogo()
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
         ' A 64-bit process picks the x86 Program Files folder. strPF is later the prefix of the
         ' path used to start the log viewer.
@@ -16,7 +16,7 @@ Partial Public Class frmCnt_AltaPresup
         Else
             strPF = Environment.GetEnvironmentVariable("programfiles")
         End If
-        PicLogo.Image = clase_imgLogo
+        PicLogo.Image = claExhibeLogo.clase_imgLogo
         ' Both are cleared so a search dialog that returns without a choice leaves modClaveCnt
         ' empty, which callers treat as "nothing chosen".
         modClaveCnt = ""

@@ -414,8 +414,8 @@ Partial Public Class frmCnt_ConsultarPolsRes
             decHab = decHab + decHabx
 
         Next
-        lblDeb.Text = Format$(decDeb, "#,##0.00").ToString
-        lblHab.Text = Format$(decHab, "#,##0.00").ToString
+        lblDeb.Text = Strings.Format$(decDeb, "#,##0.00").ToString
+        lblHab.Text = Strings.Format$(decHab, "#,##0.00").ToString
         ' Leaves the cursor on the first row after walking the whole view.
         If grdPol.CurrentRowIndex <> -1 Then
             grdPol.CurrentRowIndex = 0
@@ -457,7 +457,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         strFilNombre = "(aPol LIKE " & PreparaStr(txtNombre.Text + "*") & ")"
         strFilMes = "(aMes = " & PreparaStr(modMesOpe) & ")"
         ' The picker date becomes yyyyMMdd, so 15 March 2024 gives "20240315".
-        strFechaG = Format(CDate(dtpFecImp.Text), "yyyyMMdd").ToString
+        strFechaG = Strings.Format(CDate(dtpFecImp.Text), "yyyyMMdd").ToString
 
         strFilDia = "(aFec = " & PreparaStr(dtpFecImp.Value.ToShortDateString) & ")"
 

@@ -62,7 +62,7 @@ Partial Class frmCnt_EdoRes2
     Friend WithEvents grdCdx5 As System.Windows.Forms.DataGrid
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Dim resources As System.Resources.ComponentResourceManager = New System.Resources.ComponentResourceManager(GetType(frmCnt_EdoRes2))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCnt_EdoRes2))
         Me.GroupBox4 = New System.Windows.Forms.GroupBox
         Me.grdCdx = New System.Windows.Forms.DataGrid
         Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle

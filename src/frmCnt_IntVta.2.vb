@@ -111,7 +111,7 @@ Partial Public Class frmCnt_IntVta
 	End Sub
 
 	'Form overrides dispose to clean up the component list.
-	Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
 		' Designer components are released only on an explicit dispose. When a finalizer calls
 		' this with disposing False, the managed objects are left alone.
 		If disposing Then

@@ -2,7 +2,6 @@ Imports System.Math
 Imports System.Windows.Forms
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
-Imports System.Diagnostics.Process
 Imports System.ServiceModel
 Namespace TeldeLio
 Partial Public Class frmCnt_IntVta

@@ -538,7 +538,7 @@ Public Class frmCnt_RepCompAnual
 
     Private Sub txtRep_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtRep.KeyPress
         Select Case True
-            Case e.KeyChar = ControlChars.Cr, e.KeyChar = ControlChars.Tab, e.KeyChar = ControlChars.Esc
+            Case e.KeyChar = ControlChars.Cr, e.KeyChar = ControlChars.Tab, e.KeyChar = ChrW(27)
                 ' Enter, Tab and Esc are swallowed so the box does not beep. Digits and control
                 ' keys such as Backspace pass; everything else is dropped.
                 e.Handled = True
