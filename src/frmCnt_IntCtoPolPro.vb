@@ -220,6 +220,14 @@ Public Class frmCnt_IntCtoPolPro
     End Sub
 
     ''' <summary>
+    ''' Prices the warehouse's stock for the month; Calcular_CostoVenta leaves the totals in modImpIntVta.
+    ''' </summary>
+    Private Sub Inicia_Proceso()
+        Iniciar_CamposCalcular()
+        Calcular_CostoVenta()
+    End Sub
+
+    ''' <summary>
     ''' Loads every item from vwExi, prices each one, then totals the chosen cost column by item
     ''' type.
     ''' </summary>

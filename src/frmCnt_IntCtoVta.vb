@@ -111,6 +111,17 @@ Public Class frmCnt_IntCtoVta
     End Sub
 
     ''' <summary>
+    ''' Cost of sales of the month for the "CV" voucher: slot 9 of modImpIntVta, dated on the last
+    ''' day of the month.
+    ''' </summary>
+    Private Sub Inicia_Proceso()
+        Calcular_UltDia()
+        Calcular_CostoVenta()
+        modImpIntVta(9) = decCtoVta
+        modFecCtoVta = New Date(CInt(modAno), intMes, CInt(modDia))
+    End Sub
+
+    ''' <summary>
     ''' decTip is used from index 1 to 5; index 0 is left untouched.
     ''' </summary>
     Private Sub Iniciar_CamposCalcular()

@@ -16,7 +16,7 @@ Partial Public Class frmCnt_ManModPol
     ''' Runs the checks on period and audit before any entry can be loaded. bLoad covers only the
     ''' initialization calls.
     ''' </summary>
-    Private Sub frmCnt_ManModPol_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmCnt_ManModPol_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         modCtaContab = ""
         strClaveParametros = "0001"
         Msg_Error()
@@ -75,7 +75,7 @@ Partial Public Class frmCnt_ManModPol
     ''' <summary>
     ''' Leer_Parametros runs before cnnBDCnt is closed.
     ''' </summary>
-    Private Sub frmCnt_ManModPol_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmCnt_ManModPol_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         Timer2.Enabled = False
         Leer_Parametros()
@@ -284,7 +284,7 @@ Partial Public Class frmCnt_ManModPol
     End Sub
 #End Region
 #Region " Procedimientos del menú"
-    Private Sub cmnuConTipPol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmnuConTipPol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnuConTipPol.Click
         Dim frmBrowser As New frmCnt_ConsultaPol()
         frmBrowser.ShowDialog()
         frmBrowser.Dispose()
@@ -307,7 +307,7 @@ Partial Public Class frmCnt_ManModPol
             txtCc1.Focus()
         End If
     End Sub
-    Private Sub mnuConCatCta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuConCatCta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConCatCta.Click
         Dim frmCatMay As New frmCnt_CatCtaDesMay
         frmCatMay.ShowDialog()
         frmCatMay.Dispose()
@@ -331,7 +331,7 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub cmnuConConc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmnuConConc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnuConConc.Click
         Dim frmConceptos As New frmCnt_ConsultaConc
         frmConceptos.ShowDialog()
         frmConceptos.Dispose()
@@ -366,7 +366,7 @@ Partial Public Class frmCnt_ManModPol
     ''' Fires when the entry type is typed in full. It checks the type, then sets up the payment
     ''' fields.
     ''' </summary>
-    Private Sub txtTip_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtTip_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTip.TextChanged
         If bLoad = True Then Exit Sub
         ' Acts only once the type reaches MaxLength. Shorter text, including the empty text set on
         ' an error, does nothing.
@@ -499,7 +499,7 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtTip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTip.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtTip.Text) <> txtTip.MaxLength Then
                 txtTip.Focus()
@@ -508,7 +508,7 @@ Partial Public Class frmCnt_ManModPol
     End Sub
 #End Region
 #Region "Procedimientos de dtpFecha"
-    Private Sub dtpFecha_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub dtpFecha_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFecha.ValueChanged
         If bLoad = True Then Exit Sub
         Activar_imprimir(True)
     End Sub
@@ -519,7 +519,7 @@ Partial Public Class frmCnt_ManModPol
     ''' through the matching stored procedure: mayor, sub, subsub, subsubsub. Levels are joined with
     ''' single spaces. For example, "1100" and "0001" become "1100 0001".
     ''' </summary>
-    Private Sub txtCc1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCc1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc1.TextChanged
         If bLoad = True Then Exit Sub
         If Len(txtCc1.Text) = txtCc1.MaxLength Then
             If Len(txtCc1.Text) <> 0 Then
@@ -538,7 +538,7 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtCc1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCc1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc1.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ' The mayor level is checked against a fixed 4 here, while TextChanged uses MaxLength.
             If Len(txtCc1.Text) = 4 Then
@@ -548,7 +548,7 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtCc1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCc1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCc1.KeyPress
         ' Enter, Tab and Esc are swallowed so they never reach the text. Moving between levels is
         ' done in KeyDown and KeyUp.
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
@@ -562,7 +562,7 @@ Partial Public Class frmCnt_ManModPol
             e.Handled = True
         End If
     End Sub
-    Private Sub txtCc2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCc2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc2.TextChanged
         If bLoad = True Then Exit Sub
         If Len(txtCc2.Text) = txtCc2.MaxLength Then
             ' A level of all zeros, such as "0000", is not looked up.
@@ -584,12 +584,12 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtCc2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCc2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc2.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             txtCc1.Focus()
         End If
     End Sub
-    Private Sub txtCc2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCc2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc2.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Select Case Len(txtCc2.Text)
                 ' Leaving the sub level empty would post to a mayor account, which is rejected.
@@ -613,7 +613,7 @@ Partial Public Class frmCnt_ManModPol
             End Select
         End If
     End Sub
-    Private Sub txtCc2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCc2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCc2.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
             Return
@@ -627,12 +627,12 @@ Partial Public Class frmCnt_ManModPol
     ''' <summary>
     ''' Keeps levels filled in order by sending focus back to an empty earlier level.
     ''' </summary>
-    Private Sub txtCc2_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCc2_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc2.GotFocus
         If Len(txtCc1.Text) = 0 Then
             txtCc1.Focus()
         End If
     End Sub
-    Private Sub txtCc3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCc3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc3.TextChanged
         If bLoad = True Then Exit Sub
         If Len(txtCc3.Text) = txtCc3.MaxLength Then
             If Val(txtCc3.Text) <> 0 Then
@@ -651,12 +651,12 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtCc3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCc3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc3.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             txtCc2.Focus()
         End If
     End Sub
-    Private Sub txtCc3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCc3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc3.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Select Case Len(txtCc3.Text)
                 ' An empty third level is accepted only when Verifica_Cc finds no lower level, so
@@ -678,7 +678,7 @@ Partial Public Class frmCnt_ManModPol
             End Select
         End If
     End Sub
-    Private Sub txtCc3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCc3_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCc3.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
             Return
@@ -693,7 +693,7 @@ Partial Public Class frmCnt_ManModPol
     ''' Focus is sent back to the first level that is empty or incomplete. If txtCc1 is not exactly
     ''' 4 characters, txtCc2 is cleared so it must be entered again.
     ''' </summary>
-    Private Sub txtCc3_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCc3_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc3.GotFocus
         If Len(txtCc2.Text) = 0 Then
             If Len(txtCc1.Text) = 0 Then
                 txtCc1.Focus()
@@ -715,7 +715,7 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtCc4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtCc4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc4.TextChanged
         If bLoad = True Then Exit Sub
         If Len(txtCc4.Text) = txtCc4.MaxLength Then
             If Val(txtCc4.Text) <> 0 Then
@@ -738,7 +738,7 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtCc4_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCc4_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc4.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             txtCc3.Focus()
         End If

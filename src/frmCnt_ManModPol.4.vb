@@ -15,7 +15,7 @@ Partial Public Class frmCnt_ManModPol
     ''' ends at the third segment. It is accepted only while bolExisteNivInf is False after
     ''' Verifica_Cc.
     ''' </summary>
-    Private Sub txtCc4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCc4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc4.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Select Case Len(txtCc4.Text)
                 Case 0
@@ -43,7 +43,7 @@ Partial Public Class frmCnt_ManModPol
         End If
     End Sub
 
-    Private Sub txtCc4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCc4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCc4.KeyPress
         ' Enter, Tab and Escape are swallowed here because navigation is handled in KeyDown. Only
         ' digits and control keys get through.
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
@@ -59,7 +59,7 @@ Partial Public Class frmCnt_ManModPol
     ''' Sends focus back to the first empty earlier segment so segments are filled left to right.
     ''' When txtCc3 already has text, focus stays.
     ''' </summary>
-    Private Sub txtCc4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtCc4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCc4.GotFocus
         If Len(txtCc3.Text) = 0 Then
             If Len(txtCc2.Text) = 0 Then
                 If Len(txtCc1.Text) = 0 Then
@@ -118,7 +118,7 @@ Partial Public Class frmCnt_ManModPol
     ''' Up or Escape on the concept drops the line being typed and returns to the first account
     ''' segment.
     ''' </summary>
-    Private Sub txtConc_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtConc_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtConc.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             Activar_cuenta(True)
             Inicializar_cuenta()
@@ -129,25 +129,25 @@ Partial Public Class frmCnt_ManModPol
         End If
     End Sub
 
-    Private Sub txtConc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtConc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtConc.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             txtDebe.Focus()
         End If
     End Sub
 
-    Private Sub txtConc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtConc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtConc.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub txtDebe_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDebe_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDebe.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             txtConc.Focus()
         End If
     End Sub
 
-    Private Sub txtDebe_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDebe_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDebe.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Not Validar_Rfc() Then
                 Exit Sub
@@ -207,7 +207,7 @@ Partial Public Class frmCnt_ManModPol
         End If
     End Sub
 
-    Private Sub txtDebe_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtDebe_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDebe.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
         Else
@@ -222,19 +222,19 @@ Partial Public Class frmCnt_ManModPol
     ''' Debit and credit each send focus to the other while the other side holds a non-zero amount,
     ''' which keeps a line to one side.
     ''' </summary>
-    Private Sub txtDebe_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDebe_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDebe.GotFocus
         If Val(txtHaber.Text) <> 0 Then
             txtHaber.Focus()
         End If
     End Sub
 
-    Private Sub txtHaber_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtHaber_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHaber.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             txtDebe.Focus()
         End If
     End Sub
 
-    Private Sub txtHaber_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtHaber_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHaber.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Not Validar_Rfc() Then
                 Exit Sub
@@ -287,7 +287,7 @@ Partial Public Class frmCnt_ManModPol
         End If
     End Sub
 
-    Private Sub txtHaber_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHaber_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHaber.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
         Else
@@ -298,7 +298,7 @@ Partial Public Class frmCnt_ManModPol
         End If
     End Sub
 
-    Private Sub txtHaber_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHaber_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHaber.GotFocus
         If Val(txtDebe.Text) <> 0 Then
             txtDebe.Focus()
         End If
@@ -308,7 +308,7 @@ Partial Public Class frmCnt_ManModPol
     ''' Payment types "0" and "4" require a reference before moving on. Type "4" then enables the
     ''' beneficiary RFC and moves to the exchange rate field.
     ''' </summary>
-    Private Sub txtRef_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtRef_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRef.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             Select Case strTraSat
                 Case "0"    'cheque
@@ -336,7 +336,7 @@ Partial Public Class frmCnt_ManModPol
         End If
     End Sub
 
-    Private Sub btnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorrar.Click
         ' CurrentRowIndex is -1 when the grid has no current row.
         If grdCdx.CurrentRowIndex = -1 Then
             Exit Sub
@@ -374,7 +374,7 @@ Partial Public Class frmCnt_ManModPol
     ''' Takes the path of whichever side is non-zero. When both are non-zero the debit path runs,
     ''' and it zeroes the credit.
     ''' </summary>
-    Private Sub btnModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModificar.Click
         If Not Validar_Rfc() Then
             Exit Sub
         End If

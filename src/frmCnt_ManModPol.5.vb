@@ -12,7 +12,7 @@ Imports System.Text
 Namespace TeldeLio
 Partial Public Class frmCnt_ManModPol
     Inherits System.Windows.Forms.Form
-    Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.DoubleClick
         Dim ind As Integer
         ind = grdCdx.CurrentRowIndex
         Calcula_total()

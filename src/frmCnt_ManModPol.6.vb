@@ -111,7 +111,7 @@ Partial Public Class frmCnt_ManModPol
         modSierraNet = modPathImag & "\SierraNet.png"
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' The angle in degrees is the tick count, one degree per tick. It is kept as text and
         ' parsed back further down.
         strRota = intIr
@@ -194,7 +194,7 @@ Partial Public Class frmCnt_ManModPol
         End If
     End Sub
 
-    Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         intJr = intJr + 1
         ' The spin restarts on the tick where the counter equals intSegundos. Resetting to 1 means
         ' the next restart comes intSegundos - 1 ticks later.
@@ -293,7 +293,7 @@ Partial Public Class frmCnt_ManModPol
                 End If
         End Select
     End Sub
-    Private Sub txtBanOriSat_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBanOriSat_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBanOriSat.TextChanged
         ' The catalogue lookup runs only once the key reaches MaxLength. Shorter text leaves the
         ' previous bank name and error mark as they were.
         If Len(txtBanOriSat.Text) = txtBanOriSat.MaxLength Then
@@ -312,7 +312,7 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtBanOriSat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtBanOriSat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBanOriSat.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtBanOriSat.Text) <> txtBanOriSat.MaxLength Then
                 Beep()
@@ -324,7 +324,7 @@ Partial Public Class frmCnt_ManModPol
         End If
     End Sub
 
-    Private Sub txtBanOriSat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtBanOriSat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBanOriSat.KeyPress
         ' Enter, Tab and Escape are swallowed. Any other character is accepted only if it is a
         ' digit or a control key such as Backspace.
         If (e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27)) Then
@@ -408,19 +408,19 @@ Partial Public Class frmCnt_ManModPol
         End Try
     End Sub
 
-    Private Sub txtCtaOri_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCtaOri_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCtaOri.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             txtBanOriSat.Focus()
         End If
     End Sub
 
-    Private Sub txtCtaDes_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCtaDes_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCtaDes.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             txtRfcBenef.Focus()
         End If
     End Sub
 
-    Private Sub txtRfcBenef_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtRfcBenef_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtRfcBenef.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ' An empty strTraSat, as left by Inicializar_camposTxt, falls to Case Else.
             Select Case strTraSat
@@ -449,7 +449,7 @@ Partial Public Class frmCnt_ManModPol
 
         End If
     End Sub
-    Private Sub txtNomBenef_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtNomBenef_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNomBenef.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtUuid.Text) = 0 Then
                 Beep()
@@ -537,7 +537,7 @@ Partial Public Class frmCnt_ManModPol
         End If
 
     End Sub
-    Private Sub txtBanDesSat_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBanDesSat_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBanDesSat.TextChanged
         If Len(txtBanDesSat.Text) = txtBanDesSat.MaxLength Then
             strBan = txtBanDesSat.Text
             Leer_BancoSat()
@@ -552,7 +552,7 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtBanDesSat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtBanDesSat_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBanDesSat.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtBanDesSat.Text) <> txtBanDesSat.MaxLength Then
                 Beep()
@@ -562,7 +562,7 @@ Partial Public Class frmCnt_ManModPol
             End If
         End If
     End Sub
-    Private Sub txtBanDesSat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtBanDesSat_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBanDesSat.KeyPress
         If (e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27)) Then
             e.Handled = True
         Else

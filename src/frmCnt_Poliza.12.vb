@@ -526,7 +526,7 @@ Partial Public Class frmCnt_Poliza
 
     End Sub
 
-    Private Sub cmbPer_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbPer_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPer.SelectedIndexChanged
         ' Period is the selected index plus one, padded to two digits (index 2 gives "03"). With
         ' no selection the index is -1, giving "00".
         strPeriodo = StrDup(2 - Len((cmbPer.SelectedIndex + 1).ToString.Trim), "0") & (cmbPer.SelectedIndex + 1).ToString.Trim

@@ -45,7 +45,7 @@ Partial Public Class frmCnt_Poliza
     End Sub
 #End Region
 #Region "Menús"
-    Private Sub cmsBancosOrigen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmsBancosOrigen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsBancosOrigen.Click
         Dim frmCnt_ConsultarBancos As New frmCnt_ConsultarBancos
 
         frmCnt_ConsultarBancos.ShowDialog()
@@ -117,7 +117,7 @@ Partial Public Class frmCnt_Poliza
         End If
     End Sub
 
-    Private Sub mnuAltaBancos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuAltaBancos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAltaBancos.Click
         Cursor.Current = Cursors.WaitCursor
         Dim CrearCatalogoBancos As New frmCnt_AltaBancos
 
@@ -150,7 +150,7 @@ Partial Public Class frmCnt_Poliza
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         Dim frmCnt_ConsultarBancosC1 As New frmCnt_ConsultarBancos
         frmCnt_ConsultarBancosC1.ShowDialog()
         frmCnt_ConsultarBancosC1.Dispose()
@@ -173,7 +173,7 @@ Partial Public Class frmCnt_Poliza
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         Dim frmCnt_ConsultarProvC1 As New frmCnt_ConsultarProv
         frmCnt_ConsultarProvC1.ShowDialog()
         frmCnt_ConsultarProvC1.Dispose()
@@ -196,7 +196,7 @@ Partial Public Class frmCnt_Poliza
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
         Dim fClienC1 As New frmCnt_ConsultaClientes
         fClienC1.ShowDialog()
         fClienC1.Dispose()
@@ -216,7 +216,7 @@ Partial Public Class frmCnt_Poliza
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
         Cursor.Current = Cursors.WaitCursor
         Dim CrearCatalogoBancos As New frmCnt_AltaBancos
         CrearCatalogoBancos.ShowDialog()
@@ -225,7 +225,7 @@ Partial Public Class frmCnt_Poliza
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem7.Click
         Cursor.Current = Cursors.WaitCursor
 
         Dim falt As New frmCnt_AltaProv
@@ -236,7 +236,7 @@ Partial Public Class frmCnt_Poliza
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         Cursor.Current = Cursors.WaitCursor
 
         Dim falC As New frmCnt_AltaClientes
@@ -246,7 +246,7 @@ Partial Public Class frmCnt_Poliza
         Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
         Dim frmCnt_ConsultarBcoSat As New frmCnt_ConsultarBcoSat
         frmCnt_ConsultarBcoSat.ShowDialog()
         frmCnt_ConsultarBcoSat.Dispose()
@@ -260,7 +260,7 @@ Partial Public Class frmCnt_Poliza
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
         Dim frmCnt_ConsultarBcoSat As New frmCnt_ConsultarBcoSat
 
         frmCnt_ConsultarBcoSat.ShowDialog()

@@ -8,7 +8,7 @@ Namespace TeldeLio
 Partial Public Class frmCnt_Poliza
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmnuConTipPol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmnuConTipPol_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnuConTipPol.Click
         Dim fConTip As New frmCnt_ConsultaTipPol
         fConTip.ShowDialog()
         fConTip.Dispose()

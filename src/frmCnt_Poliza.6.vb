@@ -56,7 +56,7 @@ Partial Public Class frmCnt_Poliza
       Cursor.Current = Cursors.Default 'Pone el cursor en modo normal.
    End Sub
 
-   Private Sub ConConcMov_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub ConConcMov_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConConcMov.Click
 
       Dim ConConc As New frmCnt_ConsultaConc
       ConConc.ShowDialog()
@@ -78,7 +78,7 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub ConsultarFolioFiscalUUIDCFDIToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub ConsultarFolioFiscalUUIDCFDIToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConsultarFolioFiscalUUIDCFDIToolStripMenuItem.Click
       ' The flag is reset before the lookup so it ends True only when a UUID comes back.
       bolFolFis = False
 
@@ -101,7 +101,7 @@ Partial Public Class frmCnt_Poliza
       txtUuid.Focus()
     End Sub
 
-   Private Sub ConConcPol_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub ConConcPol_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConConcPol.Click
 
       Dim ConConc As New frmCnt_ConsultaConc
       ConConc.ShowDialog()
@@ -122,7 +122,7 @@ Partial Public Class frmCnt_Poliza
 
     End Sub
 
-   Private Sub txtTip_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub txtTip_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTip.TextChanged
       ' TextChanged fires on every keystroke. The type is checked only once it reaches full
       ' length, and shorter text is ignored.
       If Len(txtTip.Text) = txtTip.MaxLength Then 'La longitud del tipo de póliza es igual a la longitud máxima permitida.
@@ -294,7 +294,7 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtTip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtTip_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTip.KeyDown
       If (e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down) Then
          If Len(txtTip.Text) <> txtTip.MaxLength Then 'La longitud del tipo de póliza no es igual a la longitud máxima permitida.
             txtTip.Focus()
@@ -302,7 +302,7 @@ Partial Public Class frmCnt_Poliza
       End If
    End Sub
 
-   Private Sub txtCc1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub txtCc1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc1.TextChanged
       If Len(txtCc1.Text) = txtCc1.MaxLength Then 'La longitud de la cuenta contable es igual a la longitud máxima permitida.
          strCtaContab = txtCc1.Text
          ' The account is passed inside an EXEC statement built as text. A Nothing result in
@@ -327,7 +327,7 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtCc1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtCc1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc1.KeyDown
       If (e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down) Then
          ' Each segment is four digits. The padding below and the full code "1101 0001 0002 0003"
          ' depend on that width.
@@ -340,7 +340,7 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtCc1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+   Private Sub txtCc1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCc1.KeyPress
       ' Enter, Tab and Esc are swallowed here because moving between fields is handled in KeyDown
       ' and KeyUp.
       If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
@@ -357,7 +357,7 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtCc2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub txtCc2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc2.TextChanged
       If Len(txtCc2.Text) = txtCc2.MaxLength Then 'La longitud de la cuenta contable es igual a la longitud máxima permitida.
          strCtaContab = txtCc1.Text & " " & txtCc2.Text
          strNomCta = "EXEC sp_NomSub " & PreparaStr(strCtaContab)
@@ -376,14 +376,14 @@ Partial Public Class frmCnt_Poliza
       End If
    End Sub
 
-   Private Sub txtCc2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtCc2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc2.KeyUp
       If (e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape) Then
          txtCc1.Focus()
       End If
 
    End Sub
 
-   Private Sub txtCc2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtCc2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc2.KeyDown
       If (e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down) Then
          Dim intCc As Integer = Len(txtCc2.Text) 'Longitud del campo Cc2.
 
@@ -416,7 +416,7 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtCc2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+   Private Sub txtCc2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCc2.KeyPress
 
       If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
          e.Handled = True
@@ -432,13 +432,13 @@ Partial Public Class frmCnt_Poliza
    ''' <summary>
    ''' A lower level can't be entered while the level above it is empty. Focus is sent back up.
    ''' </summary>
-   Private Sub txtCc2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub txtCc2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCc2.GotFocus
       If Len(txtCc1.Text) = 0 Then
          txtCc1.Focus()
       End If
    End Sub
 
-   Private Sub txtCc3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub txtCc3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc3.TextChanged
       If Len(txtCc3.Text) = txtCc3.MaxLength Then 'La longitud de la cuenta contable es igual a la longitud máxima permitida.
          strCtaContab = txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text
          strNomCta = "EXEC sp_NomSubSub " & PreparaStr(strCtaContab)
@@ -458,14 +458,14 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtCc3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtCc3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc3.KeyUp
       If (e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape) Then
          txtCc2.Focus()
       End If
 
    End Sub
 
-   Private Sub txtCc3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtCc3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc3.KeyDown
       If (e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down) Then
          Dim intCc As Integer = Len(txtCc3.Text) 'Longitud del campo Cc3.
 
@@ -517,7 +517,7 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtCc3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+   Private Sub txtCc3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCc3.KeyPress
       If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
          e.Handled = True
          Exit Sub
@@ -533,7 +533,7 @@ Partial Public Class frmCnt_Poliza
    ''' If the second level is empty, focus goes to the first level when it's blank, to the second
    ''' level when the first is complete, or else clears the second level.
    ''' </summary>
-   Private Sub txtCc3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub txtCc3_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCc3.GotFocus
       If Len(txtCc2.Text) = 0 Then
          If Len(txtCc1.Text) = 0 Then
             txtCc1.Focus()
@@ -554,7 +554,7 @@ Partial Public Class frmCnt_Poliza
       End If
    End Sub
 
-   Private Sub txtCc4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub txtCc4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCc4.TextChanged
       If Len(txtCc4.Text) = txtCc4.MaxLength Then 'La longitud de la cuenta contable es igual a la longitud máxima permitida.
 
          ' The full four-level code is built with single spaces between segments, in the same
@@ -583,7 +583,7 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtCc4_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtCc4_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc4.KeyUp
       If (e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape) Then
          txtCc3.Focus()
       End If
@@ -591,7 +591,7 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtCc4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtCc4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc4.KeyDown
       If (e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down) Then
          Dim intCc As Integer = Len(txtCc4.Text) 'Longitud del campo Cc4.
          Select Case intCc
@@ -648,7 +648,7 @@ Partial Public Class frmCnt_Poliza
       txtHaber.Enabled = False
    End Sub
 
-   Private Sub txtCc4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+   Private Sub txtCc4_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCc4.KeyPress
       If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
          e.Handled = True
       Else
@@ -667,7 +667,7 @@ Partial Public Class frmCnt_Poliza
    ''' Focus is pushed back to the first empty level above, so account segments are always keyed top
    ''' down.
    ''' </summary>
-   Private Sub txtCc4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub txtCc4_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCc4.GotFocus
       If Len(txtCc3.Text) = 0 Then
          If Len(txtCc2.Text) = 0 Then
             If Len(txtCc1.Text) = 0 Then
@@ -686,7 +686,7 @@ Partial Public Class frmCnt_Poliza
    ''' Up or Esc in the concept drops the account and the movement already keyed and starts the line
    ''' again at the major account.
    ''' </summary>
-   Private Sub txtConc_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtConc_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtConc.KeyUp
       If (e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape) Then
          Activar_cuenta(True)
          Inicializar_cuenta()
@@ -698,25 +698,25 @@ Partial Public Class frmCnt_Poliza
 
    End Sub
 
-   Private Sub txtConc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtConc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtConc.KeyDown
       If (e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down) Then
          txtDebe.Focus()
       End If
    End Sub
 
-   Private Sub txtConc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+   Private Sub txtConc_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtConc.KeyPress
       If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
          e.Handled = True
       End If
    End Sub
 
-   Private Sub txtDebe_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtDebe_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDebe.KeyUp
       If (e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape) Then
          txtConc.Focus()
       End If
    End Sub
 
-   Private Sub txtDebe_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+   Private Sub txtDebe_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDebe.KeyDown
       If (e.KeyCode = Keys.Return Or e.KeyCode = Keys.Down) Then
 
          ' The beneficiary RFC is checked before the amount. A failure leaves focus where it is,

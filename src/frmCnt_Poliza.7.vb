@@ -18,7 +18,7 @@ Partial Public Class frmCnt_Poliza
     ''' Only digits, control keys, "." and "-" reach the box, and the amount format is checked later
     ''' by CDec.
     ''' </summary>
-    Private Sub txtDebe_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub txtDebe_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtDebe.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
         Else
@@ -34,19 +34,19 @@ Partial Public Class frmCnt_Poliza
     ''' A line holds either a debit or a credit, so focus bounces to the credit box while it has an
     ''' amount. Val reads "1,234.00" as 1, which is still nonzero.
     ''' </summary>
-    Private Sub txtDebe_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtDebe_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDebe.GotFocus
         If Val(txtHaber.Text) <> 0 Then
             txtHaber.Focus()
         End If
     End Sub
 
-    Private Sub txtHaber_KeyUp(sender As Object, e As KeyEventArgs)
+    Private Sub txtHaber_KeyUp(sender As Object, e As KeyEventArgs) Handles txtHaber.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             txtDebe.Focus()
         End If
     End Sub
 
-    Private Sub txtHaber_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtHaber_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtHaber.KeyDown
         'Registra el haber y revisa si la cuenta y el concepto no se repiten
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ' The RFC is validated before the credit is processed; an empty amount keeps focus
@@ -122,7 +122,7 @@ Partial Public Class frmCnt_Poliza
         End Select
     End Sub
 
-    Private Sub txtHaber_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtHaber_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHaber.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
         Else
@@ -137,7 +137,7 @@ Partial Public Class frmCnt_Poliza
     ''' <summary>
     ''' Mirror of txtDebe_GotFocus: a debit amount keeps focus off the credit box.
     ''' </summary>
-    Private Sub txtHaber_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHaber_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHaber.GotFocus
         If Val(txtDebe.Text) <> 0 Then
             txtDebe.Focus()
         End If
@@ -178,7 +178,7 @@ Partial Public Class frmCnt_Poliza
         End If
     End Sub
 
-    Private Sub txtUuid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtUuid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtUuid.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             ' Only a 36-character folio is accepted; registration itself happens in
             ' txtUuid_TextChanged.
@@ -197,7 +197,7 @@ Partial Public Class frmCnt_Poliza
     ''' row is not registered again. Clearing the box below re-enters this handler with length 0,
     ''' which does nothing.
     ''' </summary>
-    Private Sub txtUuid_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtUuid_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtUuid.TextChanged
         If Len(txtUuid.Text) = txtUuid.MaxLength Then
             If mStaUuid = 1 Then
             Else
@@ -369,7 +369,7 @@ Partial Public Class frmCnt_Poliza
     End Sub
 #End Region
 
-    Private Sub btnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorrar.Click
         ' -1 means no current row.
         If grdCdx.CurrentRowIndex = -1 Then Exit Sub
 
@@ -391,7 +391,7 @@ Partial Public Class frmCnt_Poliza
     ''' bolModUuid stays True while the row is rewritten so txtUuid_TextChanged does not register it
     ''' a second time.
     ''' </summary>
-    Private Sub btnModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModificar.Click
         bolModUuid = True
         If Not Validar_Rfc() Then Exit Sub
 
@@ -438,7 +438,7 @@ Partial Public Class frmCnt_Poliza
         txtCc1.Focus()
     End Sub
 
-    Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.DoubleClick
         'Modifica la informacion del grid
         Dim intTemp As Integer
 
