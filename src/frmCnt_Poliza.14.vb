@@ -56,7 +56,11 @@ Partial Public Class frmCnt_Poliza
             cmdFolio = New SqlCommand(strIncFolio, cnnBDCntfolio)
             cmdFolio.Parameters.AddWithValue("@Tip", txtTip.Text)
             intFolio = cmdFolio.ExecuteScalar
-            strFolio = StrDup(6 - Len(intFolio.ToString), "0") & intFolio.ToString
+            If intFolio = 0 Then
+                MessageBox.Show("No existe el tipo de póliza " & txtTip.Text, "Tipo no autorizado ", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Else
+                strFolio = StrDup(6 - Len(intFolio.ToString), "0") & intFolio.ToString
+            End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
