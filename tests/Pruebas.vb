@@ -1,0 +1,170 @@
+Imports System.Net.Sockets
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Ayudas de las pruebas. Arrancan el sustituto de SQL Server (stubs/SqlServer) sobre MariaDB, crean las bases
+' de una licencia y un año desde db/, fijan los globales que fijaría la cadena de licencia de
+' frmCnt_MenuPrincipal_Load, y contestan los mensajes y manejan los diálogos que abren las formas.
+Public Module Pruebas
+    Public Const Puerto As Integer = 14333
+    Public ReadOnly Raiz As String = Buscar_Raiz()
+    Public Mensajes As New List(Of String)
+    Public Respuestas As New Queue(Of DialogResult)
+    Private servidor As Process
+    Private ReadOnly acciones As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    Private WithEvents reloj As Timer
+
+    Private Function Buscar_Raiz() As String
+        Dim strDir = AppDomain.CurrentDomain.BaseDirectory
+        Do Until IO.Directory.Exists(IO.Path.Combine(strDir, "db"))
+            strDir = IO.Path.GetDirectoryName(strDir.TrimEnd(IO.Path.DirectorySeparatorChar))
+        Loop
+        Return strDir
+    End Function
+
+    Private Function Sustituto() As String
+        Return IO.Path.Combine(Raiz, "stubs", "SqlServer", "bin", "Debug", "net48", "SqlServer.exe")
+    End Function
+
+    Public Sub Arrancar_Servidor()
+        If servidor IsNot Nothing Then Return
+        Dim psi As New ProcessStartInfo("mono", """" & Sustituto() & """ " & Puerto & " """ & IO.Path.Combine(Raiz, "tests", "bin", "datos") & """") With {.UseShellExecute = False}
+        servidor = Process.Start(psi)
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() servidor.Kill()
+        For i = 1 To 100
+            Try
+                Using c As New TcpClient("127.0.0.1", Puerto)
+                    Return
+                End Using
+            Catch ex As SocketException
+                Threading.Thread.Sleep(200)
+            End Try
+        Next
+        Throw New Exception("El sustituto de SQL Server no arrancó")
+    End Sub
+
+    ' Crea (de nuevo) el juego de bases de una licencia y un año con los guiones de db/.
+    Public Sub Crear_Bases(ByVal strLic As String, ByVal strAno As String)
+        Arrancar_Servidor()
+        Using cnn As New SqlClient.SqlConnection(Cadena("master"))
+            cnn.Open()
+            For Each strBD In Bases(strLic, strAno).Keys
+                Try
+                    Call New SqlClient.SqlCommand("DROP DATABASE " & strBD, cnn).ExecuteNonQuery()
+                Catch ex As SqlClient.SqlException
+                End Try
+            Next
+        End Using
+        For Each par In Bases(strLic, strAno)
+            Dim p = Process.Start(New ProcessStartInfo("mono", """" & Sustituto() & """ --run " & par.Key & " """ & IO.Path.Combine(Raiz, "db", par.Value) & """") With {.UseShellExecute = False})
+            p.WaitForExit()
+            If p.ExitCode <> 0 Then Throw New Exception("No se creó " & par.Key)
+        Next
+    End Sub
+
+    Private Function Bases(ByVal strLic As String, ByVal strAno As String) As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String) From {
+            {"BDCnt_" & strLic & "_" & strAno, "BDCnt.sql"}, {"BDOpe_" & strLic & "_" & strAno, "BDOpe.sql"},
+            {"BDNom_" & strLic & "_" & strAno, "BDNom.sql"}, {"BDACT_" & strLic, "BDACT.sql"},
+            {"BDRfc_" & strLic & "_" & strAno, "BDRfc.sql"}, {"BDSeg", "BDSeg.sql"}, {"BDPdv", "BDPdv.sql"}, {"BDAut", "BDAut.sql"}}
+    End Function
+
+    Public Function Cadena(ByVal strBD As String) As String
+        Return "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & strBD & ";POOLING=FALSE"
+    End Function
+
+    ' Lo que la cadena de licencia y el acceso dejan en los globales, y la lectura de parámetros del menú.
+    Public Sub Fijar_Globales(ByVal strLic As String, ByVal strAno As String)
+        modSvrSql = "127.0.0.1," & Puerto
+        modPswSql = "sa"
+        modClaveLicencia = strLic
+        modNombreEmpresa = "EMPRESA DE PRUEBA"
+        modAno = strAno
+        modSistema = 1
+        modClaveUsuario = "9999" : modClaveUsuarioAcceso = "9999"
+        modNombreUsuario = "SUPERVISOR" : modNombreUsuarioAcceso = "SUPERVISOR"
+        modOpciones = StrDup(200, "1")
+        modstrBDCnt = "BDCnt_" & strLic & "_" & strAno : modstrcnnBDCnt = Cadena(modstrBDCnt)
+        modstrBDOpe = "BDOpe_" & strLic & "_" & strAno : modstrCnnBDOpe = Cadena(modstrBDOpe)
+        modstrBDNom = "BDNom_" & strLic & "_" & strAno : modstrcnnBDNom = Cadena(modstrBDNom)
+        modstrBDAct = "BDACT_" & strLic : modstrcnnBDAct = Cadena(modstrBDAct)
+        modstrBDRfc = "BDRfc_" & strLic & "_" & strAno : modstrcnnBDRfc = Cadena(modstrBDRfc)
+        modstrBDSEG = "BDSeg" : modstrCnnBDSEG = Cadena("BDSeg")
+        modstrBDPdv = "BDPdv" : modstrcnnBDPdv = Cadena("BDPdv") : modstrcnnBDPdv2 = modstrcnnBDPdv
+        modExhPol = "1"
+        Using frmMenu As New frmCnt_MenuPrincipal
+            For Each strProc In {"Leer_Parametros", "Leer_Interfase", "Nombre_Mes", "Calcular_UltDia"}
+                Llamar(frmMenu, strProc)
+            Next
+        End Using
+    End Sub
+
+    ' Crea las bases y deja el programa como lo deja el arranque, listo para un trabajo.
+    Public Sub Preparar(Optional ByVal strLic As String = "000001", Optional ByVal strAno As String = "2026")
+        Mensajes.Clear() : Respuestas.Clear() : acciones.Clear()
+        Arrancar_Servidor()
+        Fijar_Globales(strLic, strAno)
+        Crear_Bases(strLic, strAno)
+        Fijar_Globales(strLic, strAno)
+    End Sub
+
+    Public Function Llamar(ByVal objeto As Object, ByVal strProc As String, ParamArray args() As Object) As Object
+        Dim mi = objeto.GetType.GetMethod(strProc, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Try
+            Return mi.Invoke(objeto, If(args.Length = 0 AndAlso mi.GetParameters.Length = 2, {objeto, EventArgs.Empty}, args))
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ' Cuando se abra una forma de tipo T, corre la acción (una vez).
+    Public Sub Al_Abrir(Of T As Form)(ByVal accion As Action(Of T))
+        acciones.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) accion(CType(f, T))))
+        Vigilar()
+    End Sub
+
+    ' El reloj corre en el hilo de la prueba y sigue corriendo dentro de ShowDialog y de MessageBox.Show.
+    Public Sub Vigilar()
+        If reloj Is Nothing Then reloj = New Timer With {.Interval = 50}
+        reloj.Enabled = True
+    End Sub
+
+    Private Sub reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles reloj.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If Not f.Visible Then Continue For
+            If f.GetType.Name = "MessageBoxForm" Then
+                Mensajes.Add(CStr(Campo(f, "msgbox_text")))
+                Dim botones = CType(Campo(f, "msgbox_buttons"), MessageBoxButtons)
+                f.DialogResult = If(Respuestas.Count > 0, Respuestas.Dequeue,
+                    If(botones = MessageBoxButtons.YesNo OrElse botones = MessageBoxButtons.YesNoCancel, DialogResult.Yes, DialogResult.OK))
+            Else
+                Dim i = acciones.FindIndex(Function(a) a.Key Is f.GetType)
+                If i >= 0 Then
+                    Dim accion = acciones(i).Value
+                    acciones.RemoveAt(i)
+                    accion(f)
+                End If
+            End If
+        Next
+    End Sub
+
+    Public Function Campo(ByVal objeto As Object, ByVal strNombre As String) As Object
+        Dim t = objeto.GetType
+        Do
+            Dim fi = t.GetField(strNombre, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+            If fi IsNot Nothing Then Return fi.GetValue(objeto)
+            t = t.BaseType
+        Loop While t IsNot Nothing
+        Throw New MissingFieldException(objeto.GetType.Name, strNombre)
+    End Function
+
+    ' Consulta directa a una base, para comprobar lo que el programa grabó.
+    Public Function Consultar(ByVal strBD As String, ByVal strSql As String) As DataTable
+        Dim dt As New DataTable
+        Using dap As New SqlClient.SqlDataAdapter(strSql, Cadena(strBD))
+            dap.Fill(dt)
+        End Using
+        Return dt
+    End Function
+End Module
