@@ -36,8 +36,8 @@ Public Class claseExhibeLogo
 
         Try
             If strArchivo <> "" AndAlso System.IO.File.Exists(strArchivo) Then
-                Using fs As New System.IO.FileStream(strArchivo, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                    Return New Bitmap(Image.FromStream(fs))
+                Using fs As New System.IO.FileStream(strArchivo, System.IO.FileMode.Open, System.IO.FileAccess.Read), img As Image = Image.FromStream(fs)
+                    Return New Bitmap(img)
                 End Using
             End If
         Catch ex As Exception
