@@ -138,7 +138,7 @@ Namespace TeldeLio
         Public modAutorizaLicencia As Boolean
         Public modLicMacAdr(10) As String
         Public modPassword As Boolean
-        Public modSistema As Integer
+        Public modSistema As Integer = 1
         Public mA01 As String = ""
         Public mA02 As String = ""
         Public mA03 As String = ""
