@@ -306,17 +306,23 @@ Public Class Session
 
     Sub Run(t As List(Of Tok), prm As Dictionary(Of String, Object))
         Dim sql = Tr(t, prm), k = t(0).U
-        LastTable = ""
-        Dim j = t.FindIndex(Function(x) x.Iz("INTO") OrElse x.Iz("UPDATE") OrElse x.Iz("INSERT"))
-        If j >= 0 AndAlso j + 1 < t.Count Then LastTable = If(t(j + 1).Iz("INTO"), If(j + 2 < t.Count, t(j + 2).T, ""), t(j + 1).T)
+        Dim ti = t.FindIndex(Function(x) x.Iz("INTO") OrElse x.Iz("UPDATE") OrElse x.Iz("INSERT"))
+        LastTable = If(ti >= 0 AndAlso ti + 1 < t.Count, If(t(ti + 1).Iz("INTO"), If(ti + 2 < t.Count, t(ti + 2).T, ""), t(ti + 1).T), "")
         If sql.IndexOf("sysprocesses", StringComparison.OrdinalIgnoreCase) >= 0 Then RefreshProcs()
         Using c = Cmd(sql, prm), r = c.ExecuteReader()
             If r.FieldCount > 0 Then
-                Dim cols = r.GetColumnSchema().Select(Function(x) TdsWriter.MapCol(CType(x, MySqlDbColumn))).ToList
+                Dim cols = r.GetColumnSchema().Select(Function(x) TdsWriter.MapCol(CType(x, MySqlDbColumn))).ToList, rows As New List(Of Object())
+                While r.Read()
+                    Dim v(r.FieldCount - 1) As Object
+                    r.GetValues(v) : rows.Add(v)
+                End While
+                For j = 0 To cols.Count - 1   ' a bigint expression that is no COUNT stays bigint
+                    Dim jj = j
+                    If cols(j).Wide AndAlso rows.Any(Function(x) Not IsDBNull(x(jj)) AndAlso Math.Abs(Convert.ToInt64(x(jj))) > Integer.MaxValue) Then cols(j).Size = 8
+                Next
                 W.ColMeta(cols)
-                Dim n = 0L
-                While r.Read() : W.Row(cols, r) : n += 1 : End While
-                RowCnt = n : W.Done(&H10, &HC1, n)
+                For Each v In rows : W.Row(cols, v) : Next
+                RowCnt = rows.Count : W.Done(&H10, &HC1, RowCnt)
             Else
                 Dim ci = Array.IndexOf({"INSERT", "DELETE", "UPDATE"}, k)
                 RowCnt = Math.Max(r.RecordsAffected, 0)
@@ -382,7 +388,8 @@ Public Class Session
                 Case "bit" : Return If(TypeOf v Is Boolean, v, s.Trim.ToLower = "true" OrElse (s.Trim.ToLower <> "false" AndAlso Decimal.Parse(s.Trim, Inv) <> 0))
                 Case "decimal", "numeric", "money", "smallmoney"
                     Dim x = Decimal.Parse(s.Trim, Globalization.NumberStyles.Float, Inv)
-                    Return Decimal.Round(x, If(m.Groups(3).Success, CInt(m.Groups(3).Value), If(b.EndsWith("money"), 4, 0)), MidpointRounding.AwayFromZero)
+                    Dim sc = If(m.Groups(3).Success, CInt(m.Groups(3).Value), If(b.EndsWith("money"), 4, 0))
+                    Return Decimal.Round(x, sc, MidpointRounding.AwayFromZero) + New Decimal(0, 0, 0, False, CByte(sc))
                 Case "float", "real" : Return Double.Parse(s.Trim, Globalization.NumberStyles.Float, Inv)
                 Case "datetime", "smalldatetime", "date", "datetime2"
                     If TypeOf v Is DateTime Then Return v

@@ -4,7 +4,7 @@ Imports System.Text
 Imports MySqlConnector
 
 Public Class Col
-    Public Name As String, T, Size, Prec, Scale As Integer, Plp As Boolean, Pad As Integer
+    Public Name As String, T, Size, Prec, Scale As Integer, Plp, Wide As Boolean, Pad As Integer
 End Class
 
 Public Class SqlErr
@@ -104,10 +104,10 @@ Public Class TdsWriter
         Next
     End Sub
 
-    Sub Row(cols As List(Of Col), r As MySqlDataReader)
+    Sub Row(cols As List(Of Col), r As Object())
         U8(&HD1)
         For i = 0 To cols.Count - 1
-            Dim c = cols(i), v = r.GetValue(i)
+            Dim c = cols(i), v = r(i)
             If IsDBNull(v) Then
                 If c.Plp Then
                     U64(-1)
@@ -156,13 +156,14 @@ Public Class TdsWriter
     ' SQL Server type of a MariaDB result column: COUNT(*) and other bigint expressions become int, decimals keep precision (up to 38).
     Public Shared Function MapCol(m As MySqlDbColumn) As Col
         Dim c As New Col With {.Name = m.ColumnName, .T = &H26, .Size = 4}
+        If m.BaseColumnName = "" AndAlso Not Text.RegularExpressions.Regex.IsMatch(c.Name, "^[A-Za-z_#@][\w#@$]*$") Then c.Name = ""   ' no alias: SQL Server sends no name
         Dim n = If(m.ColumnSize, 0)
         Select Case m.ProviderType
             Case MySqlDbType.Bool, MySqlDbType.Bit : c.T = &H68 : c.Size = 1
             Case MySqlDbType.UByte : c.Size = 1
             Case MySqlDbType.Byte, MySqlDbType.Int16 : c.Size = 2
             Case MySqlDbType.UInt16, MySqlDbType.Int24, MySqlDbType.UInt24, MySqlDbType.Int32, MySqlDbType.Year, MySqlDbType.Null
-            Case MySqlDbType.Int64 : If m.BaseTableName <> "" Then c.Size = 8
+            Case MySqlDbType.Int64 : If m.BaseTableName <> "" Then c.Size = 8 Else c.Wide = True
             Case MySqlDbType.UInt32, MySqlDbType.UInt64 : c.Size = 8
             Case MySqlDbType.Decimal, MySqlDbType.NewDecimal
                 c.T = &H6A : c.Prec = Math.Min(38, Math.Max(1, If(m.NumericPrecision, 18))) : c.Scale = Math.Min(If(m.NumericScale, 0), c.Prec)
