@@ -14,7 +14,7 @@ Module Main
     Public Const SqlMode = "MSSQL,PAD_CHAR_TO_FULL_LENGTH,NO_BACKSLASH_ESCAPES,STRICT_ALL_TABLES,ERROR_FOR_DIVISION_BY_ZERO,NO_ENGINE_SUBSTITUTION"
     Public DataDir As String
     Public Sessions As New Dictionary(Of Integer, Session)
-    Public StrColCache As New Dictionary(Of String, HashSet(Of String))(StringComparer.OrdinalIgnoreCase)
+    Public StrColCache As New Dictionary(Of String, Dictionary(Of String, Boolean))(StringComparer.OrdinalIgnoreCase)
 
     Function Main(a() As String) As Integer
         Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture

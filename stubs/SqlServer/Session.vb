@@ -9,7 +9,7 @@ Imports MySqlConnector
 Public Class Session
     Public Spid As Integer, LoginName As String = "sa", Host As String = "", App As String = "", Db As String = "master"
     Public My As MySqlConnection, W As New TdsWriter, LastErr As String
-    Dim S As Stream, Src As String, Ret As Boolean, RowCnt As Long, LastTable As String = ""
+    Dim S As Stream, Src As String, Ret As Boolean, RowCnt As Long, LastTable As String = "", LoginDb As String = "master"
     Shared ReadOnly Inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
 
     Public Shared Function NewPrm() As Dictionary(Of String, Object)
@@ -28,6 +28,7 @@ Public Class Session
             Do
                 d = ReadMsg(typ, st)
                 If d Is Nothing Then Exit Do
+                If (st And 8) <> 0 AndAlso Db <> LoginDb Then My.ChangeDatabase(LoginDb) : Db = LoginDb   ' pooled connection reused
                 Select Case typ
                     Case 1
                         Dim h = BitConverter.ToInt32(d, 0)
@@ -85,7 +86,7 @@ Public Class Session
             W.Done(2, 0, 0) : W.Finish() : W.Send(S)
             Return False
         End If
-        My.ChangeDatabase(real) : Db = real
+        My.ChangeDatabase(real) : Db = real : LoginDb = real
         W.Env(1, real, "master")
         W.Tok(&HE3, Sub(w)
                         w.U8(7) : w.U8(5) : w.Raw(TdsWriter.Coll) : w.U8(0)
@@ -114,13 +115,14 @@ Public Class Session
         End Using
     End Function
 
-    Function StrCols() As HashSet(Of String)
+    ' Column names of the current database: True for char/varchar/text, False for the other types
+    Function ColKinds() As Dictionary(Of String, Boolean)
         SyncLock StrColCache
-            Dim h As HashSet(Of String) = Nothing
+            Dim h As Dictionary(Of String, Boolean) = Nothing
             If StrColCache.TryGetValue(Db, h) Then Return h
-            h = New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-            Using c As New MySqlCommand("SELECT COLUMN_NAME FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND DATA_TYPE IN ('char','varchar','text','tinytext','mediumtext','longtext')", My), r = c.ExecuteReader()
-                While r.Read() : h.Add(r.GetString(0)) : End While
+            h = New Dictionary(Of String, Boolean)(StringComparer.OrdinalIgnoreCase)
+            Using c As New MySqlCommand("SELECT COLUMN_NAME, MAX(DATA_TYPE IN ('char','varchar','text','tinytext','mediumtext','longtext')) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() GROUP BY COLUMN_NAME", My), r = c.ExecuteReader()
+                While r.Read() : h(r.GetString(0)) = Convert.ToInt32(r.GetValue(1)) = 1 : End While
             End Using
             StrColCache(Db) = h
             Return h
@@ -300,8 +302,12 @@ Public Class Session
     End Function
 
     Function Tr(t As List(Of Tok), prm As Dictionary(Of String, Object)) As String
-        Dim sc = StrCols()
-        Return TSql.Translate(Pre(t), Function(x) If(x.K = "V"c, prm.ContainsKey(x.T) AndAlso TypeOf prm(x.T) Is String, sc.Contains(x.T)))
+        Dim ck = ColKinds()
+        Return TSql.Translate(Pre(t), Function(x)
+                                          If x.K = "V"c AndAlso prm.ContainsKey("#" & x.T) Then Return If(Regex.IsMatch(CStr(prm("#" & x.T)), "char|text|sysname", RegexOptions.IgnoreCase), 1, 0)
+                                          If x.K = "V"c Then Return If(Not prm.ContainsKey(x.T) OrElse IsDBNull(prm(x.T)), -1, If(TypeOf prm(x.T) Is String, 1, 0))
+                                          Return If(ck.ContainsKey(x.T), If(ck(x.T), 1, 0), -1)
+                                      End Function)
     End Function
 
     Sub Run(t As List(Of Tok), prm As Dictionary(Of String, Object))
@@ -618,14 +624,12 @@ Public Class Session
     End Sub
 
     Sub RefreshProcs()
-        Dim l As List(Of Session)
         SyncLock Sessions
-            l = Sessions.Values.ToList
+            Exec1("DELETE FROM master.sysprocesses")
+            For Each x In Sessions.Values
+                Exec1("INSERT INTO master.sysprocesses VALUES (@p0, 0, @p1, @p2, @p3, @p4, @p5, 'sleeping')", x.Spid, x.Db, x.LoginName, x.Host, x.App, If(x Is Me, "SELECT", "AWAITING COMMAND"))
+            Next
         End SyncLock
-        Exec1("DELETE FROM master.sysprocesses")
-        For Each x In l
-            Exec1("INSERT INTO master.sysprocesses VALUES (@p0, 0, @p1, @p2, @p3, @p4, @p5, 'sleeping')", x.Spid, x.Db, x.LoginName, x.Host, x.App, If(x Is Me, "SELECT", "AWAITING COMMAND"))
-        Next
     End Sub
 
     ' ---- errors as SQL Server numbers them ----
@@ -657,7 +661,7 @@ Public Class Session
                 Dim f = Regex.Match(m, "FUNCTION \S+\.(\S+) does not exist").Groups(1).Value
                 Return New SqlErr(195, 15, "'" & f & "' is not a recognized built-in function name.")
             Case 1064
-                Dim nr = Regex.Match(m, "near '(\S*)").Groups(1).Value
+                Dim nr = Regex.Match(m, "near '(\S*?)'? at line|near '(\S*)").Groups(1).Value
                 Return New SqlErr(102, 15, "Incorrect syntax near '" & If(nr = "", "end of statement", nr) & "'.")
         End Select
         Return New SqlErr(50000, 16, m)

@@ -23,6 +23,8 @@ Public Module TSql
         "DBCC", "GO", "GRANT", "DENY", "REVOKE", "COMMIT", "ROLLBACK", "BEGIN", "END", "ELSE"}
     ReadOnly StrFns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"CONCAT", "LEFT", "RIGHT", "SUBSTRING",
         "LTRIM", "RTRIM", "TRIM", "UPPER", "LOWER", "REPLACE", "SPACE", "REPEAT", "CHAR", "DATE_FORMAT", "FORMAT", "STR", "LPAD", "RPAD"}
+    ReadOnly NumFns As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"SUM", "COUNT", "AVG", "ABS", "ROUND",
+        "MONTH", "YEAR", "DAY", "CHAR_LENGTH", "LENGTH", "LOCATE", "FLOOR", "CEILING", "EXTRACT", "TIMESTAMPDIFF", "POWER", "SIGN"}
     ReadOnly TypeNames As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"char", "varchar", "nchar", "nvarchar",
         "text", "ntext", "int", "smallint", "tinyint", "bigint", "bit", "decimal", "numeric", "money", "smallmoney", "float",
         "real", "datetime", "smalldatetime", "datetime2", "date", "time", "uniqueidentifier", "image", "varbinary", "binary", "sysname"}
@@ -184,7 +186,7 @@ Public Module TSql
     End Function
 
     ' ---- translation of one statement ----
-    Public Function Translate(t0 As List(Of Tok), isStr As Func(Of Tok, Boolean)) As String
+    Public Function Translate(t0 As List(Of Tok), isStr As Func(Of Tok, Integer)) As String
         Dim t As New List(Of Tok)(t0)
         For i = t.Count - 2 To 0 Step -1   ' a..b -> a.b ; dbo.x -> x ; WITH (NOLOCK) dropped
             If t(i).T = "." AndAlso t(i + 1).T = "." Then t.RemoveAt(i)
@@ -227,8 +229,9 @@ Public Module TSql
             For p = 1 To t.Count - 2
                 If t(p).T <> "+" Then Continue For
                 Dim l = PrimStart(t, p - 1), r = PrimEnd(t, p + 1)
-                If l < 0 OrElse r < 0 OrElse t(l).K = "N"c OrElse t(p + 1).K = "N"c Then Continue For
-                If Not (Stry(t, l, p - 1, isStr) OrElse Stry(t, p + 1, r, isStr)) Then Continue For
+                If l < 0 OrElse r < 0 Then Continue For
+                Dim sl = Stry(t, l, p - 1, isStr), sr = Stry(t, p + 1, r, isStr)
+                If Math.Max(sl, sr) < 1 OrElse Math.Min(sl, sr) = 0 Then Continue For
                 Dim c As New List(Of Tok) From {New Tok("W"c, "CONCAT"), New Tok("P"c, "(")}
                 c.AddRange(t.GetRange(l, p - l)) : c.Add(New Tok("P"c, ",")) : c.AddRange(t.GetRange(p + 1, r - p)) : c.Add(New Tok("P"c, ")"))
                 t.RemoveRange(l, r - l + 1) : t.InsertRange(l, c)
@@ -258,15 +261,17 @@ Public Module TSql
         Return s
     End Function
 
-    Function Stry(t As List(Of Tok), a As Integer, b As Integer, isStr As Func(Of Tok, Boolean)) As Boolean
+    ' 1 string, 0 other type, -1 unknown
+    Function Stry(t As List(Of Tok), a As Integer, b As Integer, isStr As Func(Of Tok, Integer)) As Integer
         Dim x = t(a)
-        If x.K = "S"c Then Return True
-        If x.T = "(" Then Return a + 1 < b AndAlso Stry(t, a + 1, PrimEnd(t, a + 1), isStr)
+        If x.K = "S"c Then Return 1
+        If x.K = "N"c Then Return 0
+        If x.T = "(" Then Return If(a + 1 < b, Stry(t, a + 1, PrimEnd(t, a + 1), isStr), -1)
         If x.K = "W"c AndAlso a + 1 <= b AndAlso t(a + 1).T = "(" Then
-            If StrFns.Contains(x.T) Then Return True
-            If x.Iz("CAST") Then Return t.Skip(a).Take(b - a).Any(Function(z) z.Iz("CHAR"))
-            If x.Iz("IFNULL") OrElse x.Iz("COALESCE") OrElse x.Iz("NULLIF") Then Return a + 2 < b AndAlso Stry(t, a + 2, PrimEnd(t, a + 2), isStr)
-            Return False
+            If StrFns.Contains(x.T) Then Return 1
+            If x.Iz("CAST") Then Return If(t.Skip(a).Take(b - a).Any(Function(z) z.Iz("CHAR")), 1, 0)
+            If x.Iz("IFNULL") OrElse x.Iz("COALESCE") OrElse x.Iz("NULLIF") Then Return If(a + 2 < b, Stry(t, a + 2, PrimEnd(t, a + 2), isStr), -1)
+            Return If(NumFns.Contains(x.T), 0, -1)
         End If
         Return isStr(t(b))
     End Function
@@ -326,7 +331,7 @@ Public Module TSql
             Case "IIF" : Return CallF("IF", ar)
             Case "SCOPE_IDENTITY" : Return CallF("LAST_INSERT_ID", ar)
             Case "DB_NAME" : Return If(ar.Count = 0, CallF("DATABASE", ar), L(W("dbname")))
-            Case "DATEADD" : Return CallF("DATE_ADD", New List(Of List(Of Tok)) From {ar(2), L(W("INTERVAL")).Concat(ar(1)).Concat({Unit(ar(0))}).ToList})
+            Case "DATEADD" : Return CallF("DATE_ADD", New List(Of List(Of Tok)) From {CallF("CAST", New List(Of List(Of Tok)) From {ar(2).Concat(Ty("AS DATETIME(3)")).ToList}), L(W("INTERVAL")).Concat(ar(1)).Concat({Unit(ar(0))}).ToList})
             Case "DATEDIFF" : Return CallF("TIMESTAMPDIFF", New List(Of List(Of Tok)) From {L(Unit(ar(0))), ar(1), ar(2)})
             Case "DATEPART" : Return CallF("EXTRACT", New List(Of List(Of Tok)) From {L(Unit(ar(0)), W("FROM")).Concat(ar(1)).ToList})
             Case "CAST"
