@@ -89,7 +89,7 @@ Partial Public Class frmCnt_CenCosto
     End Sub
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click, grdCdx.CurrentCellChanged
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.CurrentRowIndex <> -1 AndAlso grdCdx.CurrentRowIndex < davCdx.Count Then
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
     End Sub
@@ -145,6 +145,8 @@ Partial Public Class frmCnt_CenCosto
             dapCdx.Dispose()
             cnnBDCnt.Close()
         End Try
+        ' No new-row line: the list is read only.
+        davCdx.AllowNew = False
         grdCdx.DataSource = davCdx
         lblReg.Text = davCdx.Count.ToString
         lblIni.Text = Format(decIni, "#,##0.00")

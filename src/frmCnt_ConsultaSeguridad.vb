@@ -58,7 +58,7 @@ Partial Public Class frmCnt_ConsultaSeguridad
     End Sub
 
     Private Sub grdSeg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdSeg.Click, grdSeg.CurrentCellChanged
-        If grdSeg.CurrentRowIndex <> -1 Then
+        If grdSeg.CurrentRowIndex <> -1 AndAlso grdSeg.CurrentRowIndex < davSeg.Count Then
             grdSeg.Select(grdSeg.CurrentRowIndex)
         End If
     End Sub
@@ -87,6 +87,8 @@ Partial Public Class frmCnt_ConsultaSeguridad
         End If
         strSeg &= " ORDER BY CntSeguridad_Fecha"
         davSeg = Llena_Seg(True)
+        ' No new-row line: the list is read only.
+        davSeg.AllowNew = False
         grdSeg.DataSource = davSeg
         lblReg.Text = davSeg.Count.ToString
         If davSeg.Count = 0 AndAlso txtUsu.Text.Trim <> "" Then

@@ -34,7 +34,7 @@ Partial Public Class frmCnt_DiasRegVta
                 Exhibe_grid()
                 Cursor.Current = Cursors.Default
             Case 4 'Liberar día
-                If grdDia.CurrentRowIndex = -1 Then
+                If grdDia.CurrentRowIndex < 0 Or grdDia.CurrentRowIndex >= davDia.Count Then
                     MessageBox.Show("Debe seleccionar el día a liberar", "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
@@ -54,7 +54,7 @@ Partial Public Class frmCnt_DiasRegVta
     End Sub
 
     Private Sub grdDia_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdDia.Click, grdDia.CurrentCellChanged
-        If grdDia.CurrentRowIndex <> -1 Then
+        If grdDia.CurrentRowIndex <> -1 AndAlso grdDia.CurrentRowIndex < davDia.Count Then
             grdDia.Select(grdDia.CurrentRowIndex)
         End If
     End Sub
@@ -72,7 +72,7 @@ Partial Public Class frmCnt_DiasRegVta
             cmdCnt = New SqlCommand("SELECT CntInterfase_Vector FROM CntInterfase WHERE CntInterfase_Clave = @Cve", cnnBDCnt)
             cmdCnt.Parameters.AddWithValue("@Cve", strClaveInt)
             strVector = cmdCnt.ExecuteScalar.ToString
-            strCnt = "SELECT CntPol_Tip + CntPol_Fol AS aPol, CntPol_Fec AS aFec, CntPol_DescPol AS aDescPol " & _
+            strCnt = "SELECT CntPol_Tip AS aTip, CntPol_Fol AS aFol, CntPol_Fec AS aFec, CntPol_DescPol AS aDescPol " & _
                      "FROM CntPol WHERE CntPol_Tip = @Tip ORDER BY CntPol_Fec"
             dapPol.SelectCommand = New SqlCommand(strCnt, cnnBDCnt)
             dapPol.SelectCommand.Parameters.AddWithValue("@Tip", "PV")
@@ -103,7 +103,7 @@ Partial Public Class frmCnt_DiasRegVta
                 drDia("aDescPol") = ""
                 For Each drPol As DataRow In datPol.Rows
                     If CDate(drPol("aFec")).Date = datFec Then
-                        drDia("aPol") = (drDia("aPol") & " " & drPol("aPol").ToString.Trim).Trim
+                        drDia("aPol") = (drDia("aPol") & " " & drPol("aTip").ToString.Trim & drPol("aFol").ToString.Trim).Trim
                         drDia("aDescPol") = drPol("aDescPol").ToString.Trim
                     End If
                 Next
@@ -111,9 +111,11 @@ Partial Public Class frmCnt_DiasRegVta
             End If
         Next
         davDia = datDia.DefaultView
+        ' No new-row line: the list is read only.
+        davDia.AllowNew = False
         grdDia.DataSource = davDia
         lblReg.Text = davDia.Count.ToString
-        If grdDia.CurrentRowIndex <> -1 Then grdDia.Select(0)
+        If davDia.Count > 0 Then grdDia.Select(0)
     End Sub
 
     Private Sub Grabar_Vector()

@@ -29,6 +29,8 @@ Partial Public Class frmCnt_RepPerAnu2
         dtpFecImp.Value = Today.Date
         txtNombre.Text = ""
         davRepPer = Llena("SELECT * FROM vwRepCat ORDER BY aRep", "grdRepPer", "")
+        ' No new-row line: the list is read only.
+        davRepPer.AllowNew = False
         grdRepPer.DataSource = davRepPer
         lblReg.Text = davRepPer.Count.ToString
         lblAno.Text = modAno
@@ -41,7 +43,7 @@ Partial Public Class frmCnt_RepPerAnu2
             Case 2 'Exhibe todo
                 txtNombre.Text = ""
             Case 4 'Imprimir
-                If grdRepPer.CurrentRowIndex = -1 Then
+                If grdRepPer.CurrentRowIndex < 0 Or grdRepPer.CurrentRowIndex >= davRepPer.Count Then
                     MessageBox.Show("Debe seleccionar el reporte a imprimir", "Status", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
@@ -86,7 +88,7 @@ Partial Public Class frmCnt_RepPerAnu2
     End Sub
 
     Private Sub grdRepPer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdRepPer.Click, grdRepPer.CurrentCellChanged
-        If grdRepPer.CurrentRowIndex <> -1 Then
+        If grdRepPer.CurrentRowIndex <> -1 AndAlso grdRepPer.CurrentRowIndex < davRepPer.Count Then
             grdRepPer.Select(grdRepPer.CurrentRowIndex)
         End If
     End Sub

@@ -104,7 +104,7 @@ Partial Public Class frmCnt_SalDia
     End Sub
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click, grdCdx.CurrentCellChanged
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.CurrentRowIndex <> -1 AndAlso grdCdx.CurrentRowIndex < davCdx.Count Then
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
     End Sub
@@ -117,6 +117,8 @@ Partial Public Class frmCnt_SalDia
         ErrorProv.SetError(txtCta, "")
         ErrorProv.SetError(dtpFecFin, "")
         davCdx = New DataView(New DataTable("grdCdx"))
+        ' No new-row line: the list is read only.
+        davCdx.AllowNew = False
         grdCdx.DataSource = davCdx
         lblReg.Text = "0"
         strCta = txtCta.Text.Trim
@@ -170,6 +172,7 @@ Partial Public Class frmCnt_SalDia
             cnnBDCnt.Close()
         End Try
         Calcula_Saldos()
+        davCdx.AllowNew = False
         grdCdx.DataSource = davCdx
         lblReg.Text = davCdx.Count.ToString
         tbaPrincipal.Buttons(4).Enabled = davCdx.Count > 0
