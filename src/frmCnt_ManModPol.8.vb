@@ -112,11 +112,12 @@ Partial Public Class frmCnt_ManModPol
     End Sub
 
     ''' <summary>
-    ''' Loads the lines of strClavePol (vwPolCdx) into the grid's table and shows their totals.
+    ''' Loads the lines of strClavePol (vwPolCdx) into a new grid table, bound anew so the grid
+    ''' rebuilds its rows, and shows their totals.
     ''' </summary>
     Private Sub Exhibe_cdx()
         Try
-            dasCdx.Clear()
+            dasCdx = New DataSet
             cnnBDCntCdx.ConnectionString = modstrcnnBDCnt
             cnnBDCntCdx.Open()
             strCdx = "SELECT * FROM vwPolCdx WHERE aCve = @Cve"
