@@ -1,0 +1,231 @@
+Namespace TeldeLio
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmCnt_ConsultarBancos
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents tbaPrincipal As System.Windows.Forms.ToolBar
+    Friend WithEvents ToolBarButton1 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton2 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ExhibeTodo As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton3 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Insertar As System.Windows.Forms.ToolBarButton
+    Friend WithEvents ToolBarButton4 As System.Windows.Forms.ToolBarButton
+    Friend WithEvents Imprimir As System.Windows.Forms.ToolBarButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents grdBan As System.Windows.Forms.DataGrid
+    Friend WithEvents DataGridTableStyle1 As System.Windows.Forms.DataGridTableStyle
+    Friend WithEvents colCve As TeldeLio.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents colNom As TeldeLio.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents colCta As TeldeLio.DataGridTextBoxColumnNoActiveCell
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtCve As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtNombre As System.Windows.Forms.TextBox
+    Friend WithEvents lblReg As System.Windows.Forms.Label
+    Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.tbaPrincipal = New System.Windows.Forms.ToolBar
+        Me.ToolBarButton1 = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton2 = New System.Windows.Forms.ToolBarButton
+        Me.ExhibeTodo = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton3 = New System.Windows.Forms.ToolBarButton
+        Me.Insertar = New System.Windows.Forms.ToolBarButton
+        Me.ToolBarButton4 = New System.Windows.Forms.ToolBarButton
+        Me.Imprimir = New System.Windows.Forms.ToolBarButton
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.grdBan = New System.Windows.Forms.DataGrid
+        Me.DataGridTableStyle1 = New System.Windows.Forms.DataGridTableStyle
+        Me.colCve = New TeldeLio.DataGridTextBoxColumnNoActiveCell
+        Me.colNom = New TeldeLio.DataGridTextBoxColumnNoActiveCell
+        Me.colCta = New TeldeLio.DataGridTextBoxColumnNoActiveCell
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.txtCve = New System.Windows.Forms.TextBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.txtNombre = New System.Windows.Forms.TextBox
+        Me.lblReg = New System.Windows.Forms.Label
+        Me.PicLogo = New System.Windows.Forms.PictureBox
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.grdBan, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'tbaPrincipal
+        '
+        Me.tbaPrincipal.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
+        Me.tbaPrincipal.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.ToolBarButton1, Me.ToolBarButton2, Me.ExhibeTodo, Me.ToolBarButton3, Me.Insertar, Me.ToolBarButton4, Me.Imprimir})
+        Me.tbaPrincipal.DropDownArrows = True
+        Me.tbaPrincipal.Name = "tbaPrincipal"
+        Me.tbaPrincipal.ShowToolTips = True
+        Me.tbaPrincipal.TextAlign = System.Windows.Forms.ToolBarTextAlign.Right
+        Me.tbaPrincipal.TabIndex = 3
+        Me.ToolBarButton1.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        Me.ToolBarButton2.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        Me.ToolBarButton3.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        Me.ToolBarButton4.Style = System.Windows.Forms.ToolBarButtonStyle.Separator
+        Me.ExhibeTodo.Text = "Exhibe todo"
+        Me.ExhibeTodo.ToolTipText = "Exhibe Todo"
+        Me.Insertar.Text = "Insertar"
+        Me.Insertar.ToolTipText = "Insertar"
+        Me.Imprimir.Text = "Imprimir"
+        Me.Imprimir.ToolTipText = "Imprimir"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.grdBan)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 32)
+        Me.GroupBox1.Size = New System.Drawing.Size(464, 308)
+        Me.GroupBox1.TabIndex = 2
+        Me.GroupBox1.TabStop = False
+        '
+        'grdBan
+        '
+        Me.grdBan.DataMember = ""
+        Me.grdBan.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.grdBan.Location = New System.Drawing.Point(8, 12)
+        Me.grdBan.Name = "grdBan"
+        Me.grdBan.ReadOnly = True
+        Me.grdBan.Size = New System.Drawing.Size(448, 288)
+        Me.grdBan.TabIndex = 1
+        Me.grdBan.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
+        '
+        'DataGridTableStyle1
+        '
+        Me.DataGridTableStyle1.DataGrid = Me.grdBan
+        Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.colCve, Me.colNom, Me.colCta})
+        Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.DataGridTableStyle1.MappingName = "grdBan"
+        Me.DataGridTableStyle1.ReadOnly = True
+        '
+        'colCve
+        '
+        Me.colCve.Alignment = System.Windows.Forms.HorizontalAlignment.Center
+        Me.colCve.HeaderText = "Banco"
+        Me.colCve.MappingName = "aCve"
+        Me.colCve.NullText = ""
+        Me.colCve.ReadOnly = True
+        Me.colCve.Width = 50
+        '
+        'colNom
+        '
+        Me.colNom.HeaderText = "Nombre"
+        Me.colNom.MappingName = "aNom"
+        Me.colNom.NullText = ""
+        Me.colNom.ReadOnly = True
+        Me.colNom.Width = 200
+        '
+        'colCta
+        '
+        Me.colCta.HeaderText = "Cuenta"
+        Me.colCta.MappingName = "aCta"
+        Me.colCta.NullText = ""
+        Me.colCta.ReadOnly = True
+        Me.colCta.Width = 140
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.Label1)
+        Me.GroupBox2.Controls.Add(Me.txtCve)
+        Me.GroupBox2.Controls.Add(Me.Label2)
+        Me.GroupBox2.Controls.Add(Me.txtNombre)
+        Me.GroupBox2.Location = New System.Drawing.Point(120, 348)
+        Me.GroupBox2.Size = New System.Drawing.Size(304, 60)
+        Me.GroupBox2.TabIndex = 0
+        Me.GroupBox2.TabStop = False
+        '
+        'Label1
+        '
+        Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label1.Location = New System.Drawing.Point(8, 12)
+        Me.Label1.Size = New System.Drawing.Size(100, 16)
+        Me.Label1.Text = "Búsqueda por clave"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'txtCve
+        '
+        Me.txtCve.Location = New System.Drawing.Point(8, 32)
+        Me.txtCve.MaxLength = 10
+        Me.txtCve.Name = "txtCve"
+        Me.txtCve.Size = New System.Drawing.Size(100, 20)
+        Me.txtCve.TabIndex = 1
+        Me.ToolTip1.SetToolTip(Me.txtCve, "Clave o sus primeros caracteres")
+        '
+        'Label2
+        '
+        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label2.Location = New System.Drawing.Point(116, 12)
+        Me.Label2.Size = New System.Drawing.Size(180, 16)
+        Me.Label2.Text = "Búsqueda por descripción"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        '
+        'txtNombre
+        '
+        Me.txtNombre.Location = New System.Drawing.Point(116, 32)
+        Me.txtNombre.MaxLength = 80
+        Me.txtNombre.Name = "txtNombre"
+        Me.txtNombre.Size = New System.Drawing.Size(180, 20)
+        Me.txtNombre.TabIndex = 0
+        Me.ToolTip1.SetToolTip(Me.txtNombre, "Descripción o sus primeros caracteres")
+        '
+        'lblReg
+        '
+        Me.lblReg.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.lblReg.Location = New System.Drawing.Point(16, 348)
+        Me.lblReg.Name = "lblReg"
+        Me.lblReg.Size = New System.Drawing.Size(50, 16)
+        Me.lblReg.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.ToolTip1.SetToolTip(Me.lblReg, "Total registros")
+        '
+        'PicLogo
+        '
+        Me.PicLogo.Location = New System.Drawing.Point(8, 372)
+        Me.PicLogo.Name = "PicLogo"
+        Me.PicLogo.Size = New System.Drawing.Size(92, 32)
+        Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.PicLogo.TabStop = False
+        '
+        'frmCnt_ConsultarBancos
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(480, 424)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.lblReg)
+        Me.Controls.Add(Me.PicLogo)
+        Me.Controls.Add(Me.tbaPrincipal)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmCnt_ConsultarBancos"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Contabilidad - Catálogo de bancos"
+        Me.GroupBox1.ResumeLayout(False)
+        CType(Me.grdBan, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
+        CType(Me.PicLogo, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,124 @@
+Imports System.Data.SqlClient
+
+Namespace TeldeLio
+Partial Public Class frmCnt_ConsultarBcoSat
+    Inherits System.Windows.Forms.Form
+
+    Dim claExhibeLogo As New claseExhibeLogo
+    Dim cnnBDCnt As New SqlConnection
+    Dim dapBanSat As New SqlDataAdapter
+    Dim dasBanSat As New DataSet
+    Dim davBanSat As New DataView
+    Dim strBanSat As String
+    Dim frmImpCatalogo As New frmCnt_ImpReportes
+    Dim strFiltro As String
+    Dim bLoad As Boolean = True
+
+    Private Sub frmCnt_ConsultarBcoSat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        claExhibeLogo.clase_ExhibeLogo()
+        PicLogo.Image = claExhibeLogo.clase_imgLogo
+        ' Cleared first: the caller reads an empty key as closed without a pick.
+        mCveSat = ""
+        modClaveCat = ""
+        bLoad = True
+        Inicializar_filtros()
+        bLoad = False
+        Exhibe_grid()
+        Procesa_grid()
+        ToolTip1.SetToolTip(grdBanSat, "Doble click o Enter en registro para insertar" & Chr(13) & "Click en columna para ordenar")
+    End Sub
+
+    Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
+        Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
+            Case 2 ' Exhibe todo
+                Inicializar_filtros()
+                Procesa_grid()
+            Case 4 ' Insertar
+                Asigna_campos()
+            Case 6 ' Imprimir
+                Cursor.Current = Cursors.WaitCursor
+                Try
+                    modRep = 60
+                    modDataView = davBanSat
+                    frmImpCatalogo.ShowDialog()
+                    strTipo = "R"
+                    strActividad = "Reporte: Catálogo de bancos SAT."
+                    Registra_seguridad()
+                Catch ex As Exception
+                End Try
+                Cursor.Current = Cursors.Default
+        End Select
+    End Sub
+
+    Private Sub Filtros_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCve.TextChanged, txtNombre.TextChanged
+        If Not bLoad Then Procesa_grid()
+    End Sub
+
+    Private Sub grdBanSat_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdBanSat.Click, grdBanSat.CurrentCellChanged
+        If grdBanSat.CurrentRowIndex >= 0 And grdBanSat.CurrentRowIndex < davBanSat.Count Then grdBanSat.Select(grdBanSat.CurrentRowIndex)
+    End Sub
+
+    Private Sub grdBanSat_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdBanSat.DoubleClick
+        Asigna_campos()
+    End Sub
+
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        ' Enter picks the highlighted row, from the grid or from the search boxes.
+        If keyData = Keys.Enter Then
+            Asigna_campos()
+            Return True
+        End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
+    Private Sub Procesa_grid()
+        ' Prefix matches, as in the other catalogues: "11" keeps the keys that start with 11.
+        strFiltro = "(aCve LIKE " & PreparaStr(txtCve.Text & "*") & ")"
+        If txtNombre.Text <> "" Then strFiltro = strFiltro & " AND (aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        davBanSat.RowFilter = strFiltro
+        lblReg.Text = davBanSat.Count.ToString
+        If davBanSat.Count > 0 Then
+            grdBanSat.CurrentRowIndex = 0
+            grdBanSat.Select(0)
+        End If
+    End Sub
+
+    Private Sub Asigna_campos()
+        If Not tbaPrincipal.Buttons(4).Enabled Then Exit Sub
+        If grdBanSat.CurrentRowIndex < 0 Or grdBanSat.CurrentRowIndex >= davBanSat.Count Then Exit Sub
+        mCveSat = davBanSat(grdBanSat.CurrentRowIndex)("aCve").ToString.Trim
+        modClaveCat = mCveSat
+        Me.Close()
+    End Sub
+
+    Private Sub Exhibe_grid()
+        Try
+            cnnBDCnt.ConnectionString = modstrcnnBDCnt
+            cnnBDCnt.Open()
+            strBanSat = "SELECT ChpSatBan_Cve AS aCve, ChpSatBan_Nom AS aNom, ChpSatBan_Des AS aDes FROM ChpSatBan ORDER BY ChpSatBan_Cve"
+            dapBanSat.SelectCommand = New SqlCommand(strBanSat, cnnBDCnt)
+            dasBanSat = New DataSet
+            dapBanSat.Fill(dasBanSat, "grdBanSat")
+            davBanSat = dasBanSat.Tables("grdBanSat").DefaultView
+            davBanSat.AllowNew = False
+            grdBanSat.DataSource = davBanSat
+        Catch ex As Exception
+            MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            dapBanSat.Dispose()
+            cnnBDCnt.Close()
+        End Try
+    End Sub
+
+    Private Sub Inicializar_filtros()
+        txtCve.Text = ""
+        txtNombre.Text = ""
+    End Sub
+
+    Private Function PreparaStr(ByVal strValor As String) As String
+        If strValor.Trim = "" Then Return "NULL"
+        strValor = Replace(strValor, "'", "''")
+        Return "'" & strValor.Trim & "'"
+    End Function
+End Class
+End Namespace

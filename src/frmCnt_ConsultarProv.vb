@@ -1,0 +1,115 @@
+Imports System.Data.SqlClient
+
+Namespace TeldeLio
+Partial Public Class frmCnt_ConsultarProv
+    Inherits System.Windows.Forms.Form
+
+    Dim claExhibeLogo As New claseExhibeLogo
+    Dim cnnBDOpe As New SqlConnection
+    Dim dapPrv As New SqlDataAdapter
+    Dim dasPrv As New DataSet
+    Dim davPrv As New DataView
+    Dim strPrv As String
+    Dim strFiltro As String
+    Dim bLoad As Boolean = True
+
+    Private Sub frmCnt_ConsultarProv_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        claExhibeLogo.clase_ExhibeLogo()
+        PicLogo.Image = claExhibeLogo.clase_imgLogo
+        ' Cleared first: the caller reads an empty key as closed without a pick.
+        modClavePrv = ""
+        bLoad = True
+        Inicializar_filtros()
+        bLoad = False
+        Exhibe_grid()
+        Procesa_grid()
+        ToolTip1.SetToolTip(grdPrv, "Doble click o Enter en registro para insertar" & Chr(13) & "Click en columna para ordenar")
+    End Sub
+
+    Private Sub tbaPrincipal_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
+        Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
+            Case 2 ' Exhibe todo
+                Inicializar_filtros()
+                Procesa_grid()
+            Case 4 ' Insertar
+                Asigna_campos()
+        End Select
+    End Sub
+
+    Private Sub Filtros_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCve.TextChanged, txtNombre.TextChanged
+        If Not bLoad Then Procesa_grid()
+    End Sub
+
+    Private Sub grdPrv_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPrv.Click, grdPrv.CurrentCellChanged
+        If grdPrv.CurrentRowIndex >= 0 And grdPrv.CurrentRowIndex < davPrv.Count Then grdPrv.Select(grdPrv.CurrentRowIndex)
+    End Sub
+
+    Private Sub grdPrv_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPrv.DoubleClick
+        Asigna_campos()
+    End Sub
+
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        ' Enter picks the highlighted row, from the grid or from the search boxes.
+        If keyData = Keys.Enter Then
+            Asigna_campos()
+            Return True
+        End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
+    Private Sub Procesa_grid()
+        ' Prefix matches, as in the other catalogues: "11" keeps the keys that start with 11.
+        strFiltro = "(aCve LIKE " & PreparaStr(txtCve.Text & "*") & ")"
+        If txtNombre.Text <> "" Then strFiltro = strFiltro & " AND (aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        davPrv.RowFilter = strFiltro
+        lblReg.Text = davPrv.Count.ToString
+        If davPrv.Count > 0 Then
+            grdPrv.CurrentRowIndex = 0
+            grdPrv.Select(0)
+        End If
+    End Sub
+
+    Private Sub Asigna_campos()
+        If Not tbaPrincipal.Buttons(4).Enabled Then Exit Sub
+        If grdPrv.CurrentRowIndex < 0 Or grdPrv.CurrentRowIndex >= davPrv.Count Then Exit Sub
+        modClavePrv = davPrv(grdPrv.CurrentRowIndex)("aCve").ToString.Trim
+        Me.Close()
+    End Sub
+
+    Private Sub Exhibe_grid()
+        Try
+            cnnBDOpe.ConnectionString = modstrCnnBDOpe
+            cnnBDOpe.Open()
+            strPrv = "SELECT * FROM OpePrv ORDER BY OpePrv_Cve"
+            dapPrv.SelectCommand = New SqlCommand(strPrv, cnnBDOpe)
+            dasPrv = New DataSet
+            dapPrv.Fill(dasPrv, "grdPrv")
+            ' SELECT *: the columns are read by position, as the program's other readers of this table do.
+            With dasPrv.Tables("grdPrv")
+                .Columns(0).ColumnName = "aCve"
+                .Columns(1).ColumnName = "aRfc"
+                .Columns(2).ColumnName = "aNom"
+            End With
+            davPrv = dasPrv.Tables("grdPrv").DefaultView
+            davPrv.AllowNew = False
+            grdPrv.DataSource = davPrv
+        Catch ex As Exception
+            MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            dapPrv.Dispose()
+            cnnBDOpe.Close()
+        End Try
+    End Sub
+
+    Private Sub Inicializar_filtros()
+        txtCve.Text = ""
+        txtNombre.Text = ""
+    End Sub
+
+    Private Function PreparaStr(ByVal strValor As String) As String
+        If strValor.Trim = "" Then Return "NULL"
+        strValor = Replace(strValor, "'", "''")
+        Return "'" & strValor.Trim & "'"
+    End Function
+End Class
+End Namespace
