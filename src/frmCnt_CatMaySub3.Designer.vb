@@ -124,7 +124,7 @@ Partial Class frmCnt_CatMaySub3
         Me.colCve.MappingName = "aCve"
         Me.colCve.NullText = ""
         Me.colCve.ReadOnly = True
-        Me.colCve.Width = 120
+        Me.colCve.Width = 130
         '
         'colNom
         '

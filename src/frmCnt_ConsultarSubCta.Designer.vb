@@ -124,7 +124,7 @@ Partial Class frmCnt_ConsultarSubCta
         Me.colCve.MappingName = "aCve"
         Me.colCve.NullText = ""
         Me.colCve.ReadOnly = True
-        Me.colCve.Width = 120
+        Me.colCve.Width = 130
         '
         'colNom
         '
