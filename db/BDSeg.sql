@@ -1,0 +1,13 @@
+-- BDSeg: seguridad (usuarios, opciones, años de trabajo). $(ANO) es el año de trabajo.
+CREATE TABLE SegAnos (SegAnos_Clave char(4) NOT NULL PRIMARY KEY, SegAnos_VectorAnos varchar(400))
+GO
+CREATE TABLE SegUsuarios (SegUsuarios_Clave varchar(4) NOT NULL PRIMARY KEY, SegUsuarios_Nombre varchar(80), SegUsuarios_Password varchar(20))
+GO
+CREATE TABLE SegOpciones (SegOpciones_ClaveUsuarioSistema varchar(10) NOT NULL PRIMARY KEY, SegOpciones_Nombre varchar(80),
+ SegOpciones_VectorOpciones varchar(200))
+GO
+INSERT INTO SegAnos VALUES ('0001', '$(ANO)')
+INSERT INTO SegUsuarios VALUES ('9999', 'SUPERVISOR', 'SUPERVISOR')
+INSERT INTO SegOpciones VALUES ('99991', 'SUPERVISOR',
+ '11111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111111')
+GO
