@@ -744,7 +744,7 @@ Public Class frmCnt_CierreAnual
                                                    PreparaStr("") & "," & _
                                                    PreparaStr("") & "," & _
                                                    PreparaStr("") & "," & _
-                                                   PreparaStr(strDescPol) & ")"
+                                                   PreparaStr(strDescPol) & ",'1',NULL,NULL)"
             dapPol.InsertCommand = New SqlCommand(strPol, cnnBDCnt)
             strDatos = strPol
             Actualiza_Datos()
@@ -801,7 +801,7 @@ Public Class frmCnt_CierreAnual
                                                      PreparaStr(strDes) & "," & _
                                                      PreparaStr(strRef) & "," & _
                                                      PreparaStr(decDeb) & "," & _
-                                                     PreparaStr(decHab) & ")"
+                                                     PreparaStr(decHab) & ",NULL,NULL,'1')"
             dapCdx.InsertCommand = New SqlCommand(strCdx, cnnBDCnt)
             strDatos = strCdx
             Actualiza_Datos2()

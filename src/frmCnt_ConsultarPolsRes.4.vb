@@ -514,7 +514,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         End Try
 
         Try
-            strCtaDesPol = davPol.Item(grdPol.CurrentRowIndex).Item("aCtaBanDesi").Trim
+            strCtaDesPol = davPol.Item(grdPol.CurrentRowIndex).Item("aCtaBanDes").Trim
         Catch ex As Exception
             strCtaDesPol = ""
         End Try

@@ -512,12 +512,12 @@ Public Class frmCnt_ManPolSalIni
                 strNom = " "
             End Try
             Try
-                strTip = dr3.Item("aTip")
+                strTip = InStr("BRO", Mid(dr3.Item("aTip"), 1, 1)) - 1
             Catch ex As Exception
                 strTip = " "
             End Try
             Try
-                strNat = dr3.Item("aNat")
+                strNat = InStr("DA", dr3.Item("aNat")) - 1
             Catch ex As Exception
                 strNat = " "
             End Try
