@@ -54,7 +54,9 @@ Partial Public Class frmCnt_PolizaPrototipo
                 txtConc.Focus()
             Case 22 'Borrar el movimiento escogido en el grid
                 If drCdx Is Nothing Then Exit Sub
+                grdCdx.DataSource = Nothing
                 drCdx.Delete()
+                grdCdx.DataSource = davCdx
                 Calcula_total()
                 Inicializa_Movimiento()
                 txtCc1.Focus()

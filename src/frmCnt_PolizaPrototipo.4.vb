@@ -103,7 +103,13 @@ Partial Public Class frmCnt_PolizaPrototipo
         dr("aCA") = cmbCA.SelectedIndex.ToString
         dr("aLoc") = txtLoc.Text.Trim
         dr("aTipAct") = txtTip.Text.Trim
-        If drCdx Is Nothing Then datCdx.Rows.Add(dr)
+        If drCdx Is Nothing Then
+            ' Added with the grid unbound: Mono's DataGrid stops following the current row when the
+            ' first row is added under it.
+            grdCdx.DataSource = Nothing
+            datCdx.Rows.Add(dr)
+            grdCdx.DataSource = davCdx
+        End If
         Calcula_total()
         Inicializa_Movimiento()
         txtCc1.Focus()
