@@ -17,7 +17,7 @@ Public Class Session
     End Function
 
     Public Sub Serve(c As Net.Sockets.TcpClient)
-        S = c.GetStream()
+        c.NoDelay = True : S = c.GetStream()
         Try
             Dim typ, st As Integer, d = ReadMsg(typ, st)
             If d IsNot Nothing AndAlso typ = &H12 Then

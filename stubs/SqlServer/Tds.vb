@@ -79,13 +79,14 @@ Public Class TdsWriter
     End Sub
 
     Sub Send(s As Stream)
-        Dim d = B.ToArray, o = 0, id = 1
+        Dim d = B.ToArray, o = 0, id = 1, p As New MemoryStream
         Do
             Dim n = Math.Min(d.Length - o, 8000 - 8)
-            Dim h() As Byte = {4, CByte(If(o + n >= d.Length, 1, 0)), CByte((n + 8) >> 8), CByte((n + 8) And 255), 0, 0, CByte(id And 255), 0}
-            s.Write(h, 0, 8) : s.Write(d, o, n)
+            p.Write(New Byte() {4, CByte(If(o + n >= d.Length, 1, 0)), CByte((n + 8) >> 8), CByte((n + 8) And 255), 0, 0, CByte(id And 255), 0}, 0, 8)
+            p.Write(d, o, n)
             o += n : id += 1
         Loop While o < d.Length
+        s.Write(p.GetBuffer(), 0, CInt(p.Length))
         s.Flush() : B.SetLength(0)
     End Sub
 
