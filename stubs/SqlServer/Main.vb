@@ -21,7 +21,6 @@ Module Main
         Dim run = a.Length >= 3 AndAlso a(0) = "--run"
         If a.Length = 0 Then Console.Error.WriteLine("usage: SqlServer.exe <port> [<data folder>] | --run <catalog> <file.sql> [<data folder>]") : Return 2
         DataDir = Path.GetFullPath(If(a.Length > If(run, 3, 1), a(If(run, 3, 1)), "data"))
-        Directory.CreateDirectory(DataDir)
         Dim s As New Session
         s.Connect("")
         s.Exec1("CREATE DATABASE IF NOT EXISTS master CHARACTER SET latin1 COLLATE latin1_general_ci")

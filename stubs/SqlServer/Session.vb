@@ -576,6 +576,7 @@ Public Class Session
         If InUse(real, False) OrElse Db.Equals(real, StringComparison.OrdinalIgnoreCase) Then Throw New SqlErr(3703, 16, "Cannot detach the database '" & real & "' because it is currently in use.")
         Dim f = Files(real)
         If f(0) Is Nothing Then f = {Path.Combine(DataDir, real & "_Data.MDF"), Path.Combine(DataDir, real & "_Log.LDF")}
+        Directory.CreateDirectory(Path.GetDirectoryName(f(0)))
         Tool("mariadb-dump", "--skip-comments --skip-lock-tables --result-file=""" & f(0) & """ """ & real & """", Nothing)
         File.WriteAllText(f(1), "-- log file of " & real & " (SQL Server stand-in: the data file holds the whole database)" & vbLf)
         Exec1("DROP DATABASE `" & real & "`")
