@@ -326,8 +326,10 @@ Public Class Session
                     Dim jj = j
                     If cols(j).Wide AndAlso rows.Any(Function(x) Not IsDBNull(x(jj)) AndAlso Math.Abs(Convert.ToInt64(x(jj))) > Integer.MaxValue) Then cols(j).Size = 8
                 Next
-                W.ColMeta(cols)
-                For Each v In rows : W.Row(cols, v) : Next
+                Dim rw As New TdsWriter
+                rw.ColMeta(cols)
+                For Each v In rows : rw.Row(cols, v) : Next
+                W.Flush() : W.Raw(rw.B.ToArray)
                 RowCnt = rows.Count : W.Done(&H10, &HC1, RowCnt)
             Else
                 Dim ci = Array.IndexOf({"INSERT", "DELETE", "UPDATE"}, k)
@@ -549,6 +551,9 @@ Public Class Session
     End Function
 
     Sub DropDb(name As String)
+        SyncLock StrColCache
+            StrColCache.Remove(name)
+        End SyncLock
         Dim real = ResolveDb(name)
         If real Is Nothing Then Throw New SqlErr(3701, 11, "Cannot drop the database '" & name & "', because it does not exist or you do not have permission.")
         If InUse(real, True) OrElse Db.Equals(real, StringComparison.OrdinalIgnoreCase) Then Throw New SqlErr(3702, 16, "Cannot drop database """ & real & """ because it is currently in use.")
@@ -571,6 +576,9 @@ Public Class Session
     End Function
 
     Sub Detach(name As String)
+        SyncLock StrColCache
+            StrColCache.Remove(name)
+        End SyncLock
         Dim real = ResolveDb(name)
         If real Is Nothing Then Throw New SqlErr(15010, 16, "The database '" & name & "' does not exist. Supply a valid database name. To see available databases, use sys.databases.")
         If InUse(real, False) OrElse Db.Equals(real, StringComparison.OrdinalIgnoreCase) Then Throw New SqlErr(3703, 16, "Cannot detach the database '" & real & "' because it is currently in use.")
@@ -585,6 +593,9 @@ Public Class Session
     End Sub
 
     Sub Attach(name As String, fl As List(Of String))
+        SyncLock StrColCache
+            StrColCache.Remove(name)
+        End SyncLock
         If ResolveDb(name) IsNot Nothing Then Throw New SqlErr(1801, 16, "Database '" & name & "' already exists. Choose a different database name.")
         Dim f = LocalFile(fl(0)), lf = If(fl.Count > 1, LocalFile(fl(1)), Path.ChangeExtension(f, ".LDF"))
         If Not File.Exists(f) Then Throw New SqlErr(5120, 16, "Unable to open the physical file """ & fl(0) & """. Operating system error 2: ""2(The system cannot find the file specified.)"".")
