@@ -274,12 +274,15 @@ Public Class Session
                 ElseIf w = "DATABASE" Then
                     If k = "CREATE" Then CreateDb(t(2).T) Else If k = "DROP" Then DropDb(t(2).T)
                 Else
+                    If k = "CREATE" AndAlso t(2).T.StartsWith("#") Then Exec1("DROP TEMPORARY TABLE IF EXISTS `" & t(2).T & "`")
                     Run(t, prm)
                     SyncLock StrColCache
                         StrColCache.Clear()
                     End SyncLock
                 End If
             Case "SELECT"
+                Dim ii = t.FindIndex(Function(x) x.Iz("INTO"))
+                If ii > 0 AndAlso ii + 1 < t.Count AndAlso t(ii + 1).T.StartsWith("#") Then Exec1("DROP TEMPORARY TABLE IF EXISTS `" & t(ii + 1).T & "`")
                 If k2.StartsWith("@") AndAlso t.Count > 2 AndAlso t(2).T = "=" Then SelAssign(t, prm) Else Run(t, prm)
             Case Else : Run(t, prm)
         End Select

@@ -197,9 +197,17 @@ Public Module TSql
         Next
         For i = 0 To t.Count - 1
             If t(i).K = "S"c Then t(i) = New Tok("S"c, DateLit(t(i).T))
+            If t(i).K = "W"c AndAlso t(i).T.StartsWith("#") Then t(i) = New Tok("Q"c, t(i).T)   ' #temp table
         Next
+        Dim into = If(t.Count > 0 AndAlso t(0).Iz("SELECT"), t.FindIndex(Function(z) z.Iz("INTO")), -1)
+        If into > 0 AndAlso into + 1 < t.Count Then   ' SELECT ... INTO x FROM -> CREATE TABLE x AS SELECT ... FROM
+            Dim nm = t(into + 1)
+            t.RemoveRange(into, 2)
+            t.InsertRange(0, {W("CREATE"), W("TABLE"), nm, W("AS")})
+        End If
+        If t.Count > 2 AndAlso t(0).Iz("CREATE") AndAlso t(1).Iz("TABLE") AndAlso t(2).T.StartsWith("#") Then t.Insert(1, W("TEMPORARY"))
         t = Rw(t, 0, t.Count)
-        If t.Count > 2 AndAlso t(0).Iz("CREATE") AndAlso t(1).Iz("TABLE") Then t = TableDef(t)
+        If t.Count > 2 AndAlso t(0).Iz("CREATE") AndAlso (t(1).Iz("TABLE") OrElse t(2).Iz("TABLE")) AndAlso Not t.Any(Function(z) z.Iz("SELECT")) Then t = TableDef(t)
         If t.Count > 1 AndAlso t(0).Iz("CREATE") Then
             For i = t.Count - 1 To 0 Step -1
                 If t(i).Iz("CLUSTERED") OrElse t(i).Iz("NONCLUSTERED") Then t.RemoveAt(i)
