@@ -21,12 +21,12 @@ Partial Class frmCnt_AltaBancos
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents txtNum As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents txtNom As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents txtCta As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents txtBanSat As System.Windows.Forms.TextBox
     Friend WithEvents cmnuBanSat As System.Windows.Forms.ContextMenu
     Friend WithEvents mnuConBcoSat As System.Windows.Forms.MenuItem
@@ -43,12 +43,12 @@ Partial Class frmCnt_AltaBancos
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.Label1 = New System.Windows.Forms.Label
-        Me.Label2 = New System.Windows.Forms.Label
-        Me.Label3 = New System.Windows.Forms.Label
-        Me.Label4 = New System.Windows.Forms.Label
         Me.txtNum = New System.Windows.Forms.TextBox
+        Me.Label2 = New System.Windows.Forms.Label
         Me.txtNom = New System.Windows.Forms.TextBox
+        Me.Label3 = New System.Windows.Forms.Label
         Me.txtCta = New System.Windows.Forms.TextBox
+        Me.Label4 = New System.Windows.Forms.Label
         Me.txtBanSat = New System.Windows.Forms.TextBox
         Me.cmnuBanSat = New System.Windows.Forms.ContextMenu
         Me.mnuConBcoSat = New System.Windows.Forms.MenuItem
@@ -84,60 +84,57 @@ Partial Class frmCnt_AltaBancos
         Me.GroupBox1.TabIndex = 0
         Me.GroupBox1.TabStop = False
         '
-        'Label1 .. Label4
+        'Label1, txtNum
         '
         Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.Label1.Location = New System.Drawing.Point(8, 20)
-        Me.Label1.Size = New System.Drawing.Size(90, 20)
+        Me.Label1.Size = New System.Drawing.Size(110, 20)
         Me.Label1.Text = "Número"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.Label2.Location = New System.Drawing.Point(8, 40)
-        Me.Label2.Size = New System.Drawing.Size(90, 20)
-        Me.Label2.Text = "Nombre"
-        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label3.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.Label3.Location = New System.Drawing.Point(8, 60)
-        Me.Label3.Size = New System.Drawing.Size(90, 20)
-        Me.Label3.Text = "Cuenta bancaria"
-        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Label4.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.Label4.Location = New System.Drawing.Point(8, 80)
-        Me.Label4.Size = New System.Drawing.Size(90, 20)
-        Me.Label4.Text = "Banco SAT"
-        Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        '
-        'txtNum
-        '
-        Me.txtNum.Location = New System.Drawing.Point(98, 20)
+        Me.txtNum.Location = New System.Drawing.Point(118, 20)
         Me.txtNum.MaxLength = 5
         Me.txtNum.Name = "txtNum"
         Me.txtNum.Size = New System.Drawing.Size(50, 20)
         Me.txtNum.TabIndex = 0
         Me.ToolTip1.SetToolTip(Me.txtNum, "Número del banco")
         '
-        'txtNom
+        'Label2, txtNom
         '
-        Me.txtNom.Location = New System.Drawing.Point(98, 40)
+        Me.Label2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label2.Location = New System.Drawing.Point(8, 40)
+        Me.Label2.Size = New System.Drawing.Size(110, 20)
+        Me.Label2.Text = "Nombre"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.txtNom.Location = New System.Drawing.Point(118, 40)
         Me.txtNom.MaxLength = 80
         Me.txtNom.Name = "txtNom"
-        Me.txtNom.Size = New System.Drawing.Size(294, 20)
+        Me.txtNom.Size = New System.Drawing.Size(282, 20)
         Me.txtNom.TabIndex = 1
         Me.ToolTip1.SetToolTip(Me.txtNom, "Nombre del banco")
         '
-        'txtCta
+        'Label3, txtCta
         '
-        Me.txtCta.Location = New System.Drawing.Point(98, 60)
+        Me.Label3.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label3.Location = New System.Drawing.Point(8, 60)
+        Me.Label3.Size = New System.Drawing.Size(110, 20)
+        Me.Label3.Text = "Cuenta bancaria"
+        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.txtCta.Location = New System.Drawing.Point(118, 60)
         Me.txtCta.MaxLength = 20
         Me.txtCta.Name = "txtCta"
         Me.txtCta.Size = New System.Drawing.Size(150, 20)
         Me.txtCta.TabIndex = 2
         Me.ToolTip1.SetToolTip(Me.txtCta, "Cuenta bancaria")
         '
-        'txtBanSat
+        'Label4, txtBanSat
         '
+        Me.Label4.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Label4.Location = New System.Drawing.Point(8, 80)
+        Me.Label4.Size = New System.Drawing.Size(110, 20)
+        Me.Label4.Text = "Banco SAT"
+        Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.txtBanSat.ContextMenu = Me.cmnuBanSat
-        Me.txtBanSat.Location = New System.Drawing.Point(98, 80)
+        Me.txtBanSat.Location = New System.Drawing.Point(118, 80)
         Me.txtBanSat.MaxLength = 3
         Me.txtBanSat.Name = "txtBanSat"
         Me.txtBanSat.Size = New System.Drawing.Size(40, 20)

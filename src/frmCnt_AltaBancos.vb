@@ -3,7 +3,8 @@ Imports System.Data.SqlClient
 Namespace TeldeLio
 ''' <summary>
 ''' Alta de bancos (ChpBan) desde la captura de pólizas: número, nombre, cuenta bancaria y clave del
-''' banco SAT. Rechaza un número vacío o ya registrado. Deja el banco grabado en modClaveBan y mCveSat.
+''' banco SAT, que la póliza lee del banco. Rechaza un número vacío o ya registrado. Deja el banco
+''' grabado en modClaveBan y mCveSat.
 ''' </summary>
 Public Class frmCnt_AltaBancos
     Private claExhibeLogo As New claseExhibeLogo
@@ -36,7 +37,7 @@ Public Class frmCnt_AltaBancos
         End Select
     End Sub
 
-    Private Sub Campos_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNum.KeyDown, txtNom.KeyDown, txtCta.KeyDown, txtBanSat.KeyDown
+    Private Sub Campos_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNum.KeyDown, txtNom.KeyDown, txtBanSat.KeyDown, txtCta.KeyDown
         If e.KeyCode = Keys.Enter Then SelectNextControl(CType(sender, Control), True, True, True, True)
     End Sub
 
@@ -49,11 +50,10 @@ Public Class frmCnt_AltaBancos
     End Sub
 
     Private Sub Inicializar_camposTxt()
-        txtNum.Text = ""
-        txtNom.Text = ""
-        txtCta.Text = ""
-        txtBanSat.Text = ""
-        Inicializar_errores()
+        For Each txt As TextBox In New TextBox() {txtNum, txtNom, txtBanSat, txtCta}
+            txt.Text = ""
+            ErrorProv.SetError(txt, "")
+        Next
     End Sub
 
     Private Sub Proceso_grabar()
@@ -86,28 +86,20 @@ Public Class frmCnt_AltaBancos
     End Sub
 
     Private Function Valida_campos() As Boolean
-        Inicializar_errores()
-        If txtNum.Text.Trim = "" Then
-            Return Rechazar(txtNum, MsgErr(0))
-        End If
-        If Contar("SELECT COUNT(*) FROM ChpBan WHERE ChpBan_Num = @Cve", txtNum.Text) > 0 Then
+        For Each txt As TextBox In New TextBox() {txtNum, txtNom, txtBanSat}
+            ErrorProv.SetError(txt, "")
+        Next
+        If txtNum.Text.Trim = "" Then Return Rechazar(txtNum, MsgErr(0))
+        If Contar(modstrcnnBDCnt, "SELECT COUNT(*) FROM ChpBan WHERE ChpBan_Num = @Cve", txtNum.Text) > 0 Then
             MessageBox.Show("Ya existe el banco " & txtNum.Text.Trim, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Rechazar(txtNum, "Ya existe el banco")
         End If
-        If txtNom.Text.Trim = "" Then
-            Return Rechazar(txtNom, MsgErr(0))
-        End If
-        If txtBanSat.Text.Trim <> "" AndAlso Contar("SELECT COUNT(*) FROM ChpSatBan WHERE ChpSatBan_Cve = @Cve", txtBanSat.Text) = 0 Then
+        If txtNom.Text.Trim = "" Then Return Rechazar(txtNom, MsgErr(0))
+        If txtBanSat.Text.Trim <> "" AndAlso Contar(modstrcnnBDCnt, "SELECT COUNT(*) FROM ChpSatBan WHERE ChpSatBan_Cve = @Cve", txtBanSat.Text) = 0 Then
             Return Rechazar(txtBanSat, MsgErr(6))
         End If
         Return True
     End Function
-
-    Private Sub Inicializar_errores()
-        ErrorProv.SetError(txtNum, "")
-        ErrorProv.SetError(txtNom, "")
-        ErrorProv.SetError(txtBanSat, "")
-    End Sub
 
     Private Function Rechazar(ByVal txt As TextBox, ByVal strMsg As String) As Boolean
         Beep()
@@ -116,8 +108,8 @@ Public Class frmCnt_AltaBancos
         Return False
     End Function
 
-    Private Function Contar(ByVal strSql As String, ByVal strCve As String) As Integer
-        Using cnn As New SqlConnection(modstrcnnBDCnt)
+    Private Function Contar(ByVal strCnn As String, ByVal strSql As String, ByVal strCve As String) As Integer
+        Using cnn As New SqlConnection(strCnn)
             cnn.Open()
             Dim cmd As New SqlCommand(strSql, cnn)
             cmd.Parameters.AddWithValue("@Cve", PreparaStr(strCve))
