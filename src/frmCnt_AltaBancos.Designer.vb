@@ -78,7 +78,7 @@ Partial Class frmCnt_AltaBancos
         'GroupBox1
         '
         Me.GroupBox1.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.txtNum, Me.Label2, Me.txtNom, Me.Label3, Me.txtCta, Me.Label4, Me.txtBanSat})
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 36)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 44)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(400, 110)
         Me.GroupBox1.TabIndex = 0
@@ -108,7 +108,7 @@ Partial Class frmCnt_AltaBancos
         Me.txtNom.Location = New System.Drawing.Point(118, 40)
         Me.txtNom.MaxLength = 80
         Me.txtNom.Name = "txtNom"
-        Me.txtNom.Size = New System.Drawing.Size(282, 20)
+        Me.txtNom.Size = New System.Drawing.Size(270, 20)
         Me.txtNom.TabIndex = 1
         Me.ToolTip1.SetToolTip(Me.txtNom, "Nombre del banco")
         '
@@ -149,7 +149,7 @@ Partial Class frmCnt_AltaBancos
         '
         'PicLogo
         '
-        Me.PicLogo.Location = New System.Drawing.Point(8, 154)
+        Me.PicLogo.Location = New System.Drawing.Point(8, 162)
         Me.PicLogo.Name = "PicLogo"
         Me.PicLogo.Size = New System.Drawing.Size(96, 32)
         Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
@@ -158,7 +158,7 @@ Partial Class frmCnt_AltaBancos
         'frmCnt_AltaBancos
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(416, 194)
+        Me.ClientSize = New System.Drawing.Size(416, 202)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.tbaPrincipal)
         Me.Controls.Add(Me.PicLogo)

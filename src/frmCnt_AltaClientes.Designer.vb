@@ -82,7 +82,7 @@ Partial Class frmCnt_AltaClientes
         'GroupBox1
         '
         Me.GroupBox1.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.txtCve, Me.Label2, Me.txtRfc, Me.Label3, Me.txtNom, Me.Label4, Me.txtBanSat, Me.Label5, Me.txtCtaBan})
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 36)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 44)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(400, 130)
         Me.GroupBox1.TabIndex = 0
@@ -126,7 +126,7 @@ Partial Class frmCnt_AltaClientes
         Me.txtNom.Location = New System.Drawing.Point(118, 60)
         Me.txtNom.MaxLength = 80
         Me.txtNom.Name = "txtNom"
-        Me.txtNom.Size = New System.Drawing.Size(282, 20)
+        Me.txtNom.Size = New System.Drawing.Size(270, 20)
         Me.txtNom.TabIndex = 2
         Me.ToolTip1.SetToolTip(Me.txtNom, "Nombre del cliente")
         '
@@ -167,7 +167,7 @@ Partial Class frmCnt_AltaClientes
         '
         'PicLogo
         '
-        Me.PicLogo.Location = New System.Drawing.Point(8, 174)
+        Me.PicLogo.Location = New System.Drawing.Point(8, 182)
         Me.PicLogo.Name = "PicLogo"
         Me.PicLogo.Size = New System.Drawing.Size(96, 32)
         Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
@@ -176,7 +176,7 @@ Partial Class frmCnt_AltaClientes
         'frmCnt_AltaClientes
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(416, 214)
+        Me.ClientSize = New System.Drawing.Size(416, 222)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.tbaPrincipal)
         Me.Controls.Add(Me.PicLogo)

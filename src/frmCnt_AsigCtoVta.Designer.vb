@@ -66,7 +66,7 @@ Partial Class frmCnt_AsigCtoVta
         'GroupBox1
         '
         Me.GroupBox1.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblGpo, Me.clbGpo, Me.lblAlm, Me.clbAlm})
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 36)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 44)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(400, 228)
         Me.GroupBox1.TabIndex = 0
@@ -99,7 +99,7 @@ Partial Class frmCnt_AsigCtoVta
         '
         'PicLogo
         '
-        Me.PicLogo.Location = New System.Drawing.Point(8, 272)
+        Me.PicLogo.Location = New System.Drawing.Point(8, 280)
         Me.PicLogo.Name = "PicLogo"
         Me.PicLogo.Size = New System.Drawing.Size(96, 32)
         Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
@@ -108,7 +108,7 @@ Partial Class frmCnt_AsigCtoVta
         'frmCnt_AsigCtoVta
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(416, 312)
+        Me.ClientSize = New System.Drawing.Size(416, 320)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.tbaPrincipal)
         Me.Controls.Add(Me.PicLogo)

@@ -68,7 +68,7 @@ Partial Class frmCnt_AsignarCec
         'GroupBox1
         '
         Me.GroupBox1.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.lblCta, Me.Label2, Me.lblDes, Me.clbCec})
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 36)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 44)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(400, 264)
         Me.GroupBox1.TabIndex = 0
@@ -95,7 +95,7 @@ Partial Class frmCnt_AsignarCec
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lblDes.Location = New System.Drawing.Point(118, 40)
         Me.lblDes.Name = "lblDes"
-        Me.lblDes.Size = New System.Drawing.Size(282, 20)
+        Me.lblDes.Size = New System.Drawing.Size(270, 20)
         Me.lblDes.TabIndex = 1
         '
         'clbCec
@@ -113,7 +113,7 @@ Partial Class frmCnt_AsignarCec
         '
         'PicLogo
         '
-        Me.PicLogo.Location = New System.Drawing.Point(8, 308)
+        Me.PicLogo.Location = New System.Drawing.Point(8, 316)
         Me.PicLogo.Name = "PicLogo"
         Me.PicLogo.Size = New System.Drawing.Size(96, 32)
         Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
@@ -122,7 +122,7 @@ Partial Class frmCnt_AsignarCec
         'frmCnt_AsignarCec
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(416, 348)
+        Me.ClientSize = New System.Drawing.Size(416, 356)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.tbaPrincipal)
         Me.Controls.Add(Me.PicLogo)

@@ -90,7 +90,7 @@ Partial Class frmCnt_DiotCompras2
         'GroupBox1
         '
         Me.GroupBox1.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.txtPrv, Me.Label2, Me.lblNomPrv, Me.Label3, Me.txtFac, Me.Label4, Me.dtpFec, Me.Label5, Me.txtTot, Me.Label6, Me.txtIva, Me.Label7, Me.lblSub})
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 36)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 44)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(400, 170)
         Me.GroupBox1.TabIndex = 0
@@ -120,7 +120,7 @@ Partial Class frmCnt_DiotCompras2
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lblNomPrv.Location = New System.Drawing.Point(118, 40)
         Me.lblNomPrv.Name = "lblNomPrv"
-        Me.lblNomPrv.Size = New System.Drawing.Size(282, 20)
+        Me.lblNomPrv.Size = New System.Drawing.Size(270, 20)
         Me.lblNomPrv.TabIndex = 1
         '
         'Label3, txtFac
@@ -208,7 +208,7 @@ Partial Class frmCnt_DiotCompras2
         '
         'PicLogo
         '
-        Me.PicLogo.Location = New System.Drawing.Point(8, 214)
+        Me.PicLogo.Location = New System.Drawing.Point(8, 222)
         Me.PicLogo.Name = "PicLogo"
         Me.PicLogo.Size = New System.Drawing.Size(96, 32)
         Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
@@ -217,7 +217,7 @@ Partial Class frmCnt_DiotCompras2
         'frmCnt_DiotCompras2
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(416, 254)
+        Me.ClientSize = New System.Drawing.Size(416, 262)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.tbaPrincipal)
         Me.Controls.Add(Me.PicLogo)

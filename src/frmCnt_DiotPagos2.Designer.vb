@@ -86,7 +86,7 @@ Partial Class frmCnt_DiotPagos2
         'GroupBox1
         '
         Me.GroupBox1.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.txtPrv, Me.Label2, Me.lblNomPrv, Me.Label3, Me.txtFac, Me.Label4, Me.dtpFec, Me.Label5, Me.txtImp, Me.Label6, Me.txtIva})
-        Me.GroupBox1.Location = New System.Drawing.Point(8, 36)
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 44)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(400, 150)
         Me.GroupBox1.TabIndex = 0
@@ -116,7 +116,7 @@ Partial Class frmCnt_DiotPagos2
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.lblNomPrv.Location = New System.Drawing.Point(118, 40)
         Me.lblNomPrv.Name = "lblNomPrv"
-        Me.lblNomPrv.Size = New System.Drawing.Size(282, 20)
+        Me.lblNomPrv.Size = New System.Drawing.Size(270, 20)
         Me.lblNomPrv.TabIndex = 1
         '
         'Label3, txtFac
@@ -190,7 +190,7 @@ Partial Class frmCnt_DiotPagos2
         '
         'PicLogo
         '
-        Me.PicLogo.Location = New System.Drawing.Point(8, 194)
+        Me.PicLogo.Location = New System.Drawing.Point(8, 202)
         Me.PicLogo.Name = "PicLogo"
         Me.PicLogo.Size = New System.Drawing.Size(96, 32)
         Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
@@ -199,7 +199,7 @@ Partial Class frmCnt_DiotPagos2
         'frmCnt_DiotPagos2
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(416, 234)
+        Me.ClientSize = New System.Drawing.Size(416, 242)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.tbaPrincipal)
         Me.Controls.Add(Me.PicLogo)

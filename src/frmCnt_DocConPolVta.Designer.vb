@@ -40,18 +40,18 @@ Partial Class frmCnt_DocConPolVta
         'txtDoc
         '
         Me.txtDoc.Font = New System.Drawing.Font("Courier New", 8.25!)
-        Me.txtDoc.Location = New System.Drawing.Point(8, 36)
+        Me.txtDoc.Location = New System.Drawing.Point(8, 44)
         Me.txtDoc.Multiline = True
         Me.txtDoc.Name = "txtDoc"
         Me.txtDoc.ReadOnly = True
         Me.txtDoc.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        Me.txtDoc.Size = New System.Drawing.Size(680, 300)
+        Me.txtDoc.Size = New System.Drawing.Size(640, 380)
         Me.txtDoc.TabIndex = 0
         Me.txtDoc.WordWrap = False
         '
         'PicLogo
         '
-        Me.PicLogo.Location = New System.Drawing.Point(8, 344)
+        Me.PicLogo.Location = New System.Drawing.Point(8, 432)
         Me.PicLogo.Name = "PicLogo"
         Me.PicLogo.Size = New System.Drawing.Size(96, 32)
         Me.PicLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
@@ -60,7 +60,7 @@ Partial Class frmCnt_DocConPolVta
         'frmCnt_DocConPolVta
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(696, 384)
+        Me.ClientSize = New System.Drawing.Size(656, 472)
         Me.Controls.Add(Me.txtDoc)
         Me.Controls.Add(Me.tbaPrincipal)
         Me.Controls.Add(Me.PicLogo)

@@ -17,21 +17,24 @@ Public Class frmCnt_DocConPolVta
         txtDoc.Text = String.Join(vbCrLf, New String() { _
             "Conceptos de la póliza de ventas", _
             "", _
-            "Cada concepto es un número de dos dígitos (01 a 55) con su descripción. La interfase de ventas", _
-            "acumula en cada concepto el importe del día y arma la póliza con ellos.", _
+            "Cada concepto es un número de dos dígitos (01 a 55) con su descripción. La interfase", _
+            "de ventas acumula en cada concepto el importe del día y arma la póliza con ellos.", _
             "", _
             "01 a 08  Supercategorías: venta sin IVA de los PLU cuyo primer dígito es 1 a 8.", _
             "09       Venta total sin IVA.", _
-            "10 a 14  Clasificaciones de venta; su descripción la toma la interfase de los tipos de Operaciones.", _
+            "10 a 14  Clasificaciones de venta; la interfase toma su descripción de los tipos", _
+            "         de Operaciones.", _
             "15       IVA de la venta.", _
             "16       Venta total con IVA (09 + 15).", _
             "17 a 25  Formas de pago 1 a 9 (la 7, concepto 23, sin IVA; su IVA va al 27).", _
             "26       Propinas.", _
-            "27 a 35  Los calcula la interfase: 27 IVA de la forma de pago 7; 28 efectivo más cambio menos", _
-            "         propinas (29 además con las formas de pago 2 y 8); 30 y 31 forma de pago 4 sin IVA y su", _
-            "         IVA; 32 venta menos forma de pago 3; 33 forma de pago 3; 34 y 35 IVA de 32 y de 33.", _
-            "36 a 55  PLU: clave del PLU (5 dígitos) y descripción; la venta de ese PLU va al concepto.", _
-            "         El importe del concepto 54 se separa en importe sin IVA (54) e IVA (55).", _
+            "27 a 35  Los calcula la interfase: 27 IVA de la forma de pago 7; 28 efectivo más", _
+            "         cambio menos propinas (29 además con las formas de pago 2 y 8); 30 y 31 forma", _
+            "         de pago 4 sin IVA y su IVA; 32 venta menos forma de pago 3; 33 forma de pago 3;", _
+            "         34 y 35 IVA de 32 y de 33.", _
+            "36 a 55  PLU: clave del PLU (5 dígitos) y descripción; la venta de ese PLU va al", _
+            "         concepto. El importe del concepto 54 se separa en importe sin IVA (54) e", _
+            "         IVA (55).", _
             "", _
             "Sólo se definen los conceptos 01 a 08 (descripción) y 36 a 55 (PLU y descripción);", _
             "los demás los fija la interfase.", _
