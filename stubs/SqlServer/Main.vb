@@ -24,7 +24,6 @@ Module Main
         Dim s As New Session
         s.Connect("")
         s.Exec1("CREATE DATABASE IF NOT EXISTS master CHARACTER SET latin1 COLLATE latin1_general_ci")
-        s.Exec1("CREATE TABLE IF NOT EXISTS master.sysprocesses (spid smallint, dbid smallint, dbname varchar(128), loginame char(128), hostname char(128), program_name char(128), cmd char(16), status char(30))")
         s.Exec1("CREATE TABLE IF NOT EXISTS master.tds_files (name varchar(128) PRIMARY KEY, datafile varchar(1000), logfile varchar(1000))")
         If run Then Return RunScript(s, a(1), a(2))
         s.My.Dispose()
