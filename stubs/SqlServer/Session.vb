@@ -78,8 +78,14 @@ Public Class Session
         Host = gs(36) : LoginName = gs(40) : App = gs(48)
         Dim want = gs(68)
         If want = "" Then want = "master"
-        Connect("")
-        Dim real = ResolveDb(want)
+        Dim real As String = Nothing
+        Try
+            Connect("") : real = ResolveDb(want)
+        Catch ex As MySqlException
+            W.Msg(&HAA, 18456, 14, "Login failed for user '" & LoginName & "'. The stand-in cannot reach MariaDB: " & ex.Message)
+            W.Done(2, 0, 0) : W.Finish() : W.Send(S)
+            Return False
+        End Try
         If real Is Nothing Then
             W.Msg(&HAA, 4060, 11, "Cannot open database """ & want & """ requested by the login. The login failed.")
             W.Msg(&HAA, 18456, 14, "Login failed for user '" & LoginName & "'.")
