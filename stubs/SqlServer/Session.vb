@@ -78,8 +78,14 @@ Public Class Session
         Host = gs(36) : LoginName = gs(40) : App = gs(48)
         Dim want = gs(68)
         If want = "" Then want = "master"
-        Connect("")
-        Dim real = ResolveDb(want)
+        Dim real As String = Nothing
+        Try
+            Connect("") : real = ResolveDb(want)
+        Catch ex As MySqlException
+            W.Msg(&HAA, 18456, 14, "Login failed for user '" & LoginName & "'. The stand-in cannot reach MariaDB: " & ex.Message)
+            W.Done(2, 0, 0) : W.Finish() : W.Send(S)
+            Return False
+        End Try
         If real Is Nothing Then
             W.Msg(&HAA, 4060, 11, "Cannot open database """ & want & """ requested by the login. The login failed.")
             W.Msg(&HAA, 18456, 14, "Login failed for user '" & LoginName & "'.")
@@ -639,8 +645,9 @@ Public Class Session
     End Sub
 
     Sub RefreshProcs()
-        SyncLock Sessions
-            Exec1("DELETE FROM master.sysprocesses")
+        SyncLock Sessions   ' a temporary table: this connection sees this stand-in's sessions only
+            Exec1("DROP TEMPORARY TABLE IF EXISTS master.sysprocesses")
+            Exec1("CREATE TEMPORARY TABLE master.sysprocesses (spid smallint, dbid smallint, dbname varchar(128), loginame char(128), hostname char(128), program_name char(128), cmd char(16), status char(30))")
             For Each x In Sessions.Values
                 Exec1("INSERT INTO master.sysprocesses VALUES (@p0, 0, @p1, @p2, @p3, @p4, @p5, 'sleeping')", x.Spid, x.Db, x.LoginName, x.Host, x.App, If(x Is Me, "SELECT", "AWAITING COMMAND"))
             Next
