@@ -7,7 +7,7 @@ Imports System.Reflection
 ' de una licencia y un año desde db/, fijan los globales que fijaría la cadena de licencia de
 ' frmCnt_MenuPrincipal_Load, y contestan los mensajes y manejan los diálogos que abren las formas.
 Public Module Pruebas
-    Public Const Puerto As Integer = 14333
+    Public ReadOnly Puerto As Integer = CInt(If(Environment.GetEnvironmentVariable("PRUEBAS_PUERTO"), "14333"))
     Public ReadOnly Raiz As String = Buscar_Raiz()
     Public Mensajes As New List(Of String)
     Public Respuestas As New Queue(Of DialogResult)
@@ -29,9 +29,11 @@ Public Module Pruebas
 
     Public Sub Arrancar_Servidor()
         If servidor IsNot Nothing Then Return
-        Dim psi As New ProcessStartInfo("mono", """" & Sustituto() & """ " & Puerto & " """ & IO.Path.Combine(Raiz, "tests", "bin", "datos") & """") With {.UseShellExecute = False}
+        Dim psi As New ProcessStartInfo("mono", """" & Sustituto() & """ " & Puerto & " """ & IO.Path.Combine(Raiz, "tests", "bin", "datos") & """") With
+            {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         servidor = Process.Start(psi)
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() servidor.Kill()
+        servidor.BeginOutputReadLine() : servidor.BeginErrorReadLine()
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() servidor.Kill()
         For i = 1 To 100
             Try
                 Using c As New TcpClient("127.0.0.1", Puerto)
@@ -44,37 +46,29 @@ Public Module Pruebas
         Throw New Exception("El sustituto de SQL Server no arrancó")
     End Sub
 
-    ' Crea (de nuevo) el juego de bases de una licencia y un año con los guiones de db/.
+    ' Crea (de nuevo) el juego de bases de una licencia y un año con db/crear.
     Public Sub Crear_Bases(ByVal strLic As String, ByVal strAno As String)
         Arrancar_Servidor()
         Using cnn As New SqlClient.SqlConnection(Cadena("master"))
             cnn.Open()
-            For Each strBD In Bases(strLic, strAno).Keys
+            For Each strBD In {"BDCnt_" & strLic & "_" & strAno, "BDOpe_" & strLic & "_" & strAno, "BDNom_" & strLic & "_" & strAno,
+                               "BDACT_" & strLic, "BDDot_" & strLic, "BDRfc_" & strLic & "_" & strAno, "BDSeg", "BDPdv", "BDAut"}
                 Try
                     Call New SqlClient.SqlCommand("DROP DATABASE " & strBD, cnn).ExecuteNonQuery()
                 Catch ex As SqlClient.SqlException
                 End Try
             Next
         End Using
-        For Each par In Bases(strLic, strAno)
-            Dim p = Process.Start(New ProcessStartInfo("mono", """" & Sustituto() & """ --run " & par.Key & " """ & IO.Path.Combine(Raiz, "db", par.Value) & """") With {.UseShellExecute = False})
-            p.WaitForExit()
-            If p.ExitCode <> 0 Then Throw New Exception("No se creó " & par.Key)
-        Next
+        Dim p = Process.Start(New ProcessStartInfo("bash", """" & IO.Path.Combine(Raiz, "db", "crear") & """ " & strLic & " " & strAno) With {.UseShellExecute = False})
+        p.WaitForExit()
+        If p.ExitCode <> 0 Then Throw New Exception("db/crear falló")
     End Sub
-
-    Private Function Bases(ByVal strLic As String, ByVal strAno As String) As Dictionary(Of String, String)
-        Return New Dictionary(Of String, String) From {
-            {"BDCnt_" & strLic & "_" & strAno, "BDCnt.sql"}, {"BDOpe_" & strLic & "_" & strAno, "BDOpe.sql"},
-            {"BDNom_" & strLic & "_" & strAno, "BDNom.sql"}, {"BDACT_" & strLic, "BDACT.sql"},
-            {"BDRfc_" & strLic & "_" & strAno, "BDRfc.sql"}, {"BDSeg", "BDSeg.sql"}, {"BDPdv", "BDPdv.sql"}, {"BDAut", "BDAut.sql"}}
-    End Function
 
     Public Function Cadena(ByVal strBD As String) As String
         Return "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & strBD & ";POOLING=FALSE"
     End Function
 
-    ' Lo que la cadena de licencia y el acceso dejan en los globales, y la lectura de parámetros del menú.
+    ' Lo que la cadena de licencia y el acceso dejan en los globales.
     Public Sub Fijar_Globales(ByVal strLic As String, ByVal strAno As String)
         modSvrSql = "127.0.0.1," & Puerto
         modPswSql = "sa"
@@ -92,21 +86,22 @@ Public Module Pruebas
         modstrBDRfc = "BDRfc_" & strLic & "_" & strAno : modstrcnnBDRfc = Cadena(modstrBDRfc)
         modstrBDSEG = "BDSeg" : modstrCnnBDSEG = Cadena("BDSeg")
         modstrBDPdv = "BDPdv" : modstrcnnBDPdv = Cadena("BDPdv") : modstrcnnBDPdv2 = modstrcnnBDPdv
+        modstrBDDot = "BDDot_" & strLic : modstrcnnBDDot = Cadena(modstrBDDot)
         modExhPol = "1"
-        Using frmMenu As New frmCnt_MenuPrincipal
-            For Each strProc In {"Leer_Parametros", "Leer_Interfase", "Nombre_Mes", "Calcular_UltDia"}
-                Llamar(frmMenu, strProc)
-            Next
-        End Using
     End Sub
 
     ' Crea las bases y deja el programa como lo deja el arranque, listo para un trabajo.
     Public Sub Preparar(Optional ByVal strLic As String = "000001", Optional ByVal strAno As String = "2026")
         Mensajes.Clear() : Respuestas.Clear() : acciones.Clear()
-        Arrancar_Servidor()
+        Vigilar()
         Fijar_Globales(strLic, strAno)
         Crear_Bases(strLic, strAno)
-        Fijar_Globales(strLic, strAno)
+        ' La lectura de parámetros del arranque.
+        Using frmMenu As New frmCnt_MenuPrincipal
+            For Each strProc In {"Leer_Parametros", "Leer_Interfase", "Nombre_Mes", "Calcular_UltDia"}
+                Llamar(frmMenu, strProc)
+            Next
+        End Using
     End Sub
 
     Public Function Llamar(ByVal objeto As Object, ByVal strProc As String, ParamArray args() As Object) As Object
