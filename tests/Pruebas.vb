@@ -119,7 +119,8 @@ Public Module Pruebas
         Vigilar()
     End Sub
 
-    ' El reloj corre en el hilo de la prueba y sigue corriendo dentro de ShowDialog y de MessageBox.Show.
+    ' El reloj corre en el hilo de la prueba y sigue corriendo dentro de ShowDialog y de MessageBox.Show
+    ' (no dentro de su propio Tick: las acciones corren después).
     Public Sub Vigilar()
         If reloj Is Nothing Then reloj = New Timer With {.Interval = 50}
         reloj.Enabled = True
@@ -138,7 +139,7 @@ Public Module Pruebas
                 If i >= 0 Then
                     Dim accion = acciones(i).Value
                     acciones.RemoveAt(i)
-                    accion(f)
+                    f.BeginInvoke(accion, f)   ' fuera del Tick, para que el reloj siga contestando mensajes
                 End If
             End If
         Next
