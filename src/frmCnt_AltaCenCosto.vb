@@ -101,7 +101,7 @@ Partial Public Class frmCnt_AltaCenCosto
     End Sub
 
     Private Sub Proceso_borrar()
-        Respuesta = MessageBox.Show("Desea borrar el registro?", "Aviso!", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+        Respuesta = MessageBox.Show("Desea borrar el registro?", "Status", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
         If Respuesta = DialogResult.Yes Then
             Actualiza_datos("DELETE FROM CntCec WHERE CntCec_Clave = @Cve", "@Cve", txtCec.Text)
             If bolError Then Exit Sub
