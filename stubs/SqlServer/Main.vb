@@ -10,7 +10,8 @@ Imports System.Text.RegularExpressions
 Imports System.Threading
 
 Module Main
-    Public Const CnStr = "Server=/run/mysqld/mysqld.sock;Protocol=Unix;User ID=root;Pooling=false;AllowUserVariables=true;UseAffectedRows=false;GuidFormat=None;CharacterSet=utf8mb4;DefaultCommandTimeout=0"
+    ' TDS_MARIADB_SOCKET names another MariaDB socket (e.g. a private server for a parallel test run).
+    Public ReadOnly CnStr As String = "Server=" & If(Environment.GetEnvironmentVariable("TDS_MARIADB_SOCKET"), "/run/mysqld/mysqld.sock") & ";Protocol=Unix;User ID=root;Pooling=false;AllowUserVariables=true;UseAffectedRows=false;GuidFormat=None;CharacterSet=utf8mb4;DefaultCommandTimeout=0"
     Public Const SqlMode = "MSSQL,PAD_CHAR_TO_FULL_LENGTH,NO_BACKSLASH_ESCAPES,STRICT_ALL_TABLES,ERROR_FOR_DIVISION_BY_ZERO,NO_ENGINE_SUBSTITUTION"
     Public DataDir As String
     Public Sessions As New Dictionary(Of Integer, Session)
@@ -21,11 +22,9 @@ Module Main
         Dim run = a.Length >= 3 AndAlso a(0) = "--run"
         If a.Length = 0 Then Console.Error.WriteLine("usage: SqlServer.exe <port> [<data folder>] | --run <catalog> <file.sql> [<data folder>]") : Return 2
         DataDir = Path.GetFullPath(If(a.Length > If(run, 3, 1), a(If(run, 3, 1)), "data"))
-        Directory.CreateDirectory(DataDir)
         Dim s As New Session
         s.Connect("")
         s.Exec1("CREATE DATABASE IF NOT EXISTS master CHARACTER SET latin1 COLLATE latin1_general_ci")
-        s.Exec1("CREATE TABLE IF NOT EXISTS master.sysprocesses (spid smallint, dbid smallint, dbname varchar(128), loginame char(128), hostname char(128), program_name char(128), cmd char(16), status char(30))")
         s.Exec1("CREATE TABLE IF NOT EXISTS master.tds_files (name varchar(128) PRIMARY KEY, datafile varchar(1000), logfile varchar(1000))")
         If run Then Return RunScript(s, a(1), a(2))
         s.My.Dispose()

@@ -17,7 +17,7 @@ Public Class Session
     End Function
 
     Public Sub Serve(c As Net.Sockets.TcpClient)
-        S = c.GetStream()
+        c.NoDelay = True : S = c.GetStream()
         Try
             Dim typ, st As Integer, d = ReadMsg(typ, st)
             If d IsNot Nothing AndAlso typ = &H12 Then
@@ -78,8 +78,14 @@ Public Class Session
         Host = gs(36) : LoginName = gs(40) : App = gs(48)
         Dim want = gs(68)
         If want = "" Then want = "master"
-        Connect("")
-        Dim real = ResolveDb(want)
+        Dim real As String = Nothing
+        Try
+            Connect("") : real = ResolveDb(want)
+        Catch ex As MySqlException
+            W.Msg(&HAA, 18456, 14, "Login failed for user '" & LoginName & "'. The stand-in cannot reach MariaDB: " & ex.Message)
+            W.Done(2, 0, 0) : W.Finish() : W.Send(S)
+            Return False
+        End Try
         If real Is Nothing Then
             W.Msg(&HAA, 4060, 11, "Cannot open database """ & want & """ requested by the login. The login failed.")
             W.Msg(&HAA, 18456, 14, "Login failed for user '" & LoginName & "'.")
@@ -274,12 +280,15 @@ Public Class Session
                 ElseIf w = "DATABASE" Then
                     If k = "CREATE" Then CreateDb(t(2).T) Else If k = "DROP" Then DropDb(t(2).T)
                 Else
+                    If k = "CREATE" AndAlso t(2).T.StartsWith("#") Then Exec1("DROP TEMPORARY TABLE IF EXISTS `" & t(2).T & "`")
                     Run(t, prm)
                     SyncLock StrColCache
                         StrColCache.Clear()
                     End SyncLock
                 End If
             Case "SELECT"
+                Dim ii = t.FindIndex(Function(x) x.Iz("INTO"))
+                If ii > 0 AndAlso ii + 1 < t.Count AndAlso t(ii + 1).T.StartsWith("#") Then Exec1("DROP TEMPORARY TABLE IF EXISTS `" & t(ii + 1).T & "`")
                 If k2.StartsWith("@") AndAlso t.Count > 2 AndAlso t(2).T = "=" Then SelAssign(t, prm) Else Run(t, prm)
             Case Else : Run(t, prm)
         End Select
@@ -326,8 +335,10 @@ Public Class Session
                     Dim jj = j
                     If cols(j).Wide AndAlso rows.Any(Function(x) Not IsDBNull(x(jj)) AndAlso Math.Abs(Convert.ToInt64(x(jj))) > Integer.MaxValue) Then cols(j).Size = 8
                 Next
-                W.ColMeta(cols)
-                For Each v In rows : W.Row(cols, v) : Next
+                Dim rw As New TdsWriter
+                rw.ColMeta(cols)
+                For Each v In rows : rw.Row(cols, v) : Next
+                W.Flush() : W.Raw(rw.B.ToArray)
                 RowCnt = rows.Count : W.Done(&H10, &HC1, RowCnt)
             Else
                 Dim ci = Array.IndexOf({"INSERT", "DELETE", "UPDATE"}, k)
@@ -549,6 +560,9 @@ Public Class Session
     End Function
 
     Sub DropDb(name As String)
+        SyncLock StrColCache
+            StrColCache.Remove(name)
+        End SyncLock
         Dim real = ResolveDb(name)
         If real Is Nothing Then Throw New SqlErr(3701, 11, "Cannot drop the database '" & name & "', because it does not exist or you do not have permission.")
         If InUse(real, True) OrElse Db.Equals(real, StringComparison.OrdinalIgnoreCase) Then Throw New SqlErr(3702, 16, "Cannot drop database """ & real & """ because it is currently in use.")
@@ -571,11 +585,15 @@ Public Class Session
     End Function
 
     Sub Detach(name As String)
+        SyncLock StrColCache
+            StrColCache.Remove(name)
+        End SyncLock
         Dim real = ResolveDb(name)
         If real Is Nothing Then Throw New SqlErr(15010, 16, "The database '" & name & "' does not exist. Supply a valid database name. To see available databases, use sys.databases.")
         If InUse(real, False) OrElse Db.Equals(real, StringComparison.OrdinalIgnoreCase) Then Throw New SqlErr(3703, 16, "Cannot detach the database '" & real & "' because it is currently in use.")
         Dim f = Files(real)
         If f(0) Is Nothing Then f = {Path.Combine(DataDir, real & "_Data.MDF"), Path.Combine(DataDir, real & "_Log.LDF")}
+        Directory.CreateDirectory(Path.GetDirectoryName(f(0)))
         Tool("mariadb-dump", "--skip-comments --skip-lock-tables --result-file=""" & f(0) & """ """ & real & """", Nothing)
         File.WriteAllText(f(1), "-- log file of " & real & " (SQL Server stand-in: the data file holds the whole database)" & vbLf)
         Exec1("DROP DATABASE `" & real & "`")
@@ -584,6 +602,9 @@ Public Class Session
     End Sub
 
     Sub Attach(name As String, fl As List(Of String))
+        SyncLock StrColCache
+            StrColCache.Remove(name)
+        End SyncLock
         If ResolveDb(name) IsNot Nothing Then Throw New SqlErr(1801, 16, "Database '" & name & "' already exists. Choose a different database name.")
         Dim f = LocalFile(fl(0)), lf = If(fl.Count > 1, LocalFile(fl(1)), Path.ChangeExtension(f, ".LDF"))
         If Not File.Exists(f) Then Throw New SqlErr(5120, 16, "Unable to open the physical file """ & fl(0) & """. Operating system error 2: ""2(The system cannot find the file specified.)"".")
@@ -624,8 +645,9 @@ Public Class Session
     End Sub
 
     Sub RefreshProcs()
-        SyncLock Sessions
-            Exec1("DELETE FROM master.sysprocesses")
+        SyncLock Sessions   ' a temporary table: this connection sees this stand-in's sessions only
+            Exec1("DROP TEMPORARY TABLE IF EXISTS master.sysprocesses")
+            Exec1("CREATE TEMPORARY TABLE master.sysprocesses (spid smallint, dbid smallint, dbname varchar(128), loginame char(128), hostname char(128), program_name char(128), cmd char(16), status char(30))")
             For Each x In Sessions.Values
                 Exec1("INSERT INTO master.sysprocesses VALUES (@p0, 0, @p1, @p2, @p3, @p4, @p5, 'sleeping')", x.Spid, x.Db, x.LoginName, x.Host, x.App, If(x Is Me, "SELECT", "AWAITING COMMAND"))
             Next
