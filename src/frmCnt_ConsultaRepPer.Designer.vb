@@ -1,4 +1,5 @@
 Namespace TeldeLio
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmCnt_ConsultaRepPer
     Inherits System.Windows.Forms.Form
 
