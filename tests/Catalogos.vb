@@ -1,0 +1,175 @@
+Imports System.Reflection
+Imports CrystalDecisions.CrystalReports.Engine
+
+' Ayudas de las pruebas de catálogos, listados y parámetros (issues 11, 13, 14 y 15).
+Public Module Ayudas15
+    ' Corre el manejador del menú principal (que muestra la forma con ShowDialog).
+    Public Sub Menu(ByVal strManejador As String)
+        Using frmMenu As New frmCnt_MenuPrincipal
+            Llamar(frmMenu, strManejador)
+        End Using
+    End Sub
+
+    ' Abre la forma como su menú y la maneja fuera del reloj de Pruebas (así el reloj contesta los mensajes y
+    ' diálogos que la acción abra); luego la cierra. Un fallo de la acción sale después de cerrar.
+    Public Sub Con_Forma(Of T As Form)(ByVal strManejador As String, ByVal accion As Action(Of T))
+        Dim falla = Al_Manejar(accion)
+        Menu(strManejador)
+        falla()
+    End Sub
+
+    Public Function Al_Manejar(Of T As Form)(ByVal accion As Action(Of T)) As Action
+        Dim err As Exception = Nothing
+        Al_Abrir(Of T)(Sub(f) f.BeginInvoke(New MethodInvoker(
+            Sub()
+                Try
+                    accion(f)
+                Catch ex As Exception
+                    err = ex
+                Finally
+                    f.Close()
+                End Try
+            End Sub)))
+        Return Sub()
+                   If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
+               End Sub
+    End Function
+
+    ' Oprime el botón N de la barra de la forma.
+    Public Sub Boton(ByVal f As Form, ByVal intBoton As Integer)
+        Dim tba = CType(f.GetType.GetProperty("tbaPrincipal", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolBar)
+        Llamar(f, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(intBoton)))
+    End Sub
+
+    ' El siguiente reporte que se abra: se guarda y se cierra el visor.
+    Public Function Reporte() As Func(Of ReportDocument)
+        Dim rpt As ReportDocument = Nothing
+        Al_Abrir(Of frmCnt_ImpReportes)(Sub(f)
+                                            rpt = CType(f.CrystalReportViewer1.ReportSource, ReportDocument)
+                                            f.Close()
+                                        End Sub)
+        Return Function() rpt
+    End Function
+
+    Public Function Columna(ByVal rpt As ReportDocument, ByVal strCol As String) As String()
+        Return rpt.Datos.Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r(strCol)).Trim).ToArray
+    End Function
+
+    Public Function Valor(ByVal strBD As String, ByVal strSql As String) As String
+        Dim dt = Consultar(strBD, strSql)
+        Return If(dt.Rows.Count = 0, Nothing, Convert.ToString(dt.Rows(0)(0)).Trim)
+    End Function
+End Module
+
+Public Class Catalogos
+    Private ReadOnly bd As String
+
+    Public Sub New()
+        Preparar()
+        bd = modstrBDCnt
+    End Sub
+
+    ' J04 y J12: conceptos dados de alta, cambiados, listados y filtrados, impresos.
+    <Fact> Public Sub J04_J12_Conceptos()
+        Con_Forma(Of frmCnt_AltaConc)("mnuAltaConc_Click",
+            Sub(f)
+                f.txtCon.Text = "001" : f.txtDesc.Text = "PAGO DE NOMINA" : Boton(f, 8)
+                f.txtCon.Text = "002" : f.txtDesc.Text = "COMPRA" : Boton(f, 8)
+                f.txtCon.Text = "002" : Assert.Equal("COMPRA", f.txtDesc.Text) : f.txtDesc.Text = "COMPRA DE MERCANCIA" : Boton(f, 8)
+            End Sub)
+        Assert.Equal("COMPRA DE MERCANCIA", Valor(bd, "SELECT CntCon_Nombre FROM CntCon WHERE CntCon_Clave='002'"))
+        Dim rpt = Reporte()
+        Dim intFiltrados As Integer
+        Con_Forma(Of frmCnt_ConsultaConc)("mnuRepCatConPol_Click",
+            Sub(f)
+                f.txtNombre.Text = "COM" : intFiltrados = CInt(f.lblReg.Text)
+                f.txtNombre.Text = "" : Boton(f, 6)
+            End Sub)
+        Assert.Equal(1, intFiltrados)
+        Assert.Equal({"001", "002"}, Columna(rpt(), "CntCon_Clave"))
+        Assert.Equal("cyrConceptos", rpt().GetType.Name)
+    End Sub
+
+    ' J03 y J10: tipos de póliza dados de alta, uno tomado de su consulta y cambiado, listados e impresos.
+    <Fact> Public Sub J03_J10_Tipos_de_poliza()
+        Con_Forma(Of frmCnt_AltaTipo)("mnuAltTipPol_Click",
+            Sub(f)
+                f.txtTip.Text = "DI" : f.txtDesc.Text = "DIARIO" : f.cmbTipSat.SelectedIndex = 2 : f.cmbTraSat.SelectedIndex = 3 : Boton(f, 4)
+                f.txtTip.Text = "EG" : f.txtDesc.Text = "EGRESO" : f.cmbTipSat.SelectedIndex = 1 : f.cmbTraSat.SelectedIndex = 0 : Boton(f, 4)
+                Al_Manejar(Of frmCnt_ConsultaTipPol)(Sub(c)
+                                                         c.grdTipPol.CurrentRowIndex = 1 : Boton(c, 4)
+                                                     End Sub)
+                Boton(f, 2)
+                Assert.Equal("EG", f.txtTip.Text) : Assert.Equal(1, f.cmbTipSat.SelectedIndex)
+                f.txtDesc.Text = "EGRESOS" : Boton(f, 4)
+            End Sub)
+        Assert.Equal("EGRESOS|2|0", Valor(bd, "SELECT CONCAT(CntTipPol_Nombre,'|',CntTipPol_TipSat,'|',CntTipPol_TraSat) FROM CntTipPol WHERE CntTipPol_Clave='EG'"))
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_ConsultaTipPol)("mnuRepCatTip_Click", Sub(f) Boton(f, 6))
+        Assert.Equal("cyrTipPol", rpt().GetType.Name)
+        Assert.Equal({"DI", "EG", "PA"}, Columna(rpt(), "aCve"))
+        Assert.Equal({"D", "E", "D"}, Columna(rpt(), "aTipSat"))
+        Assert.Equal({"N", "C", "M"}, Columna(rpt(), "aTraSat"))
+    End Sub
+
+    ' J05 y J11: centros de costo dados de alta, cambiados, filtrados e impresos.
+    <Fact> Public Sub J05_J11_Centros_de_costo()
+        Con_Forma(Of frmCnt_AltaCenCosto)("mnuAltCenCos_Click",
+            Sub(f)
+                f.txtCec.Text = "001" : f.txtNombre.Text = "ADMINISTRACION" : Boton(f, 4)
+                f.txtCec.Text = "002" : f.txtNombre.Text = "VENTA" : Boton(f, 4)
+                f.txtCec.Text = "002" : Assert.Equal("VENTA", f.txtNombre.Text) : f.txtNombre.Text = "VENTAS" : Boton(f, 4)
+            End Sub)
+        Assert.Equal("VENTAS", Valor(bd, "SELECT CntCec_Nombre FROM CntCec WHERE CntCec_Clave='002'"))
+        Dim rpt = Reporte()
+        Dim strFiltrados As String = ""
+        Con_Forma(Of frmCnt_ConsultaCec)("mnuRepCatCen_Click",
+            Sub(f)
+                f.txtNombre.Text = "VEN" : strFiltrados = f.lblReg.Text
+                f.txtNombre.Text = "" : Boton(f, 6)
+            End Sub)
+        Assert.Equal("1", strFiltrados)
+        Assert.Equal("cyrCec", rpt().GetType.Name)
+        Assert.Equal({"ADMINISTRACION", "VENTAS"}, Columna(rpt(), "CntCec_Nombre"))
+    End Sub
+
+    ' J06 y J13: encabezados de reportes personalizados dados de alta, cambiados, listados e impresos.
+    <Fact> Public Sub J06_J13_Reportes_personalizados()
+        Con_Forma(Of frmCnt_AltaRepPer)("mnuAltaRepPer_Click",
+            Sub(f)
+                f.txtRep.Text = "001" : f.txtDesc.Text = "GASTOS DE VENTA" : Boton(f, 8)
+                f.txtRep.Text = "002" : f.txtDesc.Text = "GASTOS" : Boton(f, 8)
+                f.txtRep.Text = "002" : Assert.Equal("GASTOS", f.txtDesc.Text) : f.txtDesc.Text = "GASTOS DE ADMINISTRACION" : Boton(f, 8)
+            End Sub)
+        Dim rpt = Reporte()
+        Dim strFiltrados As String = ""
+        Con_Forma(Of frmCnt_ConsultaRepPer)("mnuRepPer_Click",
+            Sub(f)
+                f.txtNombre.Text = "GASTOS DE A" : strFiltrados = CStr(CType(Campo(f, "davRepPer"), DataView).Count)
+                f.txtNombre.Text = "" : Boton(f, 6)
+            End Sub)
+        Assert.Equal("1", strFiltrados)
+        Assert.Equal("cyrRepCat", rpt().GetType.Name)
+        Assert.Equal({"GASTOS DE VENTA", "GASTOS DE ADMINISTRACION"}, Columna(rpt(), "aTit"))
+    End Sub
+
+    ' J07 y J14: encabezados de pólizas prototipo con su tipo, uno tomado de la consulta de tipos, listados e impresos.
+    <Fact> Public Sub J07_J14_Polizas_prototipo()
+        Con_Forma(Of frmCnt_AltaPolPro)("mnuAltaPolProt_Click",
+            Sub(f)
+                f.txtPol.Text = "001" : f.txtTipPol.Text = "PA" : f.txtDesc.Text = "APERTURA" : Boton(f, 8)
+                f.txtPol.Text = "002"
+                Al_Manejar(Of frmCnt_ConsultaTipPol)(Sub(c)
+                                                         c.grdTipPol.CurrentRowIndex = 0 : Boton(c, 4)
+                                                     End Sub)
+                Llamar(f, "mnuTipoPol_Click")
+                Assert.Equal("PA", f.txtTipPol.Text) : Assert.Equal("SALDOS INICIALES", f.lblTipPol.Text)
+                f.txtDesc.Text = "NOMINA QUINCENAL" : Boton(f, 8)
+            End Sub)
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_ConsultaPolPro)("mnuRepPolProt_Click", Sub(f) Boton(f, 6))
+        Assert.Equal("cyrPolPro", rpt().GetType.Name)
+        Assert.Equal({"APERTURA", "NOMINA QUINCENAL"}, Columna(rpt(), "aTit"))
+        Assert.Equal({"PA", "PA"}, Columna(rpt(), "aTip"))
+    End Sub
+End Class
