@@ -172,4 +172,90 @@ Public Class Catalogos
         Assert.Equal({"APERTURA", "NOMINA QUINCENAL"}, Columna(rpt(), "aTit"))
         Assert.Equal({"PA", "PA"}, Columna(rpt(), "aTip"))
     End Sub
+
+    ' J61: códigos agrupadores del SAT dados de alta, uno buscado en su consulta y cambiado, impresos desde la consulta.
+    <Fact> Public Sub J61_Codigos_agrupadores_SAT()
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_AltaSatCat)("mnuCeCtaCnt_Click",
+            Sub(f)
+                f.txtCve.Text = "101.01" : f.txtDesc.Text = "CAJA Y EFECTIVO" : f.txtNiv.Text = "2" : Boton(f, 8)
+                f.txtCve.Text = "102.01" : f.txtDesc.Text = "BANCOS" : f.txtNiv.Text = "2" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultarCatSat)(Sub(c)
+                                                          c.txtCve.Text = "102" : Boton(c, 4)
+                                                      End Sub)
+                Boton(f, 2)
+                Assert.Equal("BANCOS", f.txtDesc.Text)
+                f.txtDesc.Text = "BANCOS NACIONALES" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultarCatSat)(Sub(c) Boton(c, 6))
+                Boton(f, 2)
+            End Sub)
+        Assert.Equal("BANCOS NACIONALES|3|2", Valor(bd, "SELECT CONCAT(CntCatSat_Des,'|',CntCatSat_Sta,'|',CntCatSat_Niv) FROM CntCatSat WHERE CntCatSat_Cve='102.01'"))
+        Assert.Equal("cyrCatSat", rpt().GetType.Name)
+        Assert.Equal({"101.01", "102.01"}, Columna(rpt(), "aCve"))
+    End Sub
+
+    ' J62: monedas del SAT dadas de alta, una tomada de su consulta y cambiada, impresas desde la consulta.
+    <Fact> Public Sub J62_Monedas_SAT()
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_AltaSatMon)("mnuCeMon_Click",
+            Sub(f)
+                f.txtCve.Text = "MXN" : f.txtDesc.Text = "PESO MEXICANO" : Boton(f, 8)
+                f.txtCve.Text = "USD" : f.txtDesc.Text = "DOLAR" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultarCatMon)(Sub(c)
+                                                          c.txtNombre.Text = "DOL" : Boton(c, 4)
+                                                      End Sub)
+                Boton(f, 2)
+                Assert.Equal("USD", f.txtCve.Text)
+                f.txtDesc.Text = "DOLAR AMERICANO" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultarCatMon)(Sub(c) Boton(c, 6))
+                Boton(f, 2)
+            End Sub)
+        Assert.Equal("DOLAR AMERICANO", Valor(bd, "SELECT CntCatMon_Des FROM CntCatMon WHERE CntCatMon_Cve='USD'"))
+        Assert.Equal("cyrCatMon", rpt().GetType.Name)
+        Assert.Equal({"PESO MEXICANO", "DOLAR AMERICANO"}, Columna(rpt(), "aDes"))
+    End Sub
+
+    ' J63: bancos del SAT dados de alta, uno tomado de su consulta y cambiado, impresos desde la consulta.
+    <Fact> Public Sub J63_Bancos_SAT()
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_AltaSatBan)("mnuBan_Click",
+            Sub(f)
+                f.txtCve.Text = "002" : f.txtDesc.Text = "BANAMEX" : f.txtDesc2.Text = "BANCO NACIONAL DE MEXICO" : Boton(f, 8)
+                f.txtCve.Text = "012" : f.txtDesc.Text = "BBVA" : f.txtDesc2.Text = "BBVA MEXICO" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultarBcoSat)(Sub(c)
+                                                          c.txtCve.Text = "012" : Boton(c, 4)
+                                                      End Sub)
+                Boton(f, 2)
+                Assert.Equal("BBVA MEXICO", f.txtDesc2.Text)
+                f.txtDesc2.Text = "BBVA BANCOMER" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultarBcoSat)(Sub(c) Boton(c, 6))
+                Boton(f, 2)
+            End Sub)
+        Assert.Equal("BBVA BANCOMER", Valor(bd, "SELECT ChpSatBan_Des FROM ChpSatBan WHERE ChpSatBan_Cve='012'"))
+        Assert.Equal("cyrBancosSat", rpt().GetType.Name)
+        Assert.Equal({"BANAMEX", "BBVA"}, Columna(rpt(), "aNom"))
+    End Sub
+
+    ' J64: formas de pago del SAT: el catálogo 3.3 cargado con su botón, una cambiada, otra añadida, impresas desde la consulta.
+    <Fact> Public Sub J64_Formas_de_pago_SAT()
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_AltaSatMetPag)("mnuCeMetPag_Click",
+            Sub(f)
+                Boton(f, 16)
+                Al_Manejar(Of frmCnt_ConsultarMetPag)(Sub(c)
+                                                          c.txtNombre.Text = "Cheque" : Boton(c, 4)
+                                                      End Sub)
+                Boton(f, 2)
+                Assert.Equal("02", f.txtCve.Text)
+                f.txtDesc.Text = "CHEQUE NOMINATIVO" : Boton(f, 8)
+                f.txtCve.Text = "31" : f.txtDesc.Text = "INTERMEDIARIO PAGOS" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultarMetPag)(Sub(c) Boton(c, 6))
+                Boton(f, 2)
+            End Sub)
+        Assert.Contains("Catalogo actualizado...", Mensajes)
+        Assert.Equal("CHEQUE NOMINATIVO", Valor(bd, "SELECT CntMetPag_Des FROM CntMetPag WHERE CntMetPag_Cve='02'"))
+        Assert.Equal("cyrMetPag", rpt().GetType.Name)
+        Assert.Equal(22, rpt().Datos.Rows.Count)
+        Assert.Equal("INTERMEDIARIO PAGOS", Columna(rpt(), "aDes")(20))
+    End Sub
 End Class
