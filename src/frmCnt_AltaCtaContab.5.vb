@@ -388,7 +388,7 @@ Partial Public Class frmCnt_AltaCtaContab
                 grdCen.DataSource = davCec
                 ' The first row is selected only when the grid has a current row; an empty result
                 ' leaves it at -1.
-                If grdCen.CurrentRowIndex() <> -1 Then
+                If davCec.Count > 0 Then
                     grdCen.Select(0)
                 End If
             End If

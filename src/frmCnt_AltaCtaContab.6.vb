@@ -145,7 +145,7 @@ Partial Public Class frmCnt_AltaCtaContab
                     If Not bolExisteCnt Then
                         Do
                             strCtaCnt = strCtaContabBase & StrDup(4 - (Len(intNumCta.ToString)), "0") & intNumCta.ToString
-                            strCuenta = "SELECT * FROM CntCat WHERE CntCat_Clave = " & PreparaStr(strCtaCnt)
+                            strCuenta = "SELECT * FROM CntCat WHERE CntCat_Clave = " & PreparaStr(Mid(strCtaCnt, 1, 4) & " " & Mid(strCtaCnt, 5, 4) & " " & Mid(strCtaCnt, 9, 4) & " " & Mid(strCtaCnt, 13, 4))
                             Leer_CtaCnt()
                             If Not bolExisteCnt Then
                                 Exit Do
