@@ -51,6 +51,67 @@ Public Module Ayudas15
         Return Function() rpt
     End Function
 
+    ' Cuando se vea el diálogo de archivos dlg, escribe la ruta y oprime Abrir.
+    Public Sub Al_Abrir_Archivo(ByVal dlg As FileDialog, ByVal strRuta As String)
+        Const bf = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim frm = CType(GetType(CommonDialog).GetField("form", bf).GetValue(dlg), Form)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               If Not frm.Visible Then Return
+                               t.Stop()
+                               CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(dlg), ComboBox).Text = strRuta
+                               GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(dlg, {Nothing, EventArgs.Empty})
+                           End Sub
+        t.Start()
+    End Sub
+
+    ' Oprime una tecla en un control: corre su manejador KeyDown (el fallo sale con su propia pila).
+    Public Sub Tecla(ByVal f As Form, ByVal ctl As Control, ByVal tecla As Keys)
+        Try
+            f.GetType.GetMethod(ctl.Name & "_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {ctl, New KeyEventArgs(tecla)})
+        Catch ex As TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+        End Try
+    End Sub
+
+    ' Da de alta una cuenta en la forma de cuentas contables como el usuario: niveles, Enter, código SAT, nombre, Grabar.
+    Public Sub Cuenta(ByVal f As frmCnt_AltaCtaContab, ByVal strCta As String, ByVal strNom As String, Optional ByVal strCodAgr As String = "",
+                      Optional ByVal intTip As Integer = 0, Optional ByVal intNat As Integer = 0)
+        Dim niv = strCta.Split(" "c)
+        Dim cajas = {f.txtCc1, f.txtCc2, f.txtCc3, f.txtCc4}
+        For i = 0 To niv.Length - 1
+            cajas(i).Text = niv(i)
+        Next
+        If niv(0).Length < 4 Then
+            Tecla(f, f.txtCc1, Keys.Enter)
+        ElseIf niv.Length < 4 Then
+            Tecla(f, cajas(niv.Length), Keys.Enter)
+        End If
+        f.txtCodAgr.Text = strCodAgr : f.txtDesc.Text = strNom
+        If niv(0).Length = 4 AndAlso niv.Length = 1 Then f.cmbTip.SelectedIndex = intTip : f.cmbNat.SelectedIndex = intNat
+        Boton(f, 8)
+    End Sub
+
+    ' Los códigos SAT y el catálogo de cuentas de las pruebas, dados de alta con sus formas.
+    Public Sub Alta_Catalogo()
+        Con_Forma(Of frmCnt_AltaSatCat)("mnuCeCtaCnt_Click",
+            Sub(f)
+                For Each strCve In {"101.01", "102.01", "401.01", "601.01"}
+                    f.txtCve.Text = strCve : f.txtDesc.Text = "SAT " & strCve : Boton(f, 8)
+                Next
+            End Sub)
+        Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
+            Sub(f)
+                Cuenta(f, "1", "ACTIVO") : Cuenta(f, "11", "ACTIVO CIRCULANTE")
+                Cuenta(f, "1101", "CAJA", "101.01") : Cuenta(f, "1102", "BANCOS", "102.01")
+                Cuenta(f, "1102 0001", "BANAMEX", "102.01")
+                Cuenta(f, "4", "INGRESOS") : Cuenta(f, "41", "VENTAS")
+                Cuenta(f, "4101", "VENTAS NACIONALES", "401.01", 1, 1)
+                Cuenta(f, "5", "GASTOS") : Cuenta(f, "51", "GASTOS GENERALES")
+                Cuenta(f, "5101", "GASTOS DE ADMINISTRACION", "601.01", 1, 0)
+            End Sub)
+    End Sub
+
     Public Function Columna(ByVal rpt As ReportDocument, ByVal strCol As String) As String()
         Return rpt.Datos.Rows.Cast(Of DataRow).Select(Function(r) Convert.ToString(r(strCol)).Trim).ToArray
     End Function
@@ -257,5 +318,52 @@ Public Class Catalogos
         Assert.Equal("cyrMetPag", rpt().GetType.Name)
         Assert.Equal(22, rpt().Datos.Rows.Count)
         Assert.Equal("INTERMEDIARIO PAGOS", Columna(rpt(), "aDes")(20))
+    End Sub
+
+    ' J02: el catálogo de cuentas en cuatro niveles con tipo, naturaleza y código SAT; subcuentas importadas de un CSV.
+    <Fact> Public Sub J02_Catalogo_de_cuentas_e_importacion()
+        Alta_Catalogo()
+        Dim strCsv = IO.Path.Combine(IO.Path.GetTempPath(), "cuentas15.csv")
+        IO.File.WriteAllLines(strCsv, {"Cuenta,Nombre,Codigo", ",BBVA,102.01", "1102001001,BANAMEX CHEQUES,102.01"})
+        Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
+            Sub(f)
+                f.txtCc1.Text = "1102" : Tecla(f, f.txtCc2, Keys.Enter)
+                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strCsv)
+                Boton(f, 21)
+            End Sub)
+        Assert.Contains(Mensajes, Function(m) m.StartsWith("Desea dar de alta 2 cuentas contables"))
+        Assert.Contains("Fueron registradas 2 cuentas", Mensajes)
+        Dim dt = Consultar(bd, "SELECT CntCat_Clave, CntCat_Nombre, CntCat_Tip, CntCat_Nat, CntCat_CodAgr, CntCat_Mon FROM CntCat ORDER BY CntCat_Clave")
+        Assert.Equal({"1", "11", "1101", "1102", "1102 0001", "1102 0001 0001", "1102 0002", "4", "41", "4101", "5", "51", "5101"},
+                     dt.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString.Trim))
+        Assert.Equal("VENTAS NACIONALES|1|1|401.01|MXN", String.Join("|", dt.Rows(9).ItemArray.Skip(1).Select(Function(v) v.ToString.Trim)))
+        Assert.Equal("BANAMEX|0|0|102.01|MXN", String.Join("|", dt.Rows(4).ItemArray.Skip(1).Select(Function(v) v.ToString.Trim)))
+        Assert.Equal("BBVA", dt.Rows(6)(1).ToString.Trim)
+    End Sub
+
+    ' J09: el catálogo de cuentas listado, filtrado por resultados e impreso; tomado como consulta desde la forma de cuentas.
+    <Fact> Public Sub J09_Listado_de_cuentas()
+        Alta_Catalogo()
+        Dim rpt = Reporte()
+        Dim strFiltrados As String = ""
+        Con_Forma(Of frmCnt_ConsultaCuentas)("mnuRepCatCue_Click",
+            Sub(f)
+                f.cmbBalRes.SelectedIndex = 2 : strFiltrados = f.lblReg.Text
+                f.cmbBalRes.SelectedIndex = 0 : Boton(f, 6)
+            End Sub)
+        Assert.Equal("2", strFiltrados)
+        Assert.Equal("cyrCuentas", rpt().GetType.Name)
+        Assert.Equal({"1101", "1102", "1102 0001", "4101", "5101"}, Columna(rpt(), "aCve"))
+        Assert.Equal("EMPRESA DE PRUEBA", rpt().Parametros("NombreEmpresa"))
+        Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
+            Sub(f)
+                Al_Manejar(Of frmCnt_ConsultaCuentas)(Sub(c)
+                                                          c.txtNombre.Text = "BANAMEX" : Boton(c, 4)
+                                                      End Sub)
+                Boton(f, 2)
+                Assert.Equal("0001", f.txtCc2.Text) : Assert.Equal("BANAMEX", f.txtDesc.Text) : Assert.Equal("102.01", f.txtCodAgr.Text)
+                f.txtDesc.Text = "BANAMEX CUENTA 1234" : Boton(f, 8)
+            End Sub)
+        Assert.Equal("BANAMEX CUENTA 1234", Valor(bd, "SELECT CntCat_Nombre FROM CntCat WHERE CntCat_Clave='1102 0001'"))
     End Sub
 End Class
