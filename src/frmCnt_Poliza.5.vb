@@ -333,19 +333,19 @@ Partial Public Class frmCnt_Poliza
                         ' aCA "0" puts the amount on the debit side; any other value puts it on
                         ' the credit side.
                         If strCA = "0" Then
-                            davCdx(grdCdx.CurrentRowIndex)("aDeb") = decTem
+                            davCdx(intPol)("aDeb") = decTem
                         Else
-                            davCdx(grdCdx.CurrentRowIndex)("aHab") = decTem
+                            davCdx(intPol)("aHab") = decTem
                         End If
 
                         Nombre_Mes()
                         ' Annual depreciation is labelled with the year only; monthly depreciation
                         ' is labelled with the month name and the year.
                         If chkDepA.Checked Then
-                            davCdx(grdCdx.CurrentRowIndex)("aDes") = _
+                            davCdx(intPol)("aDes") = _
                             "DEPRECIACION  " + modAno
                         Else
-                            davCdx(grdCdx.CurrentRowIndex)("aDes") = _
+                            davCdx(intPol)("aDes") = _
                             "DEPRECIACION  " + strNomMes + " / " + modAno
                         End If
                     Catch ex As Exception
@@ -363,16 +363,16 @@ Partial Public Class frmCnt_Poliza
                 decTem = decTotTot
                 strCA = dr3("aCA")
                 If strCA = "0" Then
-                    davCdx(grdCdx.CurrentRowIndex)("aDeb") = decTem
+                    davCdx(intIndex)("aDeb") = decTem
                 Else
-                    davCdx(grdCdx.CurrentRowIndex)("aHab") = decTem
+                    davCdx(intIndex)("aHab") = decTem
                 End If
                 Nombre_Mes()
                 If chkDepA.Checked Then
-                    davCdx(grdCdx.CurrentRowIndex)("aDes") = _
+                    davCdx(intIndex)("aDes") = _
                     "DEPRECIACION  " + modAno
                 Else
-                    davCdx(grdCdx.CurrentRowIndex)("aDes") = _
+                    davCdx(intIndex)("aDes") = _
                     "DEPRECIACION  " + strNomMes + " / " + modAno
                 End If
             Catch ex As Exception
@@ -499,41 +499,41 @@ Partial Public Class frmCnt_Poliza
                     If txtTip.Text = "CV" Or txtTip.Text = "PV" Then
                         strCA = dr3("aCA")
                         If strCA = "0" Then
-                            davCdx(grdCdx.CurrentRowIndex)("aDeb") = decTem
+                            davCdx(intI)("aDeb") = decTem
                             decSumDeb = decSumDeb + decTem
                         Else
-                            davCdx(grdCdx.CurrentRowIndex)("aHab") = decTem
+                            davCdx(intI)("aHab") = decTem
                             decSumHab = decSumHab + decTem
                         End If
                     Else
                         If strNat = "0" Then
                             strTem = modImpIntVta(Val(strNum)).ToString
-                            davCdx(grdCdx.CurrentRowIndex)("aDeb") = decTem
+                            davCdx(intI)("aDeb") = decTem
                             decSumDeb = decSumDeb + decTem
                         Else
-                            davCdx(grdCdx.CurrentRowIndex)("aHab") = decTem
+                            davCdx(intI)("aHab") = decTem
                             decSumHab = decSumHab + decTem
                         End If
                     End If
                     ' imprime la descripcion para CV y PV
                     If txtTip.Text = "CV" Or txtTip.Text = "PV" Then
-                        strDes = davCdx(grdCdx.CurrentRowIndex)("aDes")
+                        strDes = davCdx(intI)("aDes")
                         Nombre_Mes()
                         Select Case txtTip.Text
                             Case "CV"
-                                davCdx(grdCdx.CurrentRowIndex)("aDes") = strMsgCtoVta + strDes.Trim + "  " + _
+                                davCdx(intI)("aDes") = strMsgCtoVta + strDes.Trim + "  " + _
                                                                          strNomMes + " / " + modAno
                             Case "PV"
-                                davCdx(grdCdx.CurrentRowIndex)("aDes") = modConVta + "  " + _
+                                davCdx(intI)("aDes") = modConVta + "  " + _
                                                                          modFecha.Value.ToShortDateString
                                 If mMet = 2 Then
                                     If Mid(modVecCnt, 28, 1) = "1" Then
                                         If mFolios = "" Then
-                                            davCdx(grdCdx.CurrentRowIndex)("aDes") = modConVta + "  " + _
+                                            davCdx(intI)("aDes") = modConVta + "  " + _
                                                                                      modFecha.Value.ToShortDateString
                                         Else
                                             If Mid(modVecCnt, 28, 1) = "1" Then
-                                                davCdx(grdCdx.CurrentRowIndex)("aDes") = modConVta + "  " + _
+                                                davCdx(intI)("aDes") = modConVta + "  " + _
                                                                                          modFecha.Value.ToShortDateString + " - Factura " + mFolios
                                             End If
                                         End If

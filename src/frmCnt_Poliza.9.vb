@@ -552,7 +552,7 @@ Partial Public Class frmCnt_Poliza
 
                 grdCdx.CurrentRowIndex = intI
 
-                modCtaDot = davCdx(grdCdx.CurrentRowIndex)("aCta")
+                modCtaDot = davCdx(intI)("aCta")
 
                 Try
                     strCntDot = "SELECT * FROM CntDot WHERE CntDot_Cta = @Cta"
