@@ -320,6 +320,7 @@ Public Class Session
     End Function
 
     Sub Run(t As List(Of Tok), prm As Dictionary(Of String, Object))
+        If t(0).Iz("INSERT") Then t = NoIdentity(t)
         Dim sql = Tr(t, prm), k = t(0).U
         Dim ti = t.FindIndex(Function(x) x.Iz("INTO") OrElse x.Iz("UPDATE") OrElse x.Iz("INSERT"))
         LastTable = If(ti >= 0 AndAlso ti + 1 < t.Count, If(t(ti + 1).Iz("INTO"), If(ti + 2 < t.Count, t(ti + 2).T, ""), t(ti + 1).T), "")
@@ -347,6 +348,19 @@ Public Class Session
             End If
         End Using
     End Sub
+
+    ' INSERT [INTO] T VALUES/SELECT without a column list leaves out T's IDENTITY column, as on SQL Server.
+    Function NoIdentity(t As List(Of Tok)) As List(Of Tok)
+        Dim n = If(t.Count > 1 AndAlso t(1).Iz("INTO"), 2, 1)
+        While n + 2 < t.Count AndAlso t(n + 1).T = "." : n += If(t(n + 2).T = ".", 3, 2) : End While
+        If n + 1 >= t.Count OrElse Not (t(n + 1).Iz("VALUES") OrElse t(n + 1).Iz("SELECT")) Then Return t
+        Using c As New MySqlCommand("SELECT IF(MAX(EXTRA LIKE '%auto_increment%'), GROUP_CONCAT(IF(EXTRA LIKE '%auto_increment%', NULL, CONCAT('`', COLUMN_NAME, '`')) ORDER BY ORDINAL_POSITION), NULL) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @n", My)
+            c.Parameters.AddWithValue("@n", t(n).T)
+            Dim cols = TryCast(c.ExecuteScalar(), String)
+            If cols IsNot Nothing Then t = t.ToList : t.InsertRange(n + 1, TSql.Tokenize("(" & cols & ")"))
+        End Using
+        Return t
+    End Function
 
     Function Scalar(e As List(Of Tok), prm As Dictionary(Of String, Object)) As Object
         e = e.ToList : e.Insert(0, New Tok("W"c, "SELECT"))
