@@ -199,6 +199,16 @@ Public Module TSql
             If t(i).K = "S"c Then t(i) = New Tok("S"c, DateLit(t(i).T))
             If t(i).K = "W"c AndAlso t(i).T.StartsWith("#") Then t(i) = New Tok("Q"c, t(i).T)   ' #temp table
         Next
+        Dim hv = t.FindIndex(Function(z) z.Iz("HAVING")), fr = t.FindIndex(Function(z) z.Iz("FROM"))
+        If hv > 0 AndAlso fr > 0 AndAlso t(0).Iz("SELECT") Then   ' HAVING f(col): MariaDB takes the select item's alias there
+            For Each it In Commas(t, 1, fr)
+                Dim a = it.Count - 2
+                If a < 2 OrElse Not it(a).Iz("AS") Then Continue For
+                For j = t.Count - a To hv + 1 Step -1
+                    If Enumerable.Range(0, a).All(Function(m) String.Equals(t(j + m).T, it(m).T, StringComparison.OrdinalIgnoreCase)) Then t.RemoveRange(j, a) : t.Insert(j, it(a + 1))
+                Next
+            Next
+        End If
         Dim into = If(t.Count > 0 AndAlso t(0).Iz("SELECT"), t.FindIndex(Function(z) z.Iz("INTO")), -1)
         If into > 0 AndAlso into + 1 < t.Count Then   ' SELECT ... INTO x FROM -> CREATE TABLE x AS SELECT ... FROM
             Dim nm = t(into + 1)
