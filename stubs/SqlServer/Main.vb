@@ -11,7 +11,8 @@ Imports System.Threading
 
 Module Main
     ' TDS_MARIADB_SOCKET names another MariaDB socket (e.g. a private server for a parallel test run).
-    Public ReadOnly CnStr As String = "Server=" & If(Environment.GetEnvironmentVariable("TDS_MARIADB_SOCKET"), "/run/mysqld/mysqld.sock") & ";Protocol=Unix;User ID=root;Pooling=false;AllowUserVariables=true;UseAffectedRows=false;GuidFormat=None;CharacterSet=utf8mb4;DefaultCommandTimeout=0"
+    Public ReadOnly Sock As String = If(Environment.GetEnvironmentVariable("TDS_MARIADB_SOCKET"), "/run/mysqld/mysqld.sock")
+    Public ReadOnly CnStr As String = "Server=" & Sock & ";Protocol=Unix;User ID=root;Pooling=false;AllowUserVariables=true;UseAffectedRows=false;GuidFormat=None;CharacterSet=utf8mb4;DefaultCommandTimeout=0"
     Public Const SqlMode = "MSSQL,PAD_CHAR_TO_FULL_LENGTH,NO_BACKSLASH_ESCAPES,STRICT_ALL_TABLES,ERROR_FOR_DIVISION_BY_ZERO,NO_ENGINE_SUBSTITUTION"
     Public DataDir As String
     Public Sessions As New Dictionary(Of Integer, Session)

@@ -608,7 +608,11 @@ Public Class Session
         Dim f = Files(real)
         If f(0) Is Nothing Then f = {Path.Combine(DataDir, real & "_Data.MDF"), Path.Combine(DataDir, real & "_Log.LDF")}
         Directory.CreateDirectory(Path.GetDirectoryName(f(0)))
-        Tool("mariadb-dump", "--skip-comments --skip-lock-tables --result-file=""" & f(0) & """ """ & real & """", Nothing)
+        Try
+            Tool("mariadb-dump", "--skip-comments --skip-lock-tables --result-file=""" & f(0) & """ """ & real & """", Nothing)
+        Catch
+            File.Delete(f(0)) : Throw
+        End Try
         File.WriteAllText(f(1), "-- log file of " & real & " (SQL Server stand-in: the data file holds the whole database)" & vbLf)
         Exec1("DROP DATABASE `" & real & "`")
         Exec1("DELETE FROM master.tds_files WHERE name = @p0", real)
@@ -646,7 +650,7 @@ Public Class Session
     End Function
 
     Shared Sub Tool(exe As String, args As String, input As String)
-        Dim pi As New ProcessStartInfo(exe, args) With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardInput = input IsNot Nothing}
+        Dim pi As New ProcessStartInfo(exe, "--socket=""" & Sock & """ " & args) With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardInput = input IsNot Nothing}
         Using p = Process.Start(pi)
             If input IsNot Nothing Then
                 Using fs = File.OpenRead(input) : fs.CopyTo(p.StandardInput.BaseStream) : End Using
