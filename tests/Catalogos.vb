@@ -35,9 +35,10 @@ Public Module Ayudas15
                End Sub
     End Function
 
-    ' Oprime el botón N de la barra de la forma.
+    ' Oprime el botón N de la barra de la forma (que debe estar activo, como para el usuario).
     Public Sub Boton(ByVal f As Form, ByVal intBoton As Integer)
         Dim tba = CType(f.GetType.GetProperty("tbaPrincipal", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolBar)
+        Assert.True(tba.Buttons(intBoton).Enabled, f.Name & ": botón " & intBoton & " inactivo")
         Llamar(f, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(intBoton)))
     End Sub
 
@@ -96,7 +97,7 @@ Public Module Ayudas15
     Public Sub Alta_Catalogo()
         Con_Forma(Of frmCnt_AltaSatCat)("mnuCeCtaCnt_Click",
             Sub(f)
-                For Each strCve In {"101.01", "102.01", "401.01", "601.01"}
+                For Each strCve In {"101.01", "102.01", "301.01", "401.01", "601.01"}
                     f.txtCve.Text = strCve : f.txtDesc.Text = "SAT " & strCve : Boton(f, 8)
                 Next
             End Sub)
@@ -104,11 +105,42 @@ Public Module Ayudas15
             Sub(f)
                 Cuenta(f, "1", "ACTIVO") : Cuenta(f, "11", "ACTIVO CIRCULANTE")
                 Cuenta(f, "1101", "CAJA", "101.01") : Cuenta(f, "1102", "BANCOS", "102.01")
-                Cuenta(f, "1102 0001", "BANAMEX", "102.01")
+                Cuenta(f, "1101 0001", "CAJA GENERAL", "101.01") : Cuenta(f, "1102 0001", "BANAMEX", "102.01")
+                Cuenta(f, "3", "CAPITAL") : Cuenta(f, "31", "CAPITAL CONTABLE")
+                Cuenta(f, "3101", "RESULTADOS", "301.01", 0, 1) : Cuenta(f, "3101 0001", "RESULTADO DEL EJERCICIO", "301.01")
                 Cuenta(f, "4", "INGRESOS") : Cuenta(f, "41", "VENTAS")
-                Cuenta(f, "4101", "VENTAS NACIONALES", "401.01", 1, 1)
+                Cuenta(f, "4101", "VENTAS NACIONALES", "401.01", 1, 1) : Cuenta(f, "4101 0001", "MOSTRADOR", "401.01")
                 Cuenta(f, "5", "GASTOS") : Cuenta(f, "51", "GASTOS GENERALES")
-                Cuenta(f, "5101", "GASTOS DE ADMINISTRACION", "601.01", 1, 0)
+                Cuenta(f, "5101", "GASTOS DE ADMINISTRACION", "601.01", 1, 0) : Cuenta(f, "5101 0001", "PAPELERIA", "601.01")
+                Cuenta(f, "5101 0002", "DIFERENCIAS POR REDONDEO", "601.01")
+            End Sub)
+    End Sub
+
+    ' Captura una póliza como el usuario: tipo, descripción y, por renglón "cuenta|concepto|cargo|abono", la cuenta
+    ' nivel por nivel, el concepto y el importe con Enter; luego Grabar.
+    Public Sub Poliza(ByVal f As frmCnt_Poliza, ByVal strTip As String, ByVal strDesc As String, ParamArray renglones() As String)
+        f.txtTip.Text = strTip : f.txtConcPol.Text = strDesc
+        For Each strRen In renglones
+            Dim r = strRen.Split("|"c), niv = r(0).Split(" "c)
+            f.txtCc1.Text = niv(0) : f.txtCc2.Text = niv(1)
+            Tecla(f, f.txtCc3, Keys.Enter)
+            f.txtConc.Text = r(1)
+            f.txtDebe.Text = r(2) : Tecla(f, f.txtDebe, Keys.Enter)
+            If Val(r(2)) = 0 Then f.txtHaber.Text = r(3) : Tecla(f, f.txtHaber, Keys.Enter)
+        Next
+        Boton(f, 22)
+    End Sub
+
+    ' Un tipo de póliza de diario y dos pólizas de enero: una venta y un gasto.
+    Public Sub Alta_Polizas()
+        Con_Forma(Of frmCnt_AltaTipo)("mnuAltTipPol_Click",
+            Sub(f)
+                f.txtTip.Text = "DI" : f.txtDesc.Text = "DIARIO" : f.cmbTipSat.SelectedIndex = 2 : f.cmbTraSat.SelectedIndex = 3 : Boton(f, 4)
+            End Sub)
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                Poliza(f, "DI", "VENTA DE CONTADO", "1101 0001|COBRO|1160|0", "4101 0001|VENTA||1160")
+                Poliza(f, "DI", "COMPRA DE PAPELERIA", "5101 0001|HOJAS|250|0", "1102 0001|PAGO||250")
             End Sub)
     End Sub
 
@@ -127,6 +159,7 @@ Public Class Catalogos
 
     Public Sub New()
         Preparar()
+        modCnx = "0"   ' la conexión local, como la deja la cadena de licencia
         bd = modstrBDCnt
     End Sub
 
@@ -334,11 +367,11 @@ Public Class Catalogos
         Assert.Contains(Mensajes, Function(m) m.StartsWith("Desea dar de alta 2 cuentas contables"))
         Assert.Contains("Fueron registradas 2 cuentas", Mensajes)
         Dim dt = Consultar(bd, "SELECT CntCat_Clave, CntCat_Nombre, CntCat_Tip, CntCat_Nat, CntCat_CodAgr, CntCat_Mon FROM CntCat ORDER BY CntCat_Clave")
-        Assert.Equal({"1", "11", "1101", "1102", "1102 0001", "1102 0001 0001", "1102 0002", "4", "41", "4101", "5", "51", "5101"},
+        Assert.Equal({"1", "11", "1101", "1101 0001", "1102", "1102 0001", "1102 0001 0001", "1102 0002", "3", "31", "3101", "3101 0001", "4", "41", "4101", "4101 0001", "5", "51", "5101", "5101 0001", "5101 0002"},
                      dt.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString.Trim))
-        Assert.Equal("VENTAS NACIONALES|1|1|401.01|MXN", String.Join("|", dt.Rows(9).ItemArray.Skip(1).Select(Function(v) v.ToString.Trim)))
-        Assert.Equal("BANAMEX|0|0|102.01|MXN", String.Join("|", dt.Rows(4).ItemArray.Skip(1).Select(Function(v) v.ToString.Trim)))
-        Assert.Equal("BBVA", dt.Rows(6)(1).ToString.Trim)
+        Assert.Equal("VENTAS NACIONALES|1|1|401.01|MXN", String.Join("|", dt.Rows(14).ItemArray.Skip(1).Select(Function(v) v.ToString.Trim)))
+        Assert.Equal("BANAMEX|0|0|102.01|MXN", String.Join("|", dt.Rows(5).ItemArray.Skip(1).Select(Function(v) v.ToString.Trim)))
+        Assert.Equal("BBVA", dt.Rows(7)(1).ToString.Trim)
     End Sub
 
     ' J09: el catálogo de cuentas listado, filtrado por resultados e impreso; tomado como consulta desde la forma de cuentas.
@@ -351,9 +384,9 @@ Public Class Catalogos
                 f.cmbBalRes.SelectedIndex = 2 : strFiltrados = f.lblReg.Text
                 f.cmbBalRes.SelectedIndex = 0 : Boton(f, 6)
             End Sub)
-        Assert.Equal("2", strFiltrados)
+        Assert.Equal("5", strFiltrados)
         Assert.Equal("cyrCuentas", rpt().GetType.Name)
-        Assert.Equal({"1101", "1102", "1102 0001", "4101", "5101"}, Columna(rpt(), "aCve"))
+        Assert.Equal({"1101", "1101 0001", "1102", "1102 0001", "3101", "3101 0001", "4101", "4101 0001", "5101", "5101 0001", "5101 0002"}, Columna(rpt(), "aCve"))
         Assert.Equal("EMPRESA DE PRUEBA", rpt().Parametros("NombreEmpresa"))
         Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
             Sub(f)
@@ -366,4 +399,5 @@ Public Class Catalogos
             End Sub)
         Assert.Equal("BANAMEX CUENTA 1234", Valor(bd, "SELECT CntCat_Nombre FROM CntCat WHERE CntCat_Clave='1102 0001'"))
     End Sub
+
 End Class
