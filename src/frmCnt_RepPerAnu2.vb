@@ -142,15 +142,15 @@ Partial Public Class frmCnt_RepPerAnu2
                             strSig = Mid(strX, 1, 1)
                             strX = Mid(strX, 2)
                         End If
-                        If strX.Trim <> "" Then Sumar_Cuenta(strX.Trim, IIf(strSig = "-", -1, 1))
+                        If strX.Trim <> "" Then Sumar_Cuenta(strX.Trim, If(strSig = "-", -1, 1))
                     Next
                     Guardar_SubTot(strNum)
                 Case 2
                     For intJ = 1 To (Len(strFor) + 1) \ 3
                         strX = Mid(strFor, 3 * (intJ - 1) + 1, 2)
-                        strSig = IIf(intJ = 1, "+", Mid(strFor, 3 * (intJ - 1), 1))
+                        strSig = If(intJ = 1, "+", Mid(strFor, 3 * (intJ - 1), 1))
                         For intM = 1 To 12
-                            decVal(intM) += IIf(strSig = "-", -1, 1) * decSubTot(Val(strX), intM)
+                            decVal(intM) += If(strSig = "-", -1, 1) * decSubTot(Val(strX), intM)
                         Next
                     Next
                     Guardar_SubTot(strNum)
@@ -213,7 +213,7 @@ Partial Public Class frmCnt_RepPerAnu2
         Do While darSum.Read
             intM = CInt(darSum("aMes"))
             If intM >= 1 And intM <= 12 Then
-                decVal(intM) += intSig * (CDec(IIf(IsDBNull(darSum("aDeb")), 0, darSum("aDeb"))) - CDec(IIf(IsDBNull(darSum("aHab")), 0, darSum("aHab"))))
+                decVal(intM) += intSig * (CDec(If(IsDBNull(darSum("aDeb")), 0, darSum("aDeb"))) - CDec(If(IsDBNull(darSum("aHab")), 0, darSum("aHab"))))
             End If
         Loop
         darSum.Close()
