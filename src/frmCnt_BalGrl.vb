@@ -352,7 +352,8 @@ Public Class frmCnt_BalGrl
     Private Sub Exhibe_Activo()
 
         Try
-            dasAct.Clear()
+            ' Unbound while refilled: Mono's DataGrid keeps the rows of the old fill otherwise.
+            grdAct.DataSource = Nothing : dasAct.Clear()
             ' The same connection object is reused after Dispose. Each caller therefore sets
             ' ConnectionString again before Open.
             cnnBDCntAct.ConnectionString = modstrcnnBDCnt
@@ -404,7 +405,7 @@ Public Class frmCnt_BalGrl
     Private Sub Exhibe_Pasivo()
 
         Try
-            dasPas.Clear()
+            grdPas.DataSource = Nothing : dasPas.Clear()
             cnnBDCntPas.ConnectionString = modstrcnnBDCnt
             cnnBDCntPas.Open()
             strPas = "EXEC sp_BalGrlRub " & PreparaStr("2") & "," & PreparaStr(strMesOpe) & "," & PreparaStr("-1")
@@ -447,7 +448,7 @@ Public Class frmCnt_BalGrl
     Private Sub Exhibe_Capital()
 
         Try
-            dasCap.Clear()
+            grdCap.DataSource = Nothing : dasCap.Clear()
             cnnBDCntCap.ConnectionString = modstrcnnBDCnt
             cnnBDCntCap.Open()
             strCap = "EXEC sp_BalGrlRub " & PreparaStr("3") & "," & PreparaStr(strMesOpe) & "," & PreparaStr("-1")

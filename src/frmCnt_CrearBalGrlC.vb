@@ -171,7 +171,7 @@ Public Class frmCnt_CrearBalGrlC
         Cargar_Combos()
         Proceso_inicializar()
         Exhibe_Grid()
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If davCdx.Count > 0 Then
             grdCdx.Select(0)
         End If
         lblNomMes.Text = modNomMes

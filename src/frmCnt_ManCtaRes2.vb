@@ -118,7 +118,7 @@ Public Class frmCnt_ManCtaRes2
                 txtCc1.Focus()
             Case 4  'grabar
                 Try
-                    modCtaCntDep = (txtCc1.Text + " " + txtCc2.Text + " " + txtCc3.Text + " " + txtCc4.Text).Trim
+                    modCtaRes = (txtCc1.Text + " " + txtCc2.Text + " " + txtCc3.Text + " " + txtCc4.Text).Trim
                     modNomCtaCntDep = lblDesc.Text
                     Grabar_parametros()
 
