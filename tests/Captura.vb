@@ -124,7 +124,8 @@ Public Class Contabilidad
     ' Deja correr los procesos en segundo plano de la forma hasta que se cumpla la condición (20 s a lo más).
     Public Shared Sub Esperar(ByVal cond As Func(Of Boolean))
         Dim t = Now
-        Do Until cond() OrElse (Now - t).TotalSeconds > 20
+        Do Until cond()
+            If (Now - t).TotalSeconds > 20 Then Throw New TimeoutException("El proceso de la forma no terminó")
             Application.DoEvents() : Threading.Thread.Sleep(10)
         Loop
     End Sub
@@ -142,6 +143,7 @@ Public Class Contabilidad
 
     Public Shared Sub Boton(ByVal f As Form, ByVal i As Integer)
         Dim tba = CType(Campo(f, "_tbaPrincipal"), ToolBar)
+        Assert.True(tba.Buttons(i).Enabled, f.Name & ": botón " & i & " inactivo")
         Llamar(f, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(i)))
     End Sub
 

@@ -1,10 +1,19 @@
 Imports CrystalDecisions.CrystalReports.Engine
+Imports System.Linq
 
-' Un trabajo por prueba, abierto desde su opción del menú sobre los datos de Contabilidad (tests/Captura.vb).
+' Un trabajo por prueba, abierto desde su opción del menú sobre los datos de Contabilidad (tests/Captura.vb);
+' los botones se oprimen sólo si están activos, y los totales se comparan con las pólizas capturadas.
 <Collection("Contabilidad")>
 Public Class Reportes
+    Implements IDisposable
+
     Public Sub New()
         modMesOpe = "01" : Mensajes.Clear()
+    End Sub
+
+    ' Un trabajo corrido como lo corre el usuario no muestra ningún mensaje (ni de error).
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Assert.Empty(Mensajes)
     End Sub
 
     <Fact> Public Sub J15_Diario_general()
@@ -95,6 +104,42 @@ Public Class Reportes
         Assert.Equal({5000D, 0D, 5000D}, Columna(rep, "aTot1", 3))
         Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "aTot2", 3))
         Assert.Equal({13000D, 0D, 3000D, 10000D}, Columna(graf, "aTot", 4))
+    End Sub
+
+    <Fact> Public Sub J21_Estado_de_resultados_anual()
+        Dim rep As ReportDocument = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_EdoResAnu2)("mnuRepResAnu_Click",
+            Sub(f)
+                f.cmbMes.SelectedIndex = 1
+                Contabilidad.Boton(f, 8)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 2)
+            End Sub)
+        Assert.Equal({8000D, 3000D, 5000D}, Columna(rep, "Ene", 3))
+        Assert.Equal({5000D, 0D, 5000D}, Columna(rep, "Feb", 3))
+        Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "Tot", 3))
+    End Sub
+
+    <Fact> Public Sub J22_Una_poliza()
+        Dim rep As ReportDocument = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultaPol)("mnuPolUna_Click",
+            Sub(f)
+                Dim dav = CType(Campo(f, "davPol"), DataView)
+                f.grdPol.CurrentRowIndex = Enumerable.Range(0, dav.Count).First(Function(i) CStr(dav(i)("aPol")) = "DI000002")
+                rep = Contabilidad.Imprimir(f, 6)
+            End Sub)
+        Assert.Equal(2, rep.Datos.Rows.Count)
+        Assert.Equal(8000D, Contabilidad.Suma(rep, "aDeb")) : Assert.Equal(8000D, Contabilidad.Suma(rep, "aHab"))
+    End Sub
+
+    <Fact> Public Sub J23_Todas_las_polizas_detalle()
+        Dim rep As ReportDocument = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPols)("mnuPolDet_Click",
+            Sub(f)
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Assert.Equal(8, rep.Datos.Rows.Count)
+        Assert.Equal(71000D, Contabilidad.Suma(rep, "aDeb")) : Assert.Equal(71000D, Contabilidad.Suma(rep, "aHab"))
     End Sub
 
     Private Function Columna(ByVal rep As ReportDocument, ByVal strCol As String, ByVal n As Integer) As Decimal()
