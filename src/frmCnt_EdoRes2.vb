@@ -257,7 +257,8 @@ Partial Public Class frmCnt_EdoRes2
     End Sub
     Private Sub Exhibe_Grid()
         Try
-            dasCdx.Clear()
+            ' Unbound while refilled: Mono's DataGrid keeps the rows of the old fill otherwise.
+            grdCdx.DataSource = Nothing : dasCdx.Clear()
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
             strCdx = _

@@ -777,8 +777,9 @@ Public Class frmCnt_EdoResAnu2
 
     Private Sub Exhibe_Grid()
         Try
-            ' Clear first so that Fill does not add the rows again to those of a previous load.
-            dasCdx.Clear()
+            ' Clear first so that Fill does not add the rows again to those of a previous load. Unbound
+            ' while refilled: Mono's DataGrid keeps the rows of the old fill otherwise.
+            grdCdx.DataSource = Nothing : dasCdx.Clear()
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
             strCdx = "SELECT * FROM vwResAnual ORDER BY aOrd"
