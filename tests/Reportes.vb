@@ -142,6 +142,41 @@ Public Class Reportes
         Assert.Equal(71000D, Contabilidad.Suma(rep, "aDeb")) : Assert.Equal(71000D, Contabilidad.Suma(rep, "aHab"))
     End Sub
 
+    ' Resumen de enero: una línea por póliza; el archivo de texto lleva una línea P por póliza y una M por movimiento.
+    <Fact> Public Sub J24_Todas_las_polizas_resumen()
+        Dim rep As ReportDocument = Nothing, strDeb = "", strHab = ""
+        Dim strDir = Mid(CurDir(), 1, 2) & "\SierraDocs\Contabilidad"
+        IO.Directory.CreateDirectory(strDir)
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click",
+            Sub(f)
+                strDeb = f.lblDeb.Text : strHab = f.lblHab.Text
+                rep = Contabilidad.Imprimir(f, 4)
+                Contabilidad.Boton(f, 10)
+            End Sub)
+        Assert.Equal("71,000.00", strDeb) : Assert.Equal(strDeb, strHab)
+        Assert.Equal({"DI000001", "DI000002", "PA000001"}, rep.Datos.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("aPol"))).ToArray)
+        Assert.Equal(71000D, Contabilidad.Suma(rep, "aDeb"))
+        Dim lineas = IO.File.ReadAllLines(strDir & "\P012026.txt")
+        Assert.Equal(3, lineas.Count(Function(l) l.StartsWith("P ")))
+        Assert.Equal(8, lineas.Count(Function(l) l.StartsWith("M ")))
+        Assert.Contains(lineas, Function(l) l.StartsWith("M 1102 0001") AndAlso l.Contains(" 50000.00000 "))
+        Mensajes.Remove(Mensajes.Find(Function(m) m.StartsWith("Desea crear archivo TXT")))
+    End Sub
+
+    ' Auxiliar de Bancos de enero a febrero: saldo inicial de la apertura, saldo final llevado renglón a renglón.
+    <Fact> Public Sub J25_Auxiliar()
+        Dim rep As ReportDocument = Nothing, strIni = "", strFin = ""
+        Contabilidad.Menu_Abrir(Of frmCnt_AuxUno)("mnuRepAux_Click",
+            Sub(f)
+                f.txtCta.Text = "1102 0001"
+                f.cmbMes2.SelectedIndex = 1
+                strIni = f.lblIni.Text : strFin = f.lblFin.Text
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Assert.Equal("50,000.00", strIni) : Assert.Equal("50,000.00", strFin)
+        Assert.Equal({47000D, 52000D, 50000D}, Columna(rep, "aFin", 3))
+    End Sub
+
     Private Function Columna(ByVal rep As ReportDocument, ByVal strCol As String, ByVal n As Integer) As Decimal()
         Dim v As New List(Of Decimal)
         For Each r As DataRow In rep.Datos.Rows
