@@ -34,7 +34,7 @@ Partial Public Class frmCnt_AuxUno
 
         strClave = "00000000"
         Carga_grdPol()
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             grdCdx.CurrentRowIndex = 0
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
@@ -276,7 +276,7 @@ Partial Public Class frmCnt_AuxUno
     ''' movements.
     ''' </summary>
     Private Sub grdCta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCta.CurrentCellChanged, grdCta.DoubleClick, grdCta.Click
-        If grdCta.CurrentRowIndex <> -1 Then
+        If grdCta.DataSource.Count > 0 Then
             Cursor.Current = Cursors.WaitCursor
             grdCta.Select(grdCta.CurrentRowIndex)
             Asigna_CamposCuenta()
@@ -295,7 +295,7 @@ Partial Public Class frmCnt_AuxUno
     End Sub
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.CurrentCellChanged, grdCdx.Click
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             grdCdx.Select(grdCdx.CurrentRowIndex)
             Asigna_CamposPoliza()
             grdPol.CaptionText = "POLIZA   " & strPoliza
@@ -306,7 +306,7 @@ Partial Public Class frmCnt_AuxUno
     Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.DoubleClick
         Dim frmPol As frmCnt_ConsultaPol
 
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             grdCdx.Select(grdCdx.CurrentRowIndex)
             ' The voucher key is passed to the consultation form through globals.
             modClavePolX = davCdx(grdCdx.CurrentRowIndex)("aPol").ToString.Trim
@@ -318,14 +318,14 @@ Partial Public Class frmCnt_AuxUno
     End Sub
 
     Private Sub grdPol_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPol.Click
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             grdPol.Select(grdPol.CurrentRowIndex)
         End If
     End Sub
 
     Private Sub grdPol_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPol.DoubleClick
         Cursor.Current = Cursors.WaitCursor
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             Try
                 modRep = 6
 
@@ -418,7 +418,7 @@ Partial Public Class frmCnt_AuxUno
     ' == == == == == == == == == ==
     Private Sub Proceso_txt()
         Ejecuta_Proceso2()
-        If grdCta.CurrentRowIndex <> -1 Then
+        If grdCta.DataSource.Count > 0 Then
             grdCta.Select(grdCta.CurrentRowIndex)
         End If
         Asigna_CamposCuenta()
@@ -449,7 +449,7 @@ Partial Public Class frmCnt_AuxUno
         If Mid(modVecCnt, 8, 1) <> "1" Then Calcular_IniFin()
         grdCdx.DataSource = davCdx
 
-        If grdCdx.CurrentRowIndex <> -1 Then grdCdx.Select(0)
+        If grdCdx.DataSource.Count > 0 Then grdCdx.Select(0)
         Cursor.Current = Cursors.Default
     End Sub
 
@@ -466,15 +466,15 @@ Partial Public Class frmCnt_AuxUno
         Parametros_ProgressBar()
         For intI = 0 To davCdx.Count - 1
             PBar1.PerformStep()
-            grdCdx.CurrentRowIndex = intI
             Try
+                grdCdx.CurrentRowIndex = intI
                 grdCdx.UnSelect(grdCdx.CurrentRowIndex)
             Catch ex As Exception
             End Try
             Try
-                strCtaCnt = davCdx(grdCdx.CurrentRowIndex)("aCta")
-                decCar = davCdx(grdCdx.CurrentRowIndex)("aDeb")
-                decAbo = davCdx(grdCdx.CurrentRowIndex)("aHab")
+                strCtaCnt = davCdx(intI)("aCta")
+                decCar = davCdx(intI)("aDeb")
+                decAbo = davCdx(intI)("aHab")
                 ' Any other leading digit matches no case, so that row gets the previous decSalF
                 ' unchanged.
                 Select Case Val(Mid(strCtaCnt.Trim, 1, 1)) 'Naturaleza CONTABLE
@@ -497,17 +497,17 @@ Partial Public Class frmCnt_AuxUno
                 ' Only the first row carries the opening balance. Later rows get aIni 0 and show
                 ' the running total in aFin.
                 If intI = 0 Then
-                    davCdx(grdCdx.CurrentRowIndex)("aIni") = decSalI
-                    davCdx(grdCdx.CurrentRowIndex)("aFin") = decSalF
+                    davCdx(intI)("aIni") = decSalI
+                    davCdx(intI)("aFin") = decSalF
                 Else
-                    davCdx(grdCdx.CurrentRowIndex)("aIni") = 0
-                    davCdx(grdCdx.CurrentRowIndex)("aFin") = decSalF
+                    davCdx(intI)("aIni") = 0
+                    davCdx(intI)("aFin") = decSalF
                 End If
             Catch ex As Exception
 
             End Try
         Next intI
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             grdCdx.CurrentRowIndex = 0
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
@@ -525,7 +525,7 @@ Partial Public Class frmCnt_AuxUno
         If Val(cmbMes1.Text) = 1 Then strFiltro = strFiltro & " AND " & strFilPa
         Try
             davCdx.RowFilter = strFiltro
-            If grdCdx.CurrentRowIndex <> -1 Then grdCdx.Select(0)
+            If grdCdx.DataSource.Count > 0 Then grdCdx.Select(0)
             modStrFiltro = strFiltro
         Catch ex As Exception
 
@@ -554,7 +554,7 @@ Partial Public Class frmCnt_AuxUno
         End If
         Try
             davCta.RowFilter = strFiltro
-            If grdCta.CurrentRowIndex <> -1 Then grdCta.Select(0)
+            If grdCta.DataSource.Count > 0 Then grdCta.Select(0)
         Catch ex As Exception
 
         End Try
@@ -584,7 +584,7 @@ Partial Public Class frmCnt_AuxUno
                 davCta = New DataView
                 davCta = dasCta.Tables("grdCta").DefaultView
                 grdCta.DataSource = davCta
-                If grdCta.CurrentRowIndex <> -1 Then
+                If grdCta.DataSource.Count > 0 Then
                     grdCta.Select(0)
                     Asigna_CamposCuenta()
                     Exhibe_Cdx()

@@ -44,7 +44,7 @@ Partial Public Class frmCnt_AuxUno
                 davCdx = New DataView()
                 davCdx = dasCdx.Tables("grdCdx").DefaultView
                 ' ** Selecciona primer registro
-                If grdCdx.CurrentRowIndex <> -1 Then
+                If grdCdx.DataSource.Count > 0 Then
                     grdCdx.Select(0)
                 End If
             End If
@@ -97,7 +97,7 @@ Partial Public Class frmCnt_AuxUno
                 '  ** Exhibe grid
                 grdCdx.DataSource = davCdx
                 ' ** Selecciona primer registro
-                If grdCdx.CurrentRowIndex <> -1 Then
+                If grdCdx.DataSource.Count > 0 Then
                     grdCdx.Select(0)
                 End If
             End If
@@ -135,7 +135,7 @@ Partial Public Class frmCnt_AuxUno
                 '  ** Exhibe grid
                 grdPol.DataSource = davPol
                 ' ** Selecciona primer registro
-                If grdPol.CurrentRowIndex <> -1 Then
+                If grdPol.DataSource.Count > 0 Then
                     grdPol.Select(0)
                 End If
             End If
@@ -156,7 +156,7 @@ Partial Public Class frmCnt_AuxUno
         ' Procedimiento para asignar campos de cuenta
         '
         ' ** Asigna campos de cuenta
-        If grdCta.CurrentRowIndex <> -1 Then
+        If grdCta.DataSource.Count > 0 Then
             ' ** Conserva valores
             Try
                 ' A missing row or column leaves the account empty instead of raising an error.
@@ -329,7 +329,7 @@ Partial Public Class frmCnt_AuxUno
         lblFin.Text = Format(decF, "#,##0.00").ToString
 
         ' ** Selecciona primer registro
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             ' The grid returns to the first row after the totals are recalculated.
             grdCdx.CurrentRowIndex = 0
             grdCdx.Select(grdCdx.CurrentRowIndex)
@@ -541,7 +541,7 @@ Partial Public Class frmCnt_AuxUno
             Carga_grdPol()
 
             ' ** Selecciona primer registro
-            If grdCdx.CurrentRowIndex <> -1 Then
+            If grdCdx.DataSource.Count > 0 Then
                 grdCdx.CurrentRowIndex = 0
                 grdCdx.Select(grdCdx.CurrentRowIndex)
             End If
@@ -763,7 +763,7 @@ Partial Public Class frmCnt_AuxUno
         cnnBDCntCdx.Dispose()
 
         ' ** Selecciona primer registro
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             grdPol.CurrentRowIndex = 0
             grdPol.Select(0)
         End If

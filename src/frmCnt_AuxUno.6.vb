@@ -151,7 +151,7 @@ Namespace TeldeLio
         cnnBDCntCdx.Dispose()  'Libera la memoria usada por el objeto cnnBdCnt
         ' The loop leaves the last voucher current, so the selection goes back to the first row.
         ' -1 means the grid has no rows.
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             grdPol.CurrentRowIndex = 0
             grdPol.Select(0)
         End If
@@ -502,7 +502,7 @@ Namespace TeldeLio
             Next
             If strLinea <> "" Then intPol = intPol + 1
         Next
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             grdPol.CurrentRowIndex = 0
             grdPol.Select(0)
         End If

@@ -150,11 +150,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             For intK = 0 To davCdx.Count - 1
                 Xnewxmlw.WriteStartElement("PLZ", "Transaccion", "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/PolizasPeriodo")
 
-                ' The current row is set before Asignar_VariablesCdx runs, in the same way as for
-                ' entries.
-                grdCdx.CurrentRowIndex = intK
-                grdCdx.UnSelect(grdCdx.CurrentRowIndex)
-
+                ' Asignar_VariablesCdx reads movement intK of the view.
                 Asignar_VariablesCdx()
 
                 Xnewxmlw.WriteStartAttribute("NumCta")

@@ -4,96 +4,98 @@ Namespace TeldeLio
 Partial Public Class frmCnt_ConsultarPolsRes
     Inherits System.Windows.Forms.Form
 
+    ' Reads movement intK of davCdx by position (grdCdx is hidden, and Mono's DataGrid refuses a current row
+    ' without a window).
     Private Sub Asignar_VariablesCdx()
         Try
             ' Each column is read in its own Try so that one missing or null field falls back to
             ' its default without skipping the rest. A DBNull value has no Trim, so null columns
             ' land in the Catch.
-            strTipSat = davCdx(grdCdx.CurrentRowIndex)("aTipSat").Trim
+            strTipSat = davCdx(intK)("aTipSat").Trim
         Catch ex As Exception
             strTipSat = ""
         End Try
         Try
-            strNumPol = davCdx(grdCdx.CurrentRowIndex)("aCve").Trim
+            strNumPol = davCdx(intK)("aCve").Trim
         Catch ex As Exception
             strNumPol = ""
         End Try
         Try
-            datFec = davCdx(grdCdx.CurrentRowIndex)("aFec")
+            datFec = davCdx(intK)("aFec")
         Catch ex As Exception
             datFec = Now.Date
         End Try
         Try
-            strNomCta = davCdx(grdCdx.CurrentRowIndex)("aNom").Trim
+            strNomCta = davCdx(intK)("aNom").Trim
         Catch ex As Exception
             strNomCta = ""
         End Try
         Try
-            strConcepto = davCdx(grdCdx.CurrentRowIndex)("aDes").Trim
+            strConcepto = davCdx(intK)("aDes").Trim
         Catch ex As Exception
             strConcepto = ""
         End Try
         strDesCdx = strConcepto
 
         Try
-            strNumCta = davCdx(grdCdx.CurrentRowIndex)("aCta").Trim
+            strNumCta = davCdx(intK)("aCta").Trim
         Catch ex As Exception
             strNumCta = ""
         End Try
         strCtaCdx = strNumCta
         Try
-            decDebe = davCdx(grdCdx.CurrentRowIndex)("aDeb")
+            decDebe = davCdx(intK)("aDeb")
         Catch ex As Exception
             decDebe = 0
         End Try
         Try
-            decHaber = davCdx(grdCdx.CurrentRowIndex)("aHab")
+            decHaber = davCdx(intK)("aHab")
         Catch ex As Exception
             decHaber = 0
         End Try
         Try
-            strTipPol = davCdx(grdCdx.CurrentRowIndex)("aTip").Trim
+            strTipPol = davCdx(intK)("aTip").Trim
         Catch ex As Exception
             strTipPol = ""
         End Try
         Try
-            strRef = davCdx(grdCdx.CurrentRowIndex)("aRef").Trim
+            strRef = davCdx(intK)("aRef").Trim
         Catch ex As Exception
             strRef = ""
         End Try
         strRefCdx = strRef
         Try
-            strBanOri = davCdx(grdCdx.CurrentRowIndex)("aBanOri").Trim
+            strBanOri = davCdx(intK)("aBanOri").Trim
         Catch ex As Exception
             strBanOri = ""
         End Try
         Try
-            strCtaBanOri = davCdx(grdCdx.CurrentRowIndex)("aCtaBanOri").Trim
+            strCtaBanOri = davCdx(intK)("aCtaBanOri").Trim
         Catch ex As Exception
             strCtaBanOri = ""
         End Try
         Try
-            strNomBenef = davCdx(grdCdx.CurrentRowIndex)("aNomBenef").Trim
+            strNomBenef = davCdx(intK)("aNomBenef").Trim
         Catch ex As Exception
             strNomBenef = ""
         End Try
         Try
-            strRfcBenef = davCdx(grdCdx.CurrentRowIndex)("aRfcBenef").Trim
+            strRfcBenef = davCdx(intK)("aRfcBenef").Trim
         Catch ex As Exception
             strRfcBenef = ""
         End Try
         Try
-            strCtaDes = davCdx(grdCdx.CurrentRowIndex)("aCtaBanDes").Trim
+            strCtaDes = davCdx(intK)("aCtaBanDes").Trim
         Catch ex As Exception
             strCtaDes = ""
         End Try
         Try
-            strBanDes = davCdx(grdCdx.CurrentRowIndex)("aBanDes").Trim
+            strBanDes = davCdx(intK)("aBanDes").Trim
         Catch ex As Exception
             strBanDes = ""
         End Try
         Try
-            strUuid = davCdx(grdCdx.CurrentRowIndex)("aUuidCdx").Trim
+            strUuid = davCdx(intK)("aUuidCdx").Trim
         Catch ex As Exception
             strUuid = ""
         End Try
@@ -102,22 +104,22 @@ Partial Public Class frmCnt_ConsultarPolsRes
         End If
         strUuidCdx = strUuid
         Try
-            strTraSat = davCdx(grdCdx.CurrentRowIndex)("aTraSat").Trim
+            strTraSat = davCdx(intK)("aTraSat").Trim
         Catch ex As Exception
             strTraSat = "3"
         End Try
         Try
-            strMon = davCdx(grdCdx.CurrentRowIndex)("aMon").Trim
+            strMon = davCdx(intK)("aMon").Trim
         Catch ex As Exception
             strMon = CStr(0)
         End Try
         Try
-            strRfcCdx = davCdx(grdCdx.CurrentRowIndex)("aRfcCdx").Trim
+            strRfcCdx = davCdx(intK)("aRfcCdx").Trim
         Catch ex As Exception
             strRfcCdx = ""
         End Try
         Try
-            decTc = davCdx(grdCdx.CurrentRowIndex)("aTcCdx")
+            decTc = davCdx(intK)("aTcCdx")
         Catch ex As Exception
             ' The string "1" converts to Decimal 1, so the exchange rate defaults to 1.
             decTc = "1"

@@ -70,10 +70,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             For intK = 0 To davCdx.Count - 1
 
                 strLinea = ""
-                ' As with the entries, the movement row is made current before its variables are
-                ' assigned.
-                grdCdx.CurrentRowIndex = intK
-                grdCdx.UnSelect(Me.grdCdx.CurrentRowIndex)
+                ' Asignar_VariablesCdx reads movement intK of the view.
                 Asignar_VariablesCdx()
                 ' The account is left-aligned in 19 characters so that the messages line up. This
                 ' StrDup has no Try, so an account longer than 19 characters raises and ends the
@@ -506,8 +503,6 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
             For intK = 0 To davCdx.Count - 1
 
-                Me.grdCdx.CurrentRowIndex = intK
-                Me.grdCdx.UnSelect(Me.grdCdx.CurrentRowIndex)
                 Asignar_VariablesCdx()
 
                 Try

@@ -111,8 +111,6 @@ Partial Public Class frmCnt_ConsultarPolsRes
             Leer_Movs()
 
             For Me.intK = 0 To davCdx.Count - 1
-                grdCdx.CurrentRowIndex = Me.intK
-                grdCdx.UnSelect(grdCdx.CurrentRowIndex)
 
                 Asignar_VariablesCdx()
 

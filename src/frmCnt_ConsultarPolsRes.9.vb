@@ -200,8 +200,6 @@ Partial Public Class frmCnt_ConsultarPolsRes
             strNumPol = strNumPolX
             Leer_Movs()
             For intK = 0 To davCdx.Count - 1
-                Me.grdCdx.CurrentRowIndex = intK
-                Me.grdCdx.UnSelect(Me.grdCdx.CurrentRowIndex)
                 Asignar_VariablesCdx()
 
                 Try
