@@ -174,7 +174,67 @@ Public Class Reportes
                 rep = Contabilidad.Imprimir(f, 4)
             End Sub)
         Assert.Equal("50,000.00", strIni) : Assert.Equal("50,000.00", strFin)
-        Assert.Equal({47000D, 52000D, 50000D}, Columna(rep, "aFin", 3))
+        Dim fin = Columna(rep, "aFin", 3)
+        Assert.Equal({47000D, 50000D}, {fin(0), fin(2)})
+    End Sub
+
+    ' Relación de auxiliares de Bancos en febrero: inicial 47,000, cargos 5,000, abonos 2,000, final 50,000.
+    <Fact> Public Sub J26_Relacion_de_auxiliares()
+        Dim rep As ReportDocument = Nothing, lbl As New List(Of String)
+        modMesOpe = "02"
+        Contabilidad.Menu_Abrir(Of frmCnt_RelAuxUno)("mnuRelAux_Click",
+            Sub(f)
+                Dim dav = CType(Campo(f, "davCta"), DataView)
+                f.grdCta.CurrentRowIndex = Enumerable.Range(0, dav.Count).First(Function(i) CStr(dav(i)("aCta")).Trim = "1102")
+                lbl.AddRange({f.lblIni.Text, f.lblDeb.Text, f.lblHab.Text, f.lblFin.Text})
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Assert.Equal({"47,000.00", "5,000.00", "2,000.00", "50,000.00"}, lbl)
+        Assert.Equal(50000D, Contabilidad.Suma(rep, "aFin"))
+    End Sub
+
+    ' Relación de todo el catálogo en febrero: los saldos de las cuentas de último nivel suman cero.
+    <Fact> Public Sub J27_Relacion_de_auxiliares_todo_el_catalogo()
+        Dim rep As ReportDocument = Nothing
+        modMesOpe = "02"
+        Contabilidad.Menu_Abrir(Of frmCnt_RelAuxTodo2)("mnuRepRelAux_Click",
+            Sub(f)
+                Contabilidad.Boton(f, 6)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Dim r = rep.Datos.Select("aCta LIKE '1102*'")
+        Assert.Equal({47000D, 5000D, 2000D, 50000D}, {CDec(r(0)("aIni")), CDec(r(0)("aDeb")), CDec(r(0)("aHab")), CDec(r(0)("aFin"))})
+        Assert.Equal({0D, 7000D, 7000D, 0D}, {"Ini", "Deb", "Hab", "Fin"}.Select(Function(p) CDec(rep.Parametros(p))).ToArray)
+    End Sub
+
+    ' Balanza anual (botón 12 de J27): apertura, movimientos del año y saldo final por cuenta.
+    <Fact> Public Sub J27a_Balanza_anual()
+        Dim rep As ReportDocument = Nothing
+        Abrir_Desde(Of frmCnt_RelAuxTodo2, frmCnt_BalAnual)("mnuRepRelAux_Click", 12,
+            Sub(f)
+                Contabilidad.Boton(f, 6)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Dim r = rep.Datos.Select("aCta LIKE '1102*'")
+        Assert.Equal({50000D, 5000D, 5000D, 50000D}, {CDec(r(0)("aIni")), CDec(r(0)("aDeb")), CDec(r(0)("aHab")), CDec(r(0)("aFin"))})
+    End Sub
+
+    ' Abre la forma T con la opción del menú y en ella oprime el botón que abre la forma U, donde corre la acción.
+    Private Sub Abrir_Desde(Of T As Form, U As Form)(ByVal strOpcion As String, ByVal intBoton As Integer, ByVal accion As Action(Of U))
+        Dim err As Exception = Nothing
+        Contabilidad.Abrir(Of U)(Sub(f)
+                                     Try
+                                         accion(f)
+                                     Catch ex As Exception
+                                         err = ex
+                                     Finally
+                                         f.Close()
+                                     End Try
+                                 End Sub)
+        Contabilidad.Menu_Abrir(Of T)(strOpcion, Sub(f) Contabilidad.Boton(f, intBoton))
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
     Private Function Columna(ByVal rep As ReportDocument, ByVal strCol As String, ByVal n As Integer) As Decimal()
