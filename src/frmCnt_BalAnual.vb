@@ -636,14 +636,13 @@ Public Class frmCnt_BalAnual
         ' An aggregate with no GROUP BY always returns one row. When no entries match, the sums
         ' are DBNull, CDec fails, and the value falls back to 0.
         If davCdx.Count > 0 Then
-            grdCdx.CurrentRowIndex = 0
             Try
-                decDeb = CDec(davCdx(grdCdx.CurrentRowIndex).Item("aDeb"))
+                decDeb = CDec(davCdx(0).Item("aDeb"))
             Catch ex As Exception
                 decDeb = 0.0
             End Try
             Try
-                decHab = CDec(davCdx(grdCdx.CurrentRowIndex).Item("aHab"))
+                decHab = CDec(davCdx(0).Item("aHab"))
             Catch ex As Exception
                 decHab = 0.0
             End Try
@@ -674,14 +673,13 @@ Public Class frmCnt_BalAnual
         decDeb = 0.0
         decHab = 0.0
         If davCdx.Count > 0 Then
-            grdCdx.CurrentRowIndex = 0
             Try
-                decDeb = CDec(davCdx(grdCdx.CurrentRowIndex).Item("aDeb"))
+                decDeb = CDec(davCdx(0).Item("aDeb"))
             Catch ex As Exception
                 decDeb = 0.0
             End Try
             Try
-                decHab = CDec(davCdx(grdCdx.CurrentRowIndex).Item("aHab"))
+                decHab = CDec(davCdx(0).Item("aHab"))
             Catch ex As Exception
                 decHab = 0.0
             End Try
@@ -711,14 +709,13 @@ Public Class frmCnt_BalAnual
         decDeb = 0.0
         decHab = 0.0
         If davCdx.Count > 0 Then
-            grdCdx.CurrentRowIndex = 0
             Try
-                decDeb = CDec(davCdx(grdCdx.CurrentRowIndex).Item("aDeb"))
+                decDeb = CDec(davCdx(0).Item("aDeb"))
             Catch ex As Exception
                 decDeb = 0.0
             End Try
             Try
-                decHab = CDec(davCdx(grdCdx.CurrentRowIndex).Item("aHab"))
+                decHab = CDec(davCdx(0).Item("aHab"))
             Catch ex As Exception
                 decHab = 0.0
             End Try

@@ -804,14 +804,13 @@ Partial Public Class frmCnt_RelAuxTodo2
         ' SUM over no matching rows still returns one row, holding NULLs. CDec of DBNull throws,
         ' so an account with no entries ends up with 0 debit and 0 credit.
         If davCdx.Count > 0 Then
-            grdCdx.CurrentRowIndex = 0
             Try
-                decDeb = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aDeb"))
+                decDeb = CDec(davCdx.Item(0)("aDeb"))
             Catch ex As Exception
                 decDeb = 0
             End Try
             Try
-                decHab = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aHab"))
+                decHab = CDec(davCdx.Item(0)("aHab"))
             Catch ex As Exception
                 decHab = 0
             End Try
@@ -850,14 +849,13 @@ Partial Public Class frmCnt_RelAuxTodo2
         decDeb = 0
         decHab = 0
         If davCdx.Count > 0 Then
-            grdCdx.CurrentRowIndex = 0
             Try
-                decDeb = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aDeb"))
+                decDeb = CDec(davCdx.Item(0)("aDeb"))
             Catch ex As Exception
                 decDeb = 0
             End Try
             Try
-                decHab = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aHab"))
+                decHab = CDec(davCdx.Item(0)("aHab"))
             Catch ex As Exception
                 decHab = 0
             End Try
@@ -899,14 +897,13 @@ Partial Public Class frmCnt_RelAuxTodo2
         decDeb = 0
         decHab = 0
         If davCdx.Count > 0 Then
-            grdCdx.CurrentRowIndex = 0
             Try
-                decDeb = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aDeb"))
+                decDeb = CDec(davCdx.Item(0)("aDeb"))
             Catch ex As Exception
                 decDeb = 0
             End Try
             Try
-                decHab = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aHab"))
+                decHab = CDec(davCdx.Item(0)("aHab"))
             Catch ex As Exception
                 decHab = 0
             End Try

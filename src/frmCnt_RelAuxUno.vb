@@ -79,7 +79,7 @@ Public Class frmCnt_RelAuxUno
         bLoad = False            ' Marca el fin de la carga del formulario
         Exhibe_grdCta()
         Procesa_grid()
-        If grdCta.CurrentRowIndex <> -1 Then
+        If grdCta.DataSource.Count > 0 Then
             grdCta.Select(grdCta.CurrentRowIndex)
             Exhibe_RelAux()
         End If
@@ -119,7 +119,7 @@ Public Class frmCnt_RelAuxUno
                 txtCta.Text = ""
                 Inicializar_Pantalla()
                 Exhibe_grdCta()
-                If grdCta.CurrentRowIndex <> -1 Then
+                If grdCta.DataSource.Count > 0 Then
                     grdCta.Select(grdCta.CurrentRowIndex)
                     Exhibe_RelAux()
                 End If
@@ -159,7 +159,7 @@ Public Class frmCnt_RelAuxUno
     ''' Click, CurrentCellChanged and DoubleClick all re-run the query for the selected account.
     ''' </summary>
     Private Sub grdCta_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCta.Click, grdCta.CurrentCellChanged, grdCta.DoubleClick
-        If grdCta.CurrentRowIndex <> -1 Then
+        If grdCta.DataSource.Count > 0 Then
             grdCta.Select(grdCta.CurrentRowIndex)
             Cursor.Current = Cursors.WaitCursor
             Exhibe_RelAux()
@@ -192,7 +192,7 @@ Public Class frmCnt_RelAuxUno
     End Sub
 
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.CurrentCellChanged, grdCdx.Click
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
     End Sub
@@ -266,7 +266,7 @@ Public Class frmCnt_RelAuxUno
                 davCta = dasCta.Tables("grdCta").DefaultView
 
                 grdCta.DataSource = davCta
-                If grdCta.CurrentRowIndex <> -1 Then
+                If grdCta.DataSource.Count > 0 Then
                     grdCta.Select(0)
                     ' Asigna la cuenta contable seleccionada
                     Asigna_campos()
@@ -287,7 +287,8 @@ Public Class frmCnt_RelAuxUno
         Try
             ' Fill appends to an existing table, so the previous account's rows are cleared first;
             ' without this they would pile up in tblGrid.
-            dasCdx.Clear()
+            ' Unbound while refilled: Mono's DataGrid keeps the rows of the old fill otherwise.
+            grdCdx.DataSource = Nothing : dasCdx.Clear()
             ' ConnectionString is reassigned before every Open because the connection is disposed
             ' in Finally.
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
@@ -344,7 +345,7 @@ Public Class frmCnt_RelAuxUno
         lblHab.Text = Format(decHab, "#,##0.00").ToString
         lblFin.Text = Format(decFin, "#,##0.00").ToString
         ' The loop leaves the last row current, so the selection goes back to the first row.
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             grdCdx.CurrentRowIndex = 0
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
@@ -499,7 +500,7 @@ Public Class frmCnt_RelAuxUno
             Inicializar_Pantalla()
             Exhibe_grdCta()
             Procesa_grid()
-            If grdCta.CurrentRowIndex <> -1 Then
+            If grdCta.DataSource.Count > 0 Then
                 grdCta.Select(grdCta.CurrentRowIndex)
                 Exhibe_RelAux()
             End If
@@ -560,7 +561,7 @@ Public Class frmCnt_RelAuxUno
 
             ' When no account matches, CurrentRowIndex is -1 and the relation already shown is
             ' left unchanged.
-            If grdCta.CurrentRowIndex <> -1 Then
+            If grdCta.DataSource.Count > 0 Then
                 grdCta.Select(grdCta.CurrentRowIndex)
                 Exhibe_RelAux()
             End If
