@@ -320,6 +320,7 @@ Public Class Session
     End Function
 
     Sub Run(t As List(Of Tok), prm As Dictionary(Of String, Object))
+        If t(0).Iz("INSERT") Then t = NoIdentity(t)
         Dim sql = Tr(t, prm), k = t(0).U
         Dim ti = t.FindIndex(Function(x) x.Iz("INTO") OrElse x.Iz("UPDATE") OrElse x.Iz("INSERT"))
         LastTable = If(ti >= 0 AndAlso ti + 1 < t.Count, If(t(ti + 1).Iz("INTO"), If(ti + 2 < t.Count, t(ti + 2).T, ""), t(ti + 1).T), "")
@@ -347,6 +348,19 @@ Public Class Session
             End If
         End Using
     End Sub
+
+    ' INSERT [INTO] T VALUES/SELECT without a column list leaves out T's IDENTITY column, as on SQL Server.
+    Function NoIdentity(t As List(Of Tok)) As List(Of Tok)
+        Dim n = If(t.Count > 1 AndAlso t(1).Iz("INTO"), 2, 1)
+        While n + 2 < t.Count AndAlso t(n + 1).T = "." : n += If(t(n + 2).T = ".", 3, 2) : End While
+        If n + 1 >= t.Count OrElse Not (t(n + 1).Iz("VALUES") OrElse t(n + 1).Iz("SELECT")) Then Return t
+        Using c As New MySqlCommand("SELECT IF(MAX(EXTRA LIKE '%auto_increment%'), GROUP_CONCAT(IF(EXTRA LIKE '%auto_increment%', NULL, CONCAT('`', COLUMN_NAME, '`')) ORDER BY ORDINAL_POSITION), NULL) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @n", My)
+            c.Parameters.AddWithValue("@n", t(n).T)
+            Dim cols = TryCast(c.ExecuteScalar(), String)
+            If cols IsNot Nothing Then t = t.ToList : t.InsertRange(n + 1, TSql.Tokenize("(" & cols & ")"))
+        End Using
+        Return t
+    End Function
 
     Function Scalar(e As List(Of Tok), prm As Dictionary(Of String, Object)) As Object
         e = e.ToList : e.Insert(0, New Tok("W"c, "SELECT"))
@@ -594,7 +608,11 @@ Public Class Session
         Dim f = Files(real)
         If f(0) Is Nothing Then f = {Path.Combine(DataDir, real & "_Data.MDF"), Path.Combine(DataDir, real & "_Log.LDF")}
         Directory.CreateDirectory(Path.GetDirectoryName(f(0)))
-        Tool("mariadb-dump", "--skip-comments --skip-lock-tables --result-file=""" & f(0) & """ """ & real & """", Nothing)
+        Try
+            Tool("mariadb-dump", "--skip-comments --skip-lock-tables --result-file=""" & f(0) & """ """ & real & """", Nothing)
+        Catch
+            File.Delete(f(0)) : Throw
+        End Try
         File.WriteAllText(f(1), "-- log file of " & real & " (SQL Server stand-in: the data file holds the whole database)" & vbLf)
         Exec1("DROP DATABASE `" & real & "`")
         Exec1("DELETE FROM master.tds_files WHERE name = @p0", real)
@@ -632,7 +650,7 @@ Public Class Session
     End Function
 
     Shared Sub Tool(exe As String, args As String, input As String)
-        Dim pi As New ProcessStartInfo(exe, args) With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardInput = input IsNot Nothing}
+        Dim pi As New ProcessStartInfo(exe, "--socket=""" & Sock & """ " & args) With {.UseShellExecute = False, .RedirectStandardError = True, .RedirectStandardInput = input IsNot Nothing}
         Using p = Process.Start(pi)
             If input IsNot Nothing Then
                 Using fs = File.OpenRead(input) : fs.CopyTo(p.StandardInput.BaseStream) : End Using
