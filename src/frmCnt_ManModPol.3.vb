@@ -122,9 +122,9 @@ Partial Public Class frmCnt_ManModPol
                     txtTip.Text = ModClaveTipPol.ToUpper
                     txtTip.Enabled = False
                     strClavePol = modClavePol
-                    Leer_poliza()
                     Exhibe_cdx()
                     Leer_TipPol()
+                    Leer_poliza()
                     Activar_tipo(False)
                     Activar_cuenta(True)
                     Inicializar_cuenta()
