@@ -437,9 +437,9 @@ Partial Public Class frmCnt_ManModPol
         cnnBDCnt.Open()
         For intI = 0 To davCdx.Count - 1
             Try
-                ' Row intI is read; the loop also moves the grid's current row forward on each pass and
-                ' sets it back to 0 afterwards.
-                strCtaContab = davCdx.Item(intI).Item("aCta")
+                ' The row read is the grid's current row, not row intI. The loop moves the current
+                ' row forward on each pass and sets it back to 0 afterwards.
+                strCtaContab = davCdx.Item(grdCdx.CurrentRowIndex).Item("aCta")
                 ' Four characters or fewer means only the first segment, i.e. a major account.
                 If Len(strCtaContab) <= 4 Then
                     MessageBox.Show("Sólo se permiten movimientos a nivel subcuenta " & strCtaContab.Trim, "Error en datos...", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -485,17 +485,17 @@ Partial Public Class frmCnt_ManModPol
         decDebe = 0
         decHaber = 0
         intReg = davCdx.Count.ToString
-        ' The rows are read from the view by position while the grid's current row is moved along, so
-        ' every caller ends up on the last row. Callers that need their own row must save and restore it.
+        ' The rows are walked by moving the grid's current row, so every caller ends up on the
+        ' last row. Callers that need their own row must save and restore it.
         For intI = 0 To intReg - 1
             grdCdx.CurrentRowIndex = intI
             ' Amounts that are not numeric are skipped and add nothing to the totals.
             Try
-                decDebe = decDebe + CDec(davCdx(intI).Item("aDeb"))
+                decDebe = decDebe + CDec(davCdx(grdCdx.CurrentRowIndex).Item("aDeb"))
             Catch ex As Exception
             End Try
             Try
-                decHaber = decHaber + CDec(davCdx(intI).Item("aHab"))
+                decHaber = decHaber + CDec(davCdx(grdCdx.CurrentRowIndex).Item("aHab"))
             Catch ex As Exception
             End Try
         Next

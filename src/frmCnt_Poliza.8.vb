@@ -43,6 +43,8 @@ Partial Public Class frmCnt_Poliza
         End If
 
         If bolNuevoCdx = True Then
+            ' Added with the grid unbound: Mono's DataGrid stops following the current row when a row is added under it.
+            grdCdx.DataSource = Nothing
             ' Character 25 of modVecCnt picks the amount source. "0" takes debit and credit from
             ' the text boxes, "1" from decDeb and decHab. Any other value writes no row, but
             ' totals are still recalculated.
@@ -82,6 +84,7 @@ Partial Public Class frmCnt_Poliza
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             End If
+            grdCdx.DataSource = davCdx
         Else
             strOpc = Mid(modVecCnt, 25, 1)
             If strOpc = "0" Then
@@ -574,13 +577,12 @@ Partial Public Class frmCnt_Poliza
         decHaber = Nothing
         intReg = davCdx.Count.ToString
 
-        ' Totals are read from the view by position (Mono's read-only DataGrid stops moving its
-        ' current row after an AddNew). The grid's current row is moved along and reset to the last
-        ' row afterwards; with zero rows that is -1.
+        ' Totals are read by moving the grid's current row. The loop leaves it one past the end,
+        ' and it is reset to the last row afterwards; with zero rows that is -1.
         grdCdx.CurrentRowIndex = 0
         For intI = 1 To intReg
-            decDebe = decDebe + CDec(davCdx.Item(intI - 1).Item("aDeb"))
-            decHaber = decHaber + CDec(davCdx.Item(intI - 1).Item("aHab"))
+            decDebe = decDebe + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aDeb"))
+            decHaber = decHaber + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aHab"))
             grdCdx.CurrentRowIndex = intI
         Next intI
         lblReg.Text = davCdx.Count.ToString

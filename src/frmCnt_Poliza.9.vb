@@ -544,7 +544,7 @@ Partial Public Class frmCnt_Poliza
         cnnBDCntDot.ConnectionString = modstrcnnBDCnt
         cnnBDCntDot.Open()
 
-        ' Rows are walked in order and the loop stops at the first account found in CntDot.
+        ' Grid rows are walked in order and the loop stops at the first account found in CntDot.
         ' Setting CurrentRowIndex also moves the visible grid selection.
         If davCdx.Count > 0 Then
             grdCdx.CurrentRowIndex = 0
@@ -552,7 +552,7 @@ Partial Public Class frmCnt_Poliza
 
                 grdCdx.CurrentRowIndex = intI
 
-                modCtaDot = davCdx(intI)("aCta")
+                modCtaDot = davCdx(grdCdx.CurrentRowIndex)("aCta")
 
                 Try
                     strCntDot = "SELECT * FROM CntDot WHERE CntDot_Cta = @Cta"
