@@ -19,6 +19,42 @@ Public Class Polizas
             Sub(f) Poliza(f, "DI", "VENTA Y PAPELERIA", "1101 0001|COBRO|1000|0", "5101 0001|HOJAS|250|0", "4101 0001|VENTA||1250"))
     End Sub
 
+    ' J07 y J47: el encabezado de la prototipo 001 (tipo DI) y sus tres renglones, grabados.
+    Private Sub Alta_Prototipo()
+        Con_Forma(Of frmCnt_AltaPolPro)("mnuAltaPolProt_Click",
+            Sub(f)
+                f.txtPol.Text = "001" : f.txtTipPol.Text = "DI" : f.txtDesc.Text = "VENTA DE CONTADO" : Boton(f, 8)
+            End Sub)
+        Con_Forma(Of frmCnt_PolizaPrototipo)("mnuManPolPro_Click",
+            Sub(f)
+                f.txtPol.Text = "001"
+                Assert.Equal("VENTA DE CONTADO", f.lblNomPol.Text)
+                For Each r In {"1101 0001|COBRO|1160|", "4101 0001|VENTA||1000", "5101 0002|AJUSTE||160"}
+                    Dim c = r.Split("|"c)
+                    f.txtCc1.Text = c(0).Substring(0, 4) : f.txtCc2.Text = c(0).Substring(5) : Tecla(f, f.txtCc3, Keys.Enter)
+                    f.txtConc.Text = c(1) : f.txtDebe.Text = c(2) : Tecla(f, f.txtDebe, Keys.Enter)
+                    If c(2) = "" Then f.txtHaber.Text = c(3) : Tecla(f, f.txtHaber, Keys.Enter)
+                Next
+                Boton(f, 32)
+            End Sub)
+    End Sub
+
+    Private Function Renglones(ByVal strClave As String) As String()
+        Return Consultar(bd, "SELECT CONCAT(TRIM(CntCdx_Cta),'|',CntCdx_Deb,'|',CntCdx_Hab) FROM CntCdx WHERE CntCdx_Clave='" & strClave & "' ORDER BY CntCdx_Con").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray
+    End Function
+
+    ' Un archivo de pólizas para importar: "P" fecha y tipo; "M" cuenta, cargo, abono y concepto en sus columnas.
+    Private Function Archivo(ByVal ParamArray lineas() As String) As String
+        Dim strTxt = IO.Path.Combine(IO.Path.GetTempPath(), "polizas9.txt")
+        IO.File.WriteAllLines(strTxt, lineas.Select(Function(l)
+                                                        Dim c = l.Split("|"c)
+                                                        If c(0) = "P" Then Return "P " & c(1) & " " & c(2)
+                                                        Return "M " & c(1).PadRight(19) & " " & c(2).PadLeft(15) & " " & c(3).PadLeft(15) & " " & Space(8) & " " & c(4)
+                                                    End Function))
+        IO.Directory.CreateDirectory(Mid(CurDir(), 1, 2) & "\SierraDocs\Contabilidad")   ' la carpeta de documentos de la instalación
+        Return strTxt
+    End Function
+
     ' J01: la póliza cuadrada se graba con el folio del tipo y del mes, su encabezado y sus renglones.
     <Fact> Public Sub J01_Alta_de_poliza()
         Alta_Poliza()
@@ -86,6 +122,120 @@ Public Class Polizas
         Assert.Equal({"1101 0001|COBRO|1000.00|0.00", "5101 0001|HOJAS|300.00|0.00", "4101 0001|VENTA|0.00|1350.00", "5101 0002|REDONDEO|50.00|0.00"},
                      Consultar(bd, "SELECT CONCAT(TRIM(CntCdx_Cta),'|',CntCdx_Des,'|',CntCdx_Deb,'|',CntCdx_Hab) FROM CntCdx WHERE CntCdx_Clave='DI01000001' ORDER BY CntCdx_Con").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
         Assert.Equal("VENTA Y PAPELERIA", Valor(bd, "SELECT CntPol_DescPol FROM CntPol"))
+    End Sub
+
+    ' J01f: un archivo con dos pólizas se valida y las registra con su folio; el archivo se borra.
+    <Fact> Public Sub J01f_Importar_polizas()
+        Dim strTxt = Archivo("P|15012026|DI", "M|1101 0001|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA",
+                             "P|20012026|DI", "M|5101 0001|80.00|0|HOJAS", "M|1102 0001|0|80.00|PAGO")
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strTxt)
+                Llamar(f, "mnImpTxt_Click")
+            End Sub)
+        Assert.Contains(Mensajes, Function(m) m.StartsWith("Desea registrar las pólizas que contiene el archivo") AndAlso m.Contains("Total: 2 Pólizas y 4 Movimientos"))
+        Assert.Contains("Fueron registradas 2 pólizas.", Mensajes)
+        Assert.Equal("DI01000001|2026-01-15|DI01000002|2026-01-20", Valor(bd, "SELECT GROUP_CONCAT(CONCAT(CntPol_Clave,'|',DATE(CntPol_Fec)) ORDER BY CntPol_Clave SEPARATOR '|') FROM CntPol"))
+        Assert.Equal({"1101 0001|500.00|0.00", "4101 0001|0.00|500.00"}, Renglones("DI01000001"))
+        Assert.Equal({"5101 0001|80.00|0.00", "1102 0001|0.00|80.00"}, Renglones("DI01000002"))
+        Assert.False(IO.File.Exists(strTxt))
+    End Sub
+
+    ' Con la opción 25 de modVecCnt el archivo se registra con la otra variante: cada renglón con sus dos importes.
+    <Fact> Public Sub Importar_polizas_con_importes_por_renglon()
+        Mid(modVecCnt, 25, 1) = "1"
+        Dim strTxt = Archivo("P|15012026|DI", "M|1101 0001|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strTxt)
+                Llamar(f, "mnImpTxt_Click")
+            End Sub)
+        Assert.Contains("Fueron registradas 1 pólizas.", Mensajes)
+        Assert.Equal({"1101 0001|500.00|0.00", "4101 0001|0.00|500.00"}, Renglones("DI01000001"))
+    End Sub
+
+    ' J47: la prototipo hecha con sus renglones; un renglón cambiado y otro borrado; grabada e impresa.
+    <Fact> Public Sub J47_Poliza_prototipo()
+        Alta_Prototipo()
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_PolizaPrototipo)("mnuManPolPro_Click",
+            Sub(f)
+                f.txtPol.Text = "001"
+                Assert.Equal("3", f.lblReg.Text)
+                f.grdCdx.CurrentRowIndex = 2 : Llamar(f, "grdCdx_DoubleClick")
+                Assert.Equal("AJUSTE", f.txtConc.Text)
+                Boton(f, 22)
+                f.grdCdx.CurrentRowIndex = 0 : Llamar(f, "grdCdx_DoubleClick")
+                f.txtDebe.Text = "1000" : Llamar(f, "btnModificar_Click")
+                Assert.Equal({"1,000.00", "1,000.00"}, {f.lblDebe.Text, f.lblHaber.Text})
+                Boton(f, 30)
+                Boton(f, 32)
+            End Sub)
+        Assert.Equal("cyrPolizaPrototipo", rpt().GetType.Name)
+        Assert.Equal({"1101 0001", "4101 0001"}, Columna(rpt(), "aCta"))
+        Assert.Equal({"1101 0001|CAJA GENERAL|COBRO|1000.00|0.00|0", "4101 0001|MOSTRADOR|VENTA|0.00|1000.00|1"},
+                     Consultar(bd, "SELECT CONCAT(TRIM(aCta),'|',aNom,'|',aDes,'|',aDeb,'|',aHab,'|',aCA) FROM vwPro WHERE aPol='001'").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+    End Sub
+
+    ' J01 con prototipo: la captura carga los renglones de la prototipo en una póliza nueva y la graba.
+    <Fact> Public Sub J01_Poliza_desde_prototipo()
+        Alta_Prototipo()
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                Al_Manejar(Of frmCnt_ConsultaPolPro)(Sub(c) Boton(c, 4))
+                Llamar(f, "mncPolPro_Click")
+                Assert.Equal({"DI", "3", "1,160.00", "1,160.00"}, {f.txtTip.Text, f.lblReg.Text, f.lblDebe.Text, f.lblHaber.Text})
+                f.txtConcPol.Text = "VENTA DEL DIA"
+                Boton(f, 22)
+            End Sub)
+        Assert.Equal("VENTA DEL DIA", Valor(bd, "SELECT CntPol_DescPol FROM CntPol WHERE CntPol_Clave='DI01000001'"))
+        Assert.Equal({"1101 0001|1160.00|0.00", "4101 0001|0.00|1000.00", "5101 0002|0.00|160.00"}, Renglones("DI01000001"))
+    End Sub
+
+    ' Una póliza descuadrada no se graba: la captura y la modificación lo dicen con su mensaje.
+    <Fact> Public Sub Poliza_descuadrada_no_se_graba()
+        Alta_Poliza()
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f) Poliza(f, "DI", "DESCUADRADA", "1101 0001|COBRO|100|0", "4101 0001|VENTA||90"))
+        Con_Forma(Of frmCnt_ManModPol)("mniModPol_Click",
+            Sub(f)
+                Al_Manejar(Of frmCnt_ConsultaPol)(Sub(c) Boton(c, 4))
+                Boton(f, 2)
+                f.grdCdx.CurrentRowIndex = 0 : Llamar(f, "grdCdx_DoubleClick")
+                f.txtDebe.Text = "999" : Llamar(f, "btnModificar_Click")
+                Boton(f, 32)
+            End Sub)
+        Assert.Equal(2, Mensajes.Where(Function(m) m = "La póliza está descuadrada" & vbCr & "Debe cuadrarla para registrarla. ").Count)
+        Assert.Equal("DI01000001", Valor(bd, "SELECT GROUP_CONCAT(CntPol_Clave) FROM CntPol"))
+        Assert.Equal({"1101 0001|1000.00|0.00", "5101 0001|250.00|0.00", "4101 0001|0.00|1250.00"}, Renglones("DI01000001"))
+    End Sub
+
+    ' Una cuenta que no existe o de mayor se rechaza con el mensaje de cada forma; el archivo que la trae no se registra.
+    <Fact> Public Sub Cuenta_inexistente_se_rechaza()
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                f.txtTip.Text = "DI"
+                f.txtCc1.Text = "1101" : f.txtCc2.Text = "9999"
+                Assert.Equal("", f.txtCc2.Text)
+                Tecla(f, f.txtCc2, Keys.Enter)
+            End Sub)
+        Alta_Prototipo()
+        Con_Forma(Of frmCnt_PolizaPrototipo)("mnuManPolPro_Click",
+            Sub(f)
+                f.txtPol.Text = "001"
+                f.txtCc1.Text = "5101" : f.txtCc2.Text = "0009"
+                Assert.False(f.txtConc.Enabled)
+            End Sub)
+        Dim strTxt = Archivo("P|15012026|DI", "M|1101 0009|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strTxt)
+                Llamar(f, "mnImpTxt_Click")
+            End Sub)
+        Assert.Equal({"No existe la cuenta contable 1101 9999", "No se permiten movimientos a nivel cuenta de mayor. " & vbCr & "La cuenta 1101 CAJA" & vbCr & "es una cuenta de mayor. ", "No existe la cuenta contable 5101 0009"},
+                     Mensajes.Take(3))
+        Assert.Contains("Las pólizas del archivo seleccionado no fueron registradas." & vbCr & "El archivo contiene 1 registros con error.", Mensajes)
+        Assert.Equal("0", Valor(bd, "SELECT COUNT(*) FROM CntPol"))
     End Sub
 
     ' En la captura, el renglón al que se da doble clic es el que se cambia (Modificar) o se borra (Borrar).
