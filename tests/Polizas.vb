@@ -64,6 +64,7 @@ Public Class Polizas
         Assert.Equal("1", Valor(bd, "SELECT CntTipPol_Folio01 FROM CntTipPol WHERE CntTipPol_Clave='DI'"))
     End Sub
 
+
     ' J22: la póliza se encuentra en la consulta de pólizas y se imprime con sus renglones.
     <Fact> Public Sub J22_Consulta_de_poliza()
         Alta_Poliza()
@@ -78,6 +79,7 @@ Public Class Polizas
         Assert.Equal({"1000.00", "250.00", "0.00"}, Columna(rpt(), "aDeb"))
     End Sub
 
+
     ' J15: el diario general del mes lista los renglones de la póliza.
     <Fact> Public Sub J15_Diario_general()
         Alta_Poliza()
@@ -86,6 +88,7 @@ Public Class Polizas
         Assert.Equal("cyrDiaGrl", rpt().GetType.Name)
         Assert.Equal({"1101 0001", "4101 0001", "5101 0001"}, Columna(rpt(), "aCta").OrderBy(Function(x) x))
     End Sub
+
 
     ' J17: la balanza de comprobación del mes lleva los cargos y abonos de la póliza.
     <Fact> Public Sub J17_Balanza_de_comprobacion()
@@ -97,10 +100,12 @@ Public Class Polizas
                      rpt().Datos.Rows.Cast(Of DataRow).Select(Function(r) r("aCta").ToString.Trim & "|" & r("aDeb2").ToString & "|" & r("aHab2").ToString))
     End Sub
 
-    ' J44: la póliza tomada de la consulta; dos renglones cambiados (doble clic, Modificar), uno añadido; grabada de nuevo.
+
+    ' J44: la póliza tomada de la consulta; dos renglones cambiados (doble clic, Modificar), uno añadido; grabada de nuevo e impresa.
     <Fact> Public Sub J44_Modificar_poliza()
         Alta_Poliza()
         Dim strDesc As String = ""
+        Dim rpt = Reporte()
         Con_Forma(Of frmCnt_ManModPol)("mniModPol_Click",
             Sub(f)
                 Al_Manejar(Of frmCnt_ConsultaPol)(Sub(c)
@@ -116,13 +121,15 @@ Public Class Polizas
                 f.grdCdx.CurrentRowIndex = 2 : Llamar(f, "grdCdx_DoubleClick")
                 Assert.Equal("VENTA", f.txtConc.Text)
                 f.txtHaber.Text = "1350" : Llamar(f, "btnModificar_Click")
-                Boton(f, 32)
+                Boton(f, 30)
             End Sub)
         Assert.Equal("VENTA Y PAPELERIA", strDesc)
+        Assert.Equal({"0.00", "1000.00", "300.00", "50.00"}, Columna(rpt(), "aDeb").OrderBy(Function(x) x))
         Assert.Equal({"1101 0001|COBRO|1000.00|0.00", "5101 0001|HOJAS|300.00|0.00", "4101 0001|VENTA|0.00|1350.00", "5101 0002|REDONDEO|50.00|0.00"},
                      Consultar(bd, "SELECT CONCAT(TRIM(CntCdx_Cta),'|',CntCdx_Des,'|',CntCdx_Deb,'|',CntCdx_Hab) FROM CntCdx WHERE CntCdx_Clave='DI01000001' ORDER BY CntCdx_Con").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
         Assert.Equal("VENTA Y PAPELERIA", Valor(bd, "SELECT CntPol_DescPol FROM CntPol"))
     End Sub
+
 
     ' J01f: un archivo con dos pólizas se valida y las registra con su folio; el archivo se borra.
     <Fact> Public Sub J01f_Importar_polizas()
@@ -141,18 +148,6 @@ Public Class Polizas
         Assert.False(IO.File.Exists(strTxt))
     End Sub
 
-    ' Con la opción 25 de modVecCnt el archivo se registra con la otra variante: cada renglón con sus dos importes.
-    <Fact> Public Sub Importar_polizas_con_importes_por_renglon()
-        Mid(modVecCnt, 25, 1) = "1"
-        Dim strTxt = Archivo("P|15012026|DI", "M|1101 0001|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
-        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
-            Sub(f)
-                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strTxt)
-                Llamar(f, "mnImpTxt_Click")
-            End Sub)
-        Assert.Contains("Fueron registradas 1 pólizas.", Mensajes)
-        Assert.Equal({"1101 0001|500.00|0.00", "4101 0001|0.00|500.00"}, Renglones("DI01000001"))
-    End Sub
 
     ' J47: la prototipo hecha con sus renglones; un renglón cambiado y otro borrado; grabada e impresa.
     <Fact> Public Sub J47_Poliza_prototipo()
@@ -177,8 +172,9 @@ Public Class Polizas
                      Consultar(bd, "SELECT CONCAT(TRIM(aCta),'|',aNom,'|',aDes,'|',aDeb,'|',aHab,'|',aCA) FROM vwPro WHERE aPol='001'").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
     End Sub
 
-    ' J01 con prototipo: la captura carga los renglones de la prototipo en una póliza nueva y la graba.
-    <Fact> Public Sub J01_Poliza_desde_prototipo()
+
+    ' J01g: la captura carga los renglones de la prototipo en una póliza nueva y la graba.
+    <Fact> Public Sub J01g_Poliza_desde_prototipo()
         Alta_Prototipo()
         Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
             Sub(f)
@@ -191,6 +187,7 @@ Public Class Polizas
         Assert.Equal("VENTA DEL DIA", Valor(bd, "SELECT CntPol_DescPol FROM CntPol WHERE CntPol_Clave='DI01000001'"))
         Assert.Equal({"1101 0001|1160.00|0.00", "4101 0001|0.00|1000.00", "5101 0002|0.00|160.00"}, Renglones("DI01000001"))
     End Sub
+
 
     ' Una póliza descuadrada no se graba: la captura y la modificación lo dicen con su mensaje.
     <Fact> Public Sub Poliza_descuadrada_no_se_graba()
@@ -209,6 +206,7 @@ Public Class Polizas
         Assert.Equal("DI01000001", Valor(bd, "SELECT GROUP_CONCAT(CntPol_Clave) FROM CntPol"))
         Assert.Equal({"1101 0001|1000.00|0.00", "5101 0001|250.00|0.00", "4101 0001|0.00|1250.00"}, Renglones("DI01000001"))
     End Sub
+
 
     ' Una cuenta que no existe o de mayor se rechaza con el mensaje de cada forma; el archivo que la trae no se registra.
     <Fact> Public Sub Cuenta_inexistente_se_rechaza()
@@ -238,6 +236,7 @@ Public Class Polizas
         Assert.Equal("0", Valor(bd, "SELECT COUNT(*) FROM CntPol"))
     End Sub
 
+
     ' En la captura, el renglón al que se da doble clic es el que se cambia (Modificar) o se borra (Borrar).
     <Fact> Public Sub Captura_cambia_y_borra_el_renglon_elegido()
         Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
@@ -259,5 +258,18 @@ Public Class Polizas
             End Sub)
         Assert.Equal({"5101 0001|HOJAS|100.00|0.00", "1101 0001|PAGO EN CAJA|0.00|100.00"},
                      Consultar(bd, "SELECT CONCAT(TRIM(CntCdx_Cta),'|',TRIM(CntCdx_Des),'|',CntCdx_Deb,'|',CntCdx_Hab) FROM CntCdx ORDER BY CntCdx_Con").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+    End Sub
+
+    ' Con la opción 25 de modVecCnt el archivo se registra con la otra variante: cada renglón con sus dos importes.
+    <Fact> Public Sub Importar_polizas_con_importes_por_renglon()
+        Mid(modVecCnt, 25, 1) = "1"
+        Dim strTxt = Archivo("P|15012026|DI", "M|1101 0001|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strTxt)
+                Llamar(f, "mnImpTxt_Click")
+            End Sub)
+        Assert.Contains("Fueron registradas 1 pólizas.", Mensajes)
+        Assert.Equal({"1101 0001|500.00|0.00", "4101 0001|0.00|500.00"}, Renglones("DI01000001"))
     End Sub
 End Class
