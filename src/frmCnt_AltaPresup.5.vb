@@ -484,7 +484,7 @@ Partial Public Class frmCnt_AltaPresup
                 davCec = dasCec.Tables("grdCen").DefaultView
                 '3
                 grdCen.DataSource = davCec
-                If Not grdCen.CurrentRowIndex = -1 Then
+                If davCec.Count > 0 Then
                     grdCen.Select(0)
                 End If
             End If
