@@ -142,4 +142,29 @@ Public Class Mantenimiento
         Assert.Contains("Este mes ya fué auditado " & vbCr & "No se permite borrar pólizas. ", Mensajes)
         Assert.Equal("4", Valor(bd, "SELECT COUNT(*) FROM CntCdx WHERE CntCdx_Deb + CntCdx_Hab > 0"))
     End Sub
+
+    ' J08: presupuesto mensual, aditiva y anual de una cuenta tomada de la lista; el anual de otras leído del CSV
+    ' (c:\SierraDocs\PresupuestoAnual.csv: bajo Mono, la carpeta "c:" del directorio actual); la cuenta que no existe
+    ' se cuenta aparte.
+    <Fact> Public Sub J08_Presupuesto_y_CSV_anual()
+        Dim strDir = IO.Path.Combine(CurDir(), "c:", "SierraDocs")
+        IO.Directory.CreateDirectory(strDir)
+        IO.File.WriteAllLines(IO.Path.Combine(strDir, "PresupuestoAnual.csv"), {"4101 0001,50000", "9999 0001,700"})
+        Con_Forma(Of frmCnt_AltaPresup)("mnuAltPre_Click",
+            Sub(f)
+                f.txtCta.Text = "5101 0001" : f.grdCuenta.CurrentRowIndex = 0 : Llamar(f, "grdCuenta_Click")
+                Assert.Equal("PAPELERIA", f.lblDesc.Text)
+                f.txtPreMes.Text = "1000" : Tecla(f, f.txtPreMes, Keys.Enter)
+                f.txtAdiMes.Text = "200" : Tecla(f, f.txtAdiMes, Keys.Enter)
+                f.txtPreAnu.Text = "12000" : Tecla(f, f.txtPreAnu, Keys.Enter)
+                f.txtAdiAnu.Text = "2400" : Tecla(f, f.txtAdiAnu, Keys.Enter)
+                Boton(f, 8)
+                Boton(f, 26)
+            End Sub)
+        Assert.Equal("1000.00|12000.00", Valor(bd, "SELECT CONCAT(CntCat_PreMes,'|',CntCat_PreAnu) FROM CntCat WHERE CntCat_Clave='5101 0001'"))
+        Assert.Equal("2400.00", Valor(bd, "SELECT CntCatAdi_PreMesAnu FROM CntCatAdi WHERE CntCatAdi_Cta='5101 0001'"))
+        Assert.Equal("50000.00", Valor(bd, "SELECT CntCat_PreAnu FROM CntCat WHERE CntCat_Clave='4101 0001'"))
+        Assert.Contains("Se registraron 1 de 2 presupuestos." & vbCr & "1 presupuestos no se registraron.", Mensajes)
+        Assert.Contains("9999 0001", IO.File.ReadAllText(IO.Path.Combine(strDir, "ErrorPresupAnual.txt")))
+    End Sub
 End Class
