@@ -386,8 +386,7 @@ Partial Public Class frmCnt_AltaCtaContab
                 davCec = New DataView
                 davCec = dasCec.Tables("grdCen").DefaultView
                 grdCen.DataSource = davCec
-                ' The first row is selected only when the grid has a current row; an empty result
-                ' leaves it at -1.
+                ' The first row is selected only when there is one.
                 If davCec.Count > 0 Then
                     grdCen.Select(0)
                 End If

@@ -251,7 +251,7 @@ Partial Public Class frmCnt_AltaPresup
         'Asigna data view a grid
         grdCuenta.DataSource = davCuenta
         'Selecciona primer elemento de grid
-        If Not grdCuenta.CurrentRowIndex = -1 Then
+        If davCuenta.Count > 0 Then
             grdCuenta.Select(0)
         End If
     End Sub
@@ -515,7 +515,7 @@ Partial Public Class frmCnt_AltaPresup
                 davCuenta = dasCuenta.Tables("grdCuenta").DefaultView
                 '3
                 grdCuenta.DataSource = davCuenta
-                If Not grdCuenta.CurrentRowIndex = -1 Then
+                If davCuenta.Count > 0 Then
                     grdCuenta.Select(0)
                 End If
             End If

@@ -255,7 +255,7 @@ Public Class frmCnt_ConsultaCuentas
         Call Ejecuta_Proceso()
         grdCuenta.DataSource = davCuenta
         lblReg.Text = davCuenta.Count.ToString
-        If grdCuenta.CurrentRowIndex <> -1 Then
+        If davCuenta.Count > 0 Then
             grdCuenta.Select(0)
         End If
     End Sub
@@ -344,7 +344,7 @@ Public Class frmCnt_ConsultaCuentas
                 davCuenta = New DataView
                 davCuenta = dasCuenta.Tables("grdCuenta").DefaultView
                 grdCuenta.DataSource = davCuenta
-                If grdCuenta.CurrentRowIndex <> -1 Then
+                If davCuenta.Count > 0 Then
                     grdCuenta.Select(0)
                 End If
             End If
@@ -432,7 +432,7 @@ Public Class frmCnt_ConsultaCuentas
                 ' again only on the next Procesa_grid.
                 davCuenta = dasCuenta.Tables("grdCuenta").DefaultView
                 grdCuenta.DataSource = davCuenta
-                If grdCuenta.CurrentRowIndex <> -1 Then
+                If davCuenta.Count > 0 Then
                     grdCuenta.Select(0)
                 End If
             End If

@@ -117,8 +117,8 @@ Public Class frmCnt_ConsultaPolPro
         grdPolPro.DataSource = davPol
         lblReg.Text = davPol.Count.ToString
 
-        ' With no matching rows CurrentRowIndex is -1, and Select(0) is skipped.
-        If grdPolPro.CurrentRowIndex <> -1 Then grdPolPro.Select(0)
+        ' With no matching rows Select(0) is skipped.
+        If davPol.Count > 0 Then grdPolPro.Select(0)
     End Sub
 
     Private Sub Ejecuta_Proceso()
@@ -181,7 +181,7 @@ Public Class frmCnt_ConsultaPolPro
                 'Exhibe la información
                 grdPolPro.DataSource = davPol
 
-                If grdPolPro.CurrentRowIndex <> -1 Then grdPolPro.Select(0)
+                If davPol.Count > 0 Then grdPolPro.Select(0)
             End If
         Catch ex As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

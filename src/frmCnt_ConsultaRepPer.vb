@@ -125,7 +125,7 @@ Public Class frmCnt_ConsultaRepPer
         Ejecuta_Proceso()
         grdRepPer.DataSource = davRepPer
         'mantiene la seleccion del grid en primer renglón
-        If grdRepPer.CurrentRowIndex <> -1 Then
+        If davRepPer.Count > 0 Then
             grdRepPer.Select(0)
         End If
     End Sub
@@ -186,7 +186,7 @@ Public Class frmCnt_ConsultaRepPer
                 ' directly.
                 davRepPer = dasRepPer.Tables("grdRepPer").DefaultView
                 grdRepPer.DataSource = davRepPer
-                If grdRepPer.CurrentRowIndex <> -1 Then
+                If davRepPer.Count > 0 Then
                     grdRepPer.Select(0)
                 End If
             End If

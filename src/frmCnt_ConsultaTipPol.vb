@@ -99,7 +99,7 @@ Partial Public Class frmCnt_ConsultaTipPol
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
         grdTipPol.DataSource = davTipPol
-        If grdTipPol.CurrentRowIndex <> -1 Then grdTipPol.Select(0)
+        If davTipPol.Count > 0 Then grdTipPol.Select(0)
     End Sub
 
     Private Sub Ejecuta_Proceso()
@@ -148,7 +148,7 @@ Partial Public Class frmCnt_ConsultaTipPol
                 davTipPol = New DataView
                 davTipPol = dasTipPol.Tables("grdTipPol").DefaultView
                 grdTipPol.DataSource = davTipPol
-                If grdTipPol.CurrentRowIndex <> -1 Then grdTipPol.Select(0)
+                If davTipPol.Count > 0 Then grdTipPol.Select(0)
             End If
         Catch ex As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -175,7 +175,7 @@ Public Class frmCnt_ConsultarCtasDiot
         lblReg.Text = davCuenta.Count.ToString
 
         ' After refiltering, the first row is highlighted whenever the view has rows.
-        If grdCuenta.CurrentRowIndex <> -1 Then
+        If davCuenta.Count > 0 Then
             grdCuenta.Select(0)
         End If
     End Sub
@@ -268,7 +268,7 @@ Public Class frmCnt_ConsultarCtasDiot
 
                 grdCuenta.DataSource = davCuenta
 
-                If grdCuenta.CurrentRowIndex <> -1 Then
+                If davCuenta.Count > 0 Then
                     grdCuenta.Select(0)
                 End If
             End If

@@ -194,7 +194,7 @@ Public Class frmCnt_ManCancPol
         Call Ejecuta_Proceso()
         grdPol.DataSource = davPol
         lblReg.Text = davPol.Count.ToString
-        If grdPol.CurrentRowIndex <> -1 Then
+        If davPol.Count > 0 Then
             grdPol.Select(0)
         End If
     End Sub
@@ -342,7 +342,7 @@ Public Class frmCnt_ManCancPol
                 davPol = New DataView
                 davPol = dasPol.Tables("grdPol").DefaultView
                 grdPol.DataSource = davPol
-                If grdPol.CurrentRowIndex <> -1 Then
+                If davPol.Count > 0 Then
                     If Mid(modVecCnt, 20, 1) = "1" Then
                         davPol.RowFilter = "(aMes = " & PreparaStr(strPeriodo) & ")"
                     End If
@@ -388,7 +388,7 @@ Public Class frmCnt_ManCancPol
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("grdCdx").DefaultView
                 grdCdx.DataSource = davCdx
-                If grdCdx.CurrentRowIndex <> -1 Then
+                If davCdx.Count > 0 Then
                     grdCdx.Select(0)
                 End If
             End If
@@ -566,7 +566,7 @@ Public Class frmCnt_ManCancPol
         ' bLoad blocks filtering while the form loads and sets these pickers.
         If bLoad = False Then
             Call Procesa_grid()
-            If grdPol.CurrentRowIndex <> -1 Then
+            If davPol.Count > 0 Then
                 grdPol.Select(0)
                 Call Asigna_campos()
                 Call Exhibe_cdx()
@@ -576,7 +576,7 @@ Public Class frmCnt_ManCancPol
     Private Sub dtpFechaFin_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dtpFechaFin.ValueChanged
         If bLoad = False Then
             Call Procesa_grid()
-            If grdPol.CurrentRowIndex <> -1 Then
+            If davPol.Count > 0 Then
                 grdPol.Select(0)
                 Call Asigna_campos()
                 Call Exhibe_cdx()
