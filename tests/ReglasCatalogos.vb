@@ -165,4 +165,21 @@ Public Class ReglasCatalogos
         Assert.Contains("Debe seleccionar la póliza para borrar ", Mensajes)
         Assert.Equal("2|4|1410.00", Valor(bd, "SELECT CONCAT((SELECT COUNT(*) FROM CntPol),'|',COUNT(*),'|',SUM(CntCdx_Deb)) FROM CntCdx"))
     End Sub
+
+    ' Un usuario nuevo abre los listados con los catálogos vacíos: ningún mensaje de error.
+    <Fact> Public Sub Listados_vacios_abren_sin_error()
+        For Each strMenu In {"mnuRepCatCue_Click", "mnuRepCatCen_Click", "mnuRepCatConPol_Click", "mnuRepPer_Click", "mnuRepPolProt_Click",
+                             "mnuManCancPol_Click", "mniBorPol_Click", "mnuAltaCtaContab_Click", "mnuAltPre_Click"}
+            Dim t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If f.Visible AndAlso f.Name.StartsWith("frmCnt_") Then f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            Menu(strMenu)
+            t.Dispose()
+        Next
+        Assert.Empty(Mensajes)
+    End Sub
 End Class
