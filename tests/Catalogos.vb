@@ -169,7 +169,11 @@ Public Class Catalogos
             Sub(f)
                 f.txtCon.Text = "001" : f.txtDesc.Text = "PAGO DE NOMINA" : Boton(f, 8)
                 f.txtCon.Text = "002" : f.txtDesc.Text = "COMPRA" : Boton(f, 8)
-                f.txtCon.Text = "002" : Assert.Equal("COMPRA", f.txtDesc.Text) : f.txtDesc.Text = "COMPRA DE MERCANCIA" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultaConc)(Sub(c)
+                                                       c.txtNombre.Text = "COM" : Boton(c, 4)
+                                                   End Sub)
+                Boton(f, 2)
+                Assert.Equal("COMPRA", f.txtDesc.Text) : f.txtDesc.Text = "COMPRA DE MERCANCIA" : Boton(f, 8)
             End Sub)
         Assert.Equal("COMPRA DE MERCANCIA", Valor(bd, "SELECT CntCon_Nombre FROM CntCon WHERE CntCon_Clave='002'"))
         Dim rpt = Reporte()
@@ -212,7 +216,11 @@ Public Class Catalogos
             Sub(f)
                 f.txtCec.Text = "001" : f.txtNombre.Text = "ADMINISTRACION" : Boton(f, 4)
                 f.txtCec.Text = "002" : f.txtNombre.Text = "VENTA" : Boton(f, 4)
-                f.txtCec.Text = "002" : Assert.Equal("VENTA", f.txtNombre.Text) : f.txtNombre.Text = "VENTAS" : Boton(f, 4)
+                Al_Manejar(Of frmCnt_ConsultaCec)(Sub(c)
+                                                      c.txtNombre.Text = "VEN" : Boton(c, 4)
+                                                  End Sub)
+                Boton(f, 2)
+                Assert.Equal("VENTA", f.txtNombre.Text) : f.txtNombre.Text = "VENTAS" : Boton(f, 4)
             End Sub)
         Assert.Equal("VENTAS", Valor(bd, "SELECT CntCec_Nombre FROM CntCec WHERE CntCec_Clave='002'"))
         Dim rpt = Reporte()
@@ -227,13 +235,20 @@ Public Class Catalogos
         Assert.Equal({"ADMINISTRACION", "VENTAS"}, Columna(rpt(), "CntCec_Nombre"))
     End Sub
 
-    ' J06 y J13: encabezados de reportes personalizados dados de alta, cambiados, listados e impresos.
+    ' J06 y J13: encabezados de reportes personalizados dados de alta, uno tomado de la consulta y cambiado, otro borrado,
+    ' listados e impresos.
     <Fact> Public Sub J06_J13_Reportes_personalizados()
         Con_Forma(Of frmCnt_AltaRepPer)("mnuAltaRepPer_Click",
             Sub(f)
                 f.txtRep.Text = "001" : f.txtDesc.Text = "GASTOS DE VENTA" : Boton(f, 8)
                 f.txtRep.Text = "002" : f.txtDesc.Text = "GASTOS" : Boton(f, 8)
-                f.txtRep.Text = "002" : Assert.Equal("GASTOS", f.txtDesc.Text) : f.txtDesc.Text = "GASTOS DE ADMINISTRACION" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultaRepPer)(Sub(c)
+                                                         c.txtNombre.Text = "GASTOS" : c.grdRepPer.CurrentRowIndex = 1 : Boton(c, 4)
+                                                     End Sub)
+                Boton(f, 2)
+                Assert.Equal("002", f.txtRep.Text) : f.txtDesc.Text = "GASTOS DE ADMINISTRACION" : Boton(f, 8)
+                f.txtRep.Text = "003" : f.txtDesc.Text = "OTRO" : Boton(f, 8)
+                f.txtRep.Text = "003" : Boton(f, 12)
             End Sub)
         Dim rpt = Reporte()
         Dim strFiltrados As String = ""
@@ -258,7 +273,12 @@ Public Class Catalogos
                                                      End Sub)
                 Llamar(f, "mnuTipoPol_Click")
                 Assert.Equal("PA", f.txtTipPol.Text) : Assert.Equal("SALDOS INICIALES", f.lblTipPol.Text)
-                f.txtDesc.Text = "NOMINA QUINCENAL" : Boton(f, 8)
+                f.txtDesc.Text = "NOMINA" : Boton(f, 8)
+                Al_Manejar(Of frmCnt_ConsultaPolPro)(Sub(c)
+                                                         c.txtNombre.Text = "NOM" : Boton(c, 4)
+                                                     End Sub)
+                Boton(f, 2)
+                Assert.Equal("002", f.txtPol.Text) : f.txtDesc.Text = "NOMINA QUINCENAL" : Boton(f, 8)
             End Sub)
         Dim rpt = Reporte()
         Con_Forma(Of frmCnt_ConsultaPolPro)("mnuRepPolProt_Click", Sub(f) Boton(f, 6))
@@ -400,4 +420,26 @@ Public Class Catalogos
         Assert.Equal("BANAMEX CUENTA 1234", Valor(bd, "SELECT CntCat_Nombre FROM CntCat WHERE CntCat_Clave='1102 0001'"))
     End Sub
 
+
+    ' J02 y J05: centros de costo dados de alta desde la forma de cuentas y asignados a una cuenta con su diálogo.
+    <Fact> Public Sub J02_J05_Centros_de_costo_de_una_cuenta()
+        Alta_Catalogo()
+        Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
+            Sub(f)
+                f.txtCc1.Text = "5101" : f.txtCc2.Text = "0001" : Tecla(f, f.txtCc3, Keys.Enter)
+                Al_Manejar(Of frmCnt_AltaCenCosto)(Sub(c)
+                                                       c.txtCec.Text = "001" : c.txtNombre.Text = "ADMINISTRACION" : Boton(c, 4)
+                                                       c.txtCec.Text = "002" : c.txtNombre.Text = "VENTAS" : Boton(c, 4)
+                                                   End Sub)
+                Boton(f, 17)
+                Al_Manejar(Of frmCnt_AsignarCec)(Sub(c)
+                                                     Assert.Equal("5101 0001", c.lblCta.Text)
+                                                     c.clbCec.SetItemChecked(1, True) : Boton(c, 1)
+                                                 End Sub)
+                Boton(f, 19)
+                Assert.False(f.CheckBox1.Checked) : Assert.True(f.CheckBox2.Checked)
+                Boton(f, 8)
+            End Sub)
+        Assert.Equal("0100", Left(Valor(bd, "SELECT CntCat_Cen FROM CntCat WHERE CntCat_Clave='5101 0001'"), 4))
+    End Sub
 End Class
