@@ -415,9 +415,14 @@ Public Class Catalogos
                                                       End Sub)
                 Boton(f, 2)
                 Assert.Equal("0001", f.txtCc2.Text) : Assert.Equal("BANAMEX", f.txtDesc.Text) : Assert.Equal("102.01", f.txtCodAgr.Text)
+                Al_Manejar(Of frmCnt_ConsultarCatSat)(Sub(c)
+                                                          c.txtCve.Text = "101" : Boton(c, 4)
+                                                      End Sub)
+                Llamar(f, "ConCatSat_Click")
+                Assert.Equal("101.01", f.txtCodAgr.Text)
                 f.txtDesc.Text = "BANAMEX CUENTA 1234" : Boton(f, 8)
             End Sub)
-        Assert.Equal("BANAMEX CUENTA 1234", Valor(bd, "SELECT CntCat_Nombre FROM CntCat WHERE CntCat_Clave='1102 0001'"))
+        Assert.Equal("BANAMEX CUENTA 1234|101.01", Valor(bd, "SELECT CONCAT(CntCat_Nombre,'|',CntCat_CodAgr) FROM CntCat WHERE CntCat_Clave='1102 0001'"))
     End Sub
 
 

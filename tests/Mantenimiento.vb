@@ -93,7 +93,7 @@ Public Class Mantenimiento
                 f.chkOpe.Checked = True : Boton(f, 2)
             End Sub)
         Assert.Equal("AV. JUAREZ 10|CENTRO|PUEBLA|EPR010101AB1", Valor(bd, "SELECT CONCAT(CntPrm_Dom,'|',CntPrm_Col,'|',CntPrm_Ciu,'|',CntPrm_Rfc) FROM CntPrm"))
-        Assert.Equal({"EPR010101AB1", "AV. JUAREZ 10", "1"}, {modRfc, modDom, Mid(modVecCnt, 2, 1)})
+        Assert.Equal({"EPR010101AB1", "AV. JUAREZ 10", "1", "1"}, {modRfc, modDom, Mid(modVecCnt, 2, 1), modStaCnx})
     End Sub
 
     ' J46: una póliza de dos cancelada: sus renglones en cero con la leyenda, la otra intacta; impresa.
@@ -128,7 +128,8 @@ Public Class Mantenimiento
         Assert.Equal("DI01000002", Valor(bd, "SELECT GROUP_CONCAT(CntPol_Clave) FROM CntPol"))
     End Sub
 
-    ' J38: enero marcado como auditado; cancelar y borrar pólizas de enero se niegan con su mensaje.
+    ' J38: enero marcado como auditado: cancelar y borrar pólizas de enero se niegan con su mensaje; desmarcado, se
+    ' pueden de nuevo.
     <Fact> Public Sub J38_Auditar_mes()
         Alta_Polizas()
         Con_Forma(Of frmCnt_MesAud)("mnuManAud_Click",
@@ -141,6 +142,16 @@ Public Class Mantenimiento
         Assert.Contains("Este mes ya fué auditado " & vbCr & "No se permite cancelar pólizas. ", Mensajes)
         Assert.Contains("Este mes ya fué auditado " & vbCr & "No se permite borrar pólizas. ", Mensajes)
         Assert.Equal("4", Valor(bd, "SELECT COUNT(*) FROM CntCdx WHERE CntCdx_Deb + CntCdx_Hab > 0"))
+        Dim bolMarcado As Boolean
+        Con_Forma(Of frmCnt_MesAud)("mnuManAud_Click",
+            Sub(f)
+                bolMarcado = f.chk01.Checked : f.chk01.Checked = False : Boton(f, 2)
+            End Sub)
+        Assert.True(bolMarcado)
+        Assert.Equal("000000000000", Valor(bd, "SELECT CntPrm_Aud FROM CntPrm"))
+        Dim strReg As String = ""
+        Con_Forma(Of frmCnt_ManCancPol)("mnuManCancPol_Click", Sub(f) strReg = f.lblReg.Text)
+        Assert.Equal("2", strReg)
     End Sub
 
     ' J08: presupuesto mensual, aditiva y anual de una cuenta tomada de la lista; el anual de otras leído del CSV
