@@ -88,6 +88,7 @@ Public Module Pruebas
         modstrBDPdv = "BDPdv" : modstrcnnBDPdv = Cadena("BDPdv") : modstrcnnBDPdv2 = modstrcnnBDPdv
         modstrBDDot = "BDDot_" & strLic : modstrcnnBDDot = Cadena(modstrBDDot)
         modExhPol = "1"
+        modCnx = "0"
     End Sub
 
     ' Crea las bases y deja el programa como lo deja el arranque, listo para un trabajo.
