@@ -150,10 +150,10 @@ Partial Public Class frmCnt_PolizaPrototipo
                 cmdCdx.Parameters.AddWithValue("@Pol", txtPol.Text)
                 cmdCdx.ExecuteNonQuery()
                 For Each drv As DataRowView In davCdx
-                    cmdCdx = New SqlCommand("INSERT INTO CntPro (CntPro_Pol, CntPro_Num, CntPro_Cta, CntPro_Des, CntPro_Deb, CntPro_Hab, CntPro_CA, CntPro_Loc, CntPro_TipAct)" & _
-                        " VALUES (@Pol, @Num, @Cta, @Des, @Deb, @Hab, @CA, @Loc, @TipAct)", cnnBDCnt)
+                    cmdCdx = New SqlCommand("INSERT INTO CntPro (CntPro_Pol, CntPro_Num, CntPro_Cta, CntPro_Nom, CntPro_Des, CntPro_Deb, CntPro_Hab, CntPro_CA, CntPro_Loc, CntPro_TipAct)" & _
+                        " VALUES (@Pol, @Num, @Cta, @Nom, @Des, @Deb, @Hab, @CA, @Loc, @TipAct)", cnnBDCnt)
                     cmdCdx.Parameters.AddWithValue("@Pol", txtPol.Text)
-                    For Each strCol As String In New String() {"Num", "Cta", "Des", "Deb", "Hab", "CA", "Loc", "TipAct"}
+                    For Each strCol As String In New String() {"Num", "Cta", "Nom", "Des", "Deb", "Hab", "CA", "Loc", "TipAct"}
                         cmdCdx.Parameters.AddWithValue("@" & strCol, drv("a" & strCol))
                     Next
                     cmdCdx.ExecuteNonQuery()
