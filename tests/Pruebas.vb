@@ -138,7 +138,15 @@ Public Module Pruebas
                 If i >= 0 Then
                     Dim accion = acciones(i).Value
                     acciones.RemoveAt(i)
-                    accion(f)
+                    ' Mono no vuelve a disparar un reloj ocupado: otro contesta mientras corre la acción.
+                    Dim actual = reloj
+                    reloj = New Timer With {.Interval = 50, .Enabled = True}
+                    Try
+                        accion(f)
+                    Finally
+                        reloj.Dispose()
+                        reloj = actual
+                    End Try
                 End If
             End If
         Next
