@@ -23,6 +23,8 @@ Partial Public Class frmCnt_Poliza
             If (Not dasAct Is Nothing) Then
                 davAct = New DataView
                 davAct = dasAct.Tables("tblPrv").DefaultView
+                ' Mono moves no current row on a hidden grid until it has a window handle.
+                If Not grdPrv.IsHandleCreated Then grdPrv.Handle.ToString()
                 grdPrv.DataSource = davAct
                 ' CurrentRowIndex is -1 when the view has no rows.
                 If grdPrv.CurrentRowIndex <> -1 Then
