@@ -35,12 +35,6 @@ Public Module Ayudas15
                End Sub
     End Function
 
-    ' Oprime el botón N de la barra de la forma (que debe estar activo, como para el usuario).
-    Public Sub Boton(ByVal f As Form, ByVal intBoton As Integer)
-        Dim tba = CType(f.GetType.GetProperty("tbaPrincipal", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolBar)
-        Assert.True(tba.Buttons(intBoton).Enabled, f.Name & ": botón " & intBoton & " inactivo")
-        Llamar(f, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(intBoton)))
-    End Sub
 
     ' El siguiente reporte que se abra: se guarda y se cierra el visor.
     Public Function Reporte() As Func(Of ReportDocument)
@@ -51,20 +45,6 @@ Public Module Ayudas15
                                         End Sub)
         Return Function() rpt
     End Function
-
-    ' Cuando se vea el diálogo de archivos dlg, escribe la ruta y oprime Abrir.
-    Public Sub Al_Abrir_Archivo(ByVal dlg As FileDialog, ByVal strRuta As String)
-        Const bf = BindingFlags.Instance Or BindingFlags.NonPublic
-        Dim frm = CType(GetType(CommonDialog).GetField("form", bf).GetValue(dlg), Form)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               If Not frm.Visible Then Return
-                               t.Stop()
-                               CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(dlg), ComboBox).Text = strRuta
-                               GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(dlg, {Nothing, EventArgs.Empty})
-                           End Sub
-        t.Start()
-    End Sub
 
     ' Oprime una tecla en un control: corre su manejador KeyDown (el fallo sale con su propia pila).
     Public Sub Tecla(ByVal f As Form, ByVal ctl As Control, ByVal tecla As Keys)
@@ -381,7 +361,7 @@ Public Class Catalogos
         Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
             Sub(f)
                 f.txtCc1.Text = "1102" : Tecla(f, f.txtCc2, Keys.Enter)
-                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strCsv)
+                Al_Abrir_Archivo(strCsv)
                 Boton(f, 21)
             End Sub)
         Assert.Contains(Mensajes, Function(m) m.StartsWith("Desea dar de alta 2 cuentas contables"))

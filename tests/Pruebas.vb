@@ -49,6 +49,8 @@ Public Module Pruebas
     ' Crea (de nuevo) el juego de bases de una licencia y un año con db/crear.
     Public Sub Crear_Bases(ByVal strLic As String, ByVal strAno As String)
         Arrancar_Servidor()
+        ' Las conexiones que las formas de una prueba anterior dejaron abiertas se cierran al finalizarlas.
+        GC.Collect() : GC.WaitForPendingFinalizers() : GC.Collect()
         Using cnn As New SqlClient.SqlConnection(Cadena("master"))
             cnn.Open()
             For Each strBD In {"BDCnt_" & strLic & "_" & strAno, "BDOpe_" & strLic & "_" & strAno, "BDNom_" & strLic & "_" & strAno,
@@ -110,7 +112,8 @@ Public Module Pruebas
         Try
             Return mi.Invoke(objeto, If(args.Length = 0 AndAlso mi.GetParameters.Length = 2, {objeto, EventArgs.Empty}, args))
         Catch ex As TargetInvocationException
-            Throw ex.InnerException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Return Nothing
         End Try
     End Function
 
@@ -155,6 +158,31 @@ Public Module Pruebas
         Loop While t IsNot Nothing
         Throw New MissingFieldException(objeto.GetType.Name, strNombre)
     End Function
+
+    ' Oprime el botón N de la barra de la forma (que debe estar activo, como para el usuario).
+    Public Sub Boton(ByVal f As Form, ByVal intBoton As Integer)
+        Dim tba = CType(f.GetType.GetProperty("tbaPrincipal", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolBar)
+        Assert.True(tba.Buttons(intBoton).Enabled, f.Name & ": botón " & intBoton & " inactivo")
+        Llamar(f, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(intBoton)))
+    End Sub
+
+    ' Cuando se vea el diálogo de archivos, escribe la ruta y oprime Abrir.
+    Private WithEvents relojArchivo As Timer
+    Private strArchivo As String
+    Public Sub Al_Abrir_Archivo(ByVal strRuta As String)
+        strArchivo = strRuta
+        relojArchivo = New Timer With {.Interval = 50, .Enabled = True}
+    End Sub
+    Private Sub relojArchivo_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles relojArchivo.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If f.Visible AndAlso f.GetType.Name = "DialogForm" Then
+                relojArchivo.Enabled = False
+                Dim dlg = Campo(f, "owner")
+                CType(Campo(dlg, "fileNameComboBox"), ComboBox).Text = strArchivo
+                CType(Campo(dlg, "openSaveButton"), Button).PerformClick()
+            End If
+        Next
+    End Sub
 
     ' Consulta directa a una base, para comprobar lo que el programa grabó.
     Public Function Consultar(ByVal strBD As String, ByVal strSql As String) As DataTable
