@@ -137,7 +137,7 @@ Public Class Polizas
                              "P|20012026|DI", "M|5101 0001|80.00|0|HOJAS", "M|1102 0001|0|80.00|PAGO")
         Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
             Sub(f)
-                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strTxt)
+                Al_Abrir_Archivo(strTxt)
                 Llamar(f, "mnImpTxt_Click")
             End Sub)
         Assert.Contains(Mensajes, Function(m) m.StartsWith("Desea registrar las pólizas que contiene el archivo") AndAlso m.Contains("Total: 2 Pólizas y 4 Movimientos"))
@@ -227,7 +227,7 @@ Public Class Polizas
         Dim strTxt = Archivo("P|15012026|DI", "M|1101 0009|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
         Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
             Sub(f)
-                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strTxt)
+                Al_Abrir_Archivo(strTxt)
                 Llamar(f, "mnImpTxt_Click")
             End Sub)
         Assert.Equal({"No existe la cuenta contable 1101 9999", "No se permiten movimientos a nivel cuenta de mayor. " & vbCr & "La cuenta 1101 CAJA" & vbCr & "es una cuenta de mayor. ", "No existe la cuenta contable 5101 0009"},
@@ -266,7 +266,7 @@ Public Class Polizas
         Dim strTxt = Archivo("P|15012026|DI", "M|1101 0001|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
         Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
             Sub(f)
-                Al_Abrir_Archivo(CType(Campo(f, "opfExplorador"), FileDialog), strTxt)
+                Al_Abrir_Archivo(strTxt)
                 Llamar(f, "mnImpTxt_Click")
             End Sub)
         Assert.Contains("Fueron registradas 1 pólizas.", Mensajes)
