@@ -347,6 +347,8 @@ Public Class frmCnt_IntCtoVta
             If Not dasGpo Is Nothing Then
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("tabGpo").DefaultView
+                ' Mono moves no current row on a hidden grid until it has a window handle.
+                If Not grdGpo.IsHandleCreated Then grdGpo.Handle.ToString()
                 grdGpo.DataSource = davGpo
 
                 If grdGpo.CurrentRowIndex <> -1 Then
@@ -428,6 +430,7 @@ Public Class frmCnt_IntCtoVta
             If Not dasAlm Is Nothing Then
                 davAlm = New DataView
                 davAlm = dasAlm.Tables("tabAlm").DefaultView
+                If Not grdAlm.IsHandleCreated Then grdAlm.Handle.ToString()
                 grdAlm.DataSource = davAlm
 
                 If grdAlm.CurrentRowIndex <> -1 Then
