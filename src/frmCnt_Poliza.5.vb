@@ -333,19 +333,19 @@ Partial Public Class frmCnt_Poliza
                         ' aCA "0" puts the amount on the debit side; any other value puts it on
                         ' the credit side.
                         If strCA = "0" Then
-                            davCdx(intPol)("aDeb") = decTem
+                            davCdx(grdCdx.CurrentRowIndex)("aDeb") = decTem
                         Else
-                            davCdx(intPol)("aHab") = decTem
+                            davCdx(grdCdx.CurrentRowIndex)("aHab") = decTem
                         End If
 
                         Nombre_Mes()
                         ' Annual depreciation is labelled with the year only; monthly depreciation
                         ' is labelled with the month name and the year.
                         If chkDepA.Checked Then
-                            davCdx(intPol)("aDes") = _
+                            davCdx(grdCdx.CurrentRowIndex)("aDes") = _
                             "DEPRECIACION  " + modAno
                         Else
-                            davCdx(intPol)("aDes") = _
+                            davCdx(grdCdx.CurrentRowIndex)("aDes") = _
                             "DEPRECIACION  " + strNomMes + " / " + modAno
                         End If
                     Catch ex As Exception
@@ -363,16 +363,16 @@ Partial Public Class frmCnt_Poliza
                 decTem = decTotTot
                 strCA = dr3("aCA")
                 If strCA = "0" Then
-                    davCdx(intIndex)("aDeb") = decTem
+                    davCdx(grdCdx.CurrentRowIndex)("aDeb") = decTem
                 Else
-                    davCdx(intIndex)("aHab") = decTem
+                    davCdx(grdCdx.CurrentRowIndex)("aHab") = decTem
                 End If
                 Nombre_Mes()
                 If chkDepA.Checked Then
-                    davCdx(intIndex)("aDes") = _
+                    davCdx(grdCdx.CurrentRowIndex)("aDes") = _
                     "DEPRECIACION  " + modAno
                 Else
-                    davCdx(intIndex)("aDes") = _
+                    davCdx(grdCdx.CurrentRowIndex)("aDes") = _
                     "DEPRECIACION  " + strNomMes + " / " + modAno
                 End If
             Catch ex As Exception
@@ -499,41 +499,41 @@ Partial Public Class frmCnt_Poliza
                     If txtTip.Text = "CV" Or txtTip.Text = "PV" Then
                         strCA = dr3("aCA")
                         If strCA = "0" Then
-                            davCdx(intI)("aDeb") = decTem
+                            davCdx(grdCdx.CurrentRowIndex)("aDeb") = decTem
                             decSumDeb = decSumDeb + decTem
                         Else
-                            davCdx(intI)("aHab") = decTem
+                            davCdx(grdCdx.CurrentRowIndex)("aHab") = decTem
                             decSumHab = decSumHab + decTem
                         End If
                     Else
                         If strNat = "0" Then
                             strTem = modImpIntVta(Val(strNum)).ToString
-                            davCdx(intI)("aDeb") = decTem
+                            davCdx(grdCdx.CurrentRowIndex)("aDeb") = decTem
                             decSumDeb = decSumDeb + decTem
                         Else
-                            davCdx(intI)("aHab") = decTem
+                            davCdx(grdCdx.CurrentRowIndex)("aHab") = decTem
                             decSumHab = decSumHab + decTem
                         End If
                     End If
                     ' imprime la descripcion para CV y PV
                     If txtTip.Text = "CV" Or txtTip.Text = "PV" Then
-                        strDes = davCdx(intI)("aDes")
+                        strDes = davCdx(grdCdx.CurrentRowIndex)("aDes")
                         Nombre_Mes()
                         Select Case txtTip.Text
                             Case "CV"
-                                davCdx(intI)("aDes") = strMsgCtoVta + strDes.Trim + "  " + _
+                                davCdx(grdCdx.CurrentRowIndex)("aDes") = strMsgCtoVta + strDes.Trim + "  " + _
                                                                          strNomMes + " / " + modAno
                             Case "PV"
-                                davCdx(intI)("aDes") = modConVta + "  " + _
+                                davCdx(grdCdx.CurrentRowIndex)("aDes") = modConVta + "  " + _
                                                                          modFecha.Value.ToShortDateString
                                 If mMet = 2 Then
                                     If Mid(modVecCnt, 28, 1) = "1" Then
                                         If mFolios = "" Then
-                                            davCdx(intI)("aDes") = modConVta + "  " + _
+                                            davCdx(grdCdx.CurrentRowIndex)("aDes") = modConVta + "  " + _
                                                                                      modFecha.Value.ToShortDateString
                                         Else
                                             If Mid(modVecCnt, 28, 1) = "1" Then
-                                                davCdx(intI)("aDes") = modConVta + "  " + _
+                                                davCdx(grdCdx.CurrentRowIndex)("aDes") = modConVta + "  " + _
                                                                                          modFecha.Value.ToShortDateString + " - Factura " + mFolios
                                             End If
                                         End If

@@ -574,12 +574,12 @@ Partial Public Class frmCnt_Poliza
         decHaber = Nothing
         intReg = davCdx.Count.ToString
 
-        ' Totals are read row by row while the grid's current row follows. The loop leaves it one
-        ' past the end, and it is reset to the last row afterwards; with zero rows that is -1.
+        ' Totals are read by moving the grid's current row. The loop leaves it one past the end,
+        ' and it is reset to the last row afterwards; with zero rows that is -1.
         grdCdx.CurrentRowIndex = 0
         For intI = 1 To intReg
-            decDebe = decDebe + CDec(davCdx.Item(intI - 1).Item("aDeb"))
-            decHaber = decHaber + CDec(davCdx.Item(intI - 1).Item("aHab"))
+            decDebe = decDebe + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aDeb"))
+            decHaber = decHaber + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aHab"))
             grdCdx.CurrentRowIndex = intI
         Next intI
         lblReg.Text = davCdx.Count.ToString

@@ -552,7 +552,7 @@ Partial Public Class frmCnt_Poliza
 
                 grdCdx.CurrentRowIndex = intI
 
-                modCtaDot = davCdx(intI)("aCta")
+                modCtaDot = davCdx(grdCdx.CurrentRowIndex)("aCta")
 
                 Try
                     strCntDot = "SELECT * FROM CntDot WHERE CntDot_Cta = @Cta"
