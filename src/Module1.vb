@@ -105,7 +105,7 @@ Namespace TeldeLio
         Public modPathVentaRes2 As String = ""
         Public modPathVentaStd As String = ""
         Public modPathVentaStd2 As String = ""
-        Public mstrPathCnt As String = ""
+        Public mstrPathCnt As String = "\TrfCnt"
         Public mCod As String = ""
         Public mCve As String = ""
         Public mEmpX As String = ""
