@@ -43,12 +43,17 @@ Partial Public Class frmCnt_Poliza
         End If
 
         If bolNuevoCdx = True Then
+            ' Added with the grid unbound: Mono's DataGrid stops following the current row when a row is added under it.
+            grdCdx.DataSource = Nothing
             ' Character 25 of modVecCnt picks the amount source. "0" takes debit and credit from
             ' the text boxes, "1" from decDeb and decHab. Any other value writes no row, but
             ' totals are still recalculated.
             strOpc = Mid(modVecCnt, 25, 1)
+            ' Lines are added with the grid unbound: under Mono a read-only grid stops following its
+            ' current row once the first line is added under it.
             If strOpc = "0" Then
                 Try
+                    grdCdx.DataSource = Nothing
                     arow = davCdx.AddNew()
                     arow.BeginEdit()
                     arow("aCta") = strCtaContab.Trim
@@ -61,11 +66,13 @@ Partial Public Class frmCnt_Poliza
                     arow("aRfcCdx") = strRfc
                     arow("aTcCdx") = decTc
                     arow.EndEdit()
+                    grdCdx.DataSource = davCdx
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             ElseIf strOpc = "1" Then
                 Try
+                    grdCdx.DataSource = Nothing
                     arow2 = davCdx.AddNew()
                     arow2.BeginEdit()
                     arow2("aCta") = strCtaContab.Trim
@@ -78,10 +85,12 @@ Partial Public Class frmCnt_Poliza
                     arow2("aRfcCdx") = strRfc
                     arow2("aTcCdx") = decTc
                     arow2.EndEdit()
+                    grdCdx.DataSource = davCdx
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             End If
+            grdCdx.DataSource = davCdx
         Else
             strOpc = Mid(modVecCnt, 25, 1)
             If strOpc = "0" Then
@@ -574,13 +583,12 @@ Partial Public Class frmCnt_Poliza
         decHaber = Nothing
         intReg = davCdx.Count.ToString
 
-        ' Totals are read from the view by position (Mono's read-only DataGrid stops moving its
-        ' current row after an AddNew). The grid's current row is moved along and reset to the last
-        ' row afterwards; with zero rows that is -1.
+        ' Totals are read by moving the grid's current row. The loop leaves it one past the end,
+        ' and it is reset to the last row afterwards; with zero rows that is -1.
         grdCdx.CurrentRowIndex = 0
         For intI = 1 To intReg
-            decDebe = decDebe + CDec(davCdx.Item(intI - 1).Item("aDeb"))
-            decHaber = decHaber + CDec(davCdx.Item(intI - 1).Item("aHab"))
+            decDebe = decDebe + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aDeb"))
+            decHaber = decHaber + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aHab"))
             grdCdx.CurrentRowIndex = intI
         Next intI
         lblReg.Text = davCdx.Count.ToString
