@@ -23,7 +23,6 @@ Public Class Contabilidad
 
     Public Sub New()
         Preparar()
-        modCnx = "0"    ' conexión local, como la deja la cadena de licencia
         Menu = New frmCnt_MenuPrincipal
         Dim m = Menu
         Abrir(Of frmCnt_AltaSatMetPag)(Sub(f)
@@ -139,12 +138,6 @@ Public Class Contabilidad
     ' los mensajes que abra la acción también se contesten.
     Public Shared Sub Abrir(Of T As Form)(ByVal accion As Action(Of T))
         Al_Abrir(Of T)(Sub(f) f.BeginInvoke(accion, f))
-    End Sub
-
-    Public Shared Sub Boton(ByVal f As Form, ByVal i As Integer)
-        Dim tba = CType(Campo(f, "_tbaPrincipal"), ToolBar)
-        Assert.True(tba.Buttons(i).Enabled, f.Name & ": botón " & i & " inactivo")
-        Llamar(f, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(i)))
     End Sub
 
     Public Shared Sub Tecla(ByVal f As Form, ByVal strCtl As String, Optional ByVal k As Keys = Keys.Enter)

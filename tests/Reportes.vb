@@ -81,7 +81,7 @@ Public Class Reportes
         Contabilidad.Menu_Abrir(Of frmCnt_BalGrlC)("mnuRepBalPer_Click",
             Sub(f)
                 f.cmbMes.SelectedIndex = 0
-                Contabilidad.Boton(f, 6)
+                Boton(f, 6)
                 Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
                 rep = Contabilidad.Imprimir(f, 2)
             End Sub)
@@ -96,7 +96,7 @@ Public Class Reportes
         Contabilidad.Menu_Abrir(Of frmCnt_EdoRes2)("mnuRepResMes_Click",
             Sub(f)
                 f.cmbMes.SelectedIndex = 1
-                Contabilidad.Boton(f, 6)
+                Boton(f, 6)
                 Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
                 rep = Contabilidad.Imprimir(f, 2)
                 graf = Contabilidad.Imprimir(f, 4)
@@ -111,7 +111,7 @@ Public Class Reportes
         Contabilidad.Menu_Abrir(Of frmCnt_EdoResAnu2)("mnuRepResAnu_Click",
             Sub(f)
                 f.cmbMes.SelectedIndex = 1
-                Contabilidad.Boton(f, 8)
+                Boton(f, 8)
                 Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
                 rep = Contabilidad.Imprimir(f, 2)
             End Sub)
@@ -151,7 +151,7 @@ Public Class Reportes
             Sub(f)
                 strDeb = f.lblDeb.Text : strHab = f.lblHab.Text
                 rep = Contabilidad.Imprimir(f, 4)
-                Contabilidad.Boton(f, 10)
+                Boton(f, 10)
             End Sub)
         Assert.Equal("71,000.00", strDeb) : Assert.Equal(strDeb, strHab)
         Assert.Equal({"DI000001", "DI000002", "PA000001"}, rep.Datos.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("aPol"))).ToArray)
@@ -199,7 +199,7 @@ Public Class Reportes
         modMesOpe = "02"
         Contabilidad.Menu_Abrir(Of frmCnt_RelAuxTodo2)("mnuRepRelAux_Click",
             Sub(f)
-                Contabilidad.Boton(f, 6)
+                Boton(f, 6)
                 Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
                 rep = Contabilidad.Imprimir(f, 4)
             End Sub)
@@ -213,7 +213,7 @@ Public Class Reportes
         Dim rep As ReportDocument = Nothing
         Abrir_Desde(Of frmCnt_RelAuxTodo2, frmCnt_BalAnual)("mnuRepRelAux_Click", 12,
             Sub(f)
-                Contabilidad.Boton(f, 6)
+                Boton(f, 6)
                 Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
                 rep = Contabilidad.Imprimir(f, 4)
             End Sub)
@@ -233,7 +233,7 @@ Public Class Reportes
                                          f.Close()
                                      End Try
                                  End Sub)
-        Contabilidad.Menu_Abrir(Of T)(strOpcion, Sub(f) Contabilidad.Boton(f, intBoton))
+        Contabilidad.Menu_Abrir(Of T)(strOpcion, Sub(f) Boton(f, intBoton))
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
