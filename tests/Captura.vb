@@ -5,7 +5,8 @@ Imports CrystalDecisions.CrystalReports.Engine
 ' Pólizas: PA enero (apertura) Caja 10,000 y Bancos 50,000 contra Proveedores 20,000 y Capital 40,000;
 ' DI01 enero Gastos 3,000 / Bancos; DI02 enero Caja 8,000 / Ventas; DI01 febrero Bancos 5,000 / Ventas
 ' y Proveedores 2,000 / Bancos. Luego la cuenta de resultados (J40) y los formatos del estado de situación
-' financiera (J49) y del estado de resultados (J50).
+' financiera (J49) y del estado de resultados (J50), y el reporte personalizado 001 (J06, J51) con los renglones
+' de J50.
 Public Class Contabilidad
     Public Shared ReadOnly Cuentas As String()() = {
         New String() {"1", "ACTIVO"}, New String() {"11", "ACTIVO CIRCULANTE"},
@@ -77,6 +78,22 @@ Public Class Contabilidad
                 f.Close()
             End Sub)
         Llamar(m, "mnuCrearEdoRes_Click")
+        Abrir(Of frmCnt_AltaRepPer)(Sub(f)
+                                        f.txtRep.Text = "001" : f.txtDesc.Text = "RESULTADOS PERSONALIZADO" : Boton(f, 8) : f.Close()
+                                    End Sub)
+        Llamar(m, "mnuAltaRepPer_Click")
+        Abrir(Of frmCnt_CrearRepPer)(
+            Sub(f)
+                f.txtRep.Text = "001"
+                Dim i = 0
+                For Each r In {"C:4101", "C:5101", "F:4101-5101:1:UTILIDAD"}
+                    i += 1 : f.cmbOrd.SelectedIndex = i
+                    Lado(f.cmbReg1, f.txtCc1, f.txtFor1, f.cmbNum1, f.txtDes1, r)
+                    Boton(f, 10)
+                Next
+                f.Close()
+            End Sub)
+        Llamar(m, "mnuCrearRepPer_Click")
         modMesOpe = "01"
     End Sub
 

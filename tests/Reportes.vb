@@ -221,6 +221,36 @@ Public Class Reportes
         Assert.Equal({50000D, 5000D, 5000D, 50000D}, {CDec(r(0)("aIni")), CDec(r(0)("aDeb")), CDec(r(0)("aHab")), CDec(r(0)("aFin"))})
     End Sub
 
+    ' Movimientos de enero a febrero sin la apertura: 18,000 de cargos y de abonos; los de Bancos, 5,000 y 5,000.
+    <Fact> Public Sub J29_Movimientos_por_cuenta()
+        Dim v As New List(Of Decimal), lbl As New List(Of String)
+        Contabilidad.Menu_Abrir(Of frmCnt_RepMovPorCta)("mnuRepMovCta_Click",
+            Sub(f)
+                f.chkPolApe.Checked = False
+                Boton(f, 6)
+                lbl.AddRange({f.lblDeb.Text, f.lblHab.Text})
+                For Each strCta In {"", "1102 0001"}
+                    f.txtCta.Text = strCta
+                    Dim rep = Contabilidad.Imprimir(f, 4)
+                    v.AddRange({rep.Datos.Rows.Count, Contabilidad.Suma(rep, "aDeb"), Contabilidad.Suma(rep, "aHab")})
+                Next
+            End Sub)
+        Assert.Equal({"18,000.00", "18,000.00"}, lbl)
+        Assert.Equal({8D, 18000D, 18000D, 3D, 5000D, 5000D}, v)
+    End Sub
+
+    ' Reporte personalizado 001 (J51) de febrero: como el estado de resultados.
+    <Fact> Public Sub J31_Reporte_personalizado_mensual()
+        Dim rep As ReportDocument = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_ImpRepPer2)("mnuRepPers_Click",
+            Sub(f)
+                f.cmbMes.SelectedIndex = 1
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Assert.Equal({5000D, 0D, 5000D}, Columna(rep, "aTot1", 3))
+        Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "aTot2", 3))
+    End Sub
+
     ' Abre la forma T con la opción del menú y en ella oprime el botón que abre la forma U, donde corre la acción.
     Private Sub Abrir_Desde(Of T As Form, U As Form)(ByVal strOpcion As String, ByVal intBoton As Integer, ByVal accion As Action(Of U))
         Dim err As Exception = Nothing
