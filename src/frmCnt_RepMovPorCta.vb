@@ -212,7 +212,7 @@ Public Class frmCnt_RepMovPorCta
     End Sub
 
     Private Sub grdCdx_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.CurrentCellChanged
-        If grdCdx.CurrentRowIndex <> -1 Then grdCdx.Select(grdCdx.CurrentRowIndex)
+        If grdCdx.DataSource.Count > 0 Then grdCdx.Select(grdCdx.CurrentRowIndex)
     End Sub
 
     Private Sub Cargar_Movs()
@@ -272,7 +272,7 @@ Public Class frmCnt_RepMovPorCta
         grdCdx.DataSource = davCdx
         lblReg.Text = davCdx.Count.ToString
 
-        If grdCdx.CurrentRowIndex <> -1 Then grdCdx.Select(0)
+        If grdCdx.DataSource.Count > 0 Then grdCdx.Select(0)
 
         If bolFil Then
             cnnBDCntSum.ConnectionString = modstrcnnBDCnt
@@ -389,7 +389,7 @@ Public Class frmCnt_RepMovPorCta
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("grdCdx").DefaultView
                 grdCdx.DataSource = davCdx
-                If grdCdx.CurrentRowIndex <> -1 Then grdCdx.Select(0)
+                If grdCdx.DataSource.Count > 0 Then grdCdx.Select(0)
             End If
 
         Catch ex As Exception
@@ -440,7 +440,7 @@ Public Class frmCnt_RepMovPorCta
         Next
         lblDeb.Text = Format(decDeb, "#,##0.00").ToString
         lblHab.Text = Format(decHab, "#,##0.00").ToString
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             grdCdx.CurrentRowIndex = 0
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
