@@ -137,6 +137,13 @@ Public Class Contabilidad
         Return rep
     End Function
 
+    ' Crea una base con el guion de db/ (como db/crear), p. ej. la contabilidad de otro año.
+    Public Shared Sub Crear_Base(ByVal strBD As String, ByVal strGuion As String)
+        Dim p = Process.Start(New ProcessStartInfo("mono", String.Join(" ", {"""" & IO.Path.Combine(Raiz, "stubs", "SqlServer", "bin", "Debug", "net48", "SqlServer.exe") & """",
+            "--run", strBD, """" & IO.Path.Combine(Raiz, "db", strGuion & ".sql") & """", """" & IO.Path.Combine(Raiz, "tests", "bin", "datos") & """"})) With {.UseShellExecute = False})
+        p.WaitForExit()
+    End Sub
+
     ' Deja correr los procesos en segundo plano de la forma hasta que se cumpla la condición (20 s a lo más).
     Public Shared Sub Esperar(ByVal cond As Func(Of Boolean))
         Dim t = Now

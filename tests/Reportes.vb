@@ -9,6 +9,8 @@ Public Class Reportes
 
     Public Sub New()
         modMesOpe = "01" : Mensajes.Clear()
+        ' Lo que una prueba fallida dejó pendiente en Al_Abrir no pasa a la siguiente.
+        CType(GetType(Pruebas).GetField("acciones", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), IList).Clear()
     End Sub
 
     ' Un trabajo corrido como lo corre el usuario no muestra ningún mensaje (ni de error).
@@ -249,6 +251,43 @@ Public Class Reportes
             End Sub)
         Assert.Equal({5000D, 0D, 5000D}, Columna(rep, "aTot1", 3))
         Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "aTot2", 3))
+    End Sub
+
+    ' Reporte personalizado 001 en doce columnas: enero, febrero y el total del año.
+    <Fact> Public Sub J32_Reporte_personalizado_anual()
+        Dim rep As ReportDocument = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_RepPerAnu2)("mnuRepPerAnu_Click",
+            Sub(f)
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Assert.Equal({8000D, 3000D, 5000D}, Columna(rep, "Ene", 3))
+        Assert.Equal({5000D, 0D, 5000D}, Columna(rep, "Feb", 3))
+        Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "Tot", 3))
+    End Sub
+
+    ' Comparativo de cinco años del reporte 001: 2026 en la última columna; 2022 a 2024 con base vacía; 2025 sin
+    ' base: el programa lo avisa y, con la respuesta Sí, sigue.
+    <Fact> Public Sub J33_Comparativo_anual()
+        Dim rep As ReportDocument = Nothing
+        For Each strAno In {"2022", "2023", "2024"}
+            Contabilidad.Crear_Base("BDCnt_000001_" & strAno, "BDCnt")
+        Next
+        Contabilidad.Menu_Abrir(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
+            Sub(f)
+                f.txtRep.Text = "001"
+                Boton(f, 6)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 2)
+            End Sub)
+        Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "May", 3))
+        Assert.Equal({0D, 0D, 0D}, Columna(rep, "Ene", 3))
+        Assert.True(Mensajes.Remove("No hay conexión con la Base de Datos " & vbCr & "de Contabilidad del año 2025" & vbCr & vbCr & "Desea continuar ?"))
+        Using cnn As New SqlClient.SqlConnection(Cadena("master"))
+            cnn.Open()
+            For Each strAno In {"2022", "2023", "2024"}
+                Call New SqlClient.SqlCommand("DROP DATABASE BDCnt_000001_" & strAno, cnn).ExecuteNonQuery()
+            Next
+        End Using
     End Sub
 
     ' Abre la forma T con la opción del menú y en ella oprime el botón que abre la forma U, donde corre la acción.
