@@ -6,7 +6,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 ' DI01 enero Gastos 3,000 / Bancos; DI02 enero Caja 8,000 / Ventas; DI01 febrero Bancos 5,000 / Ventas
 ' y Proveedores 2,000 / Bancos. Luego la cuenta de resultados (J40) y los formatos del estado de situación
 ' financiera (J49) y del estado de resultados (J50), y el reporte personalizado 001 (J06, J51) con los renglones
-' de J50.
+' de J50; el presupuesto de Papelería (J08): 1,000 al mes más 200 adicionales, 12,000 al año más 2,400.
 Public Class Contabilidad
     Public Shared ReadOnly Cuentas As String()() = {
         New String() {"1", "ACTIVO"}, New String() {"11", "ACTIVO CIRCULANTE"},
@@ -94,6 +94,16 @@ Public Class Contabilidad
                 f.Close()
             End Sub)
         Llamar(m, "mnuCrearRepPer_Click")
+        Abrir(Of frmCnt_AltaPresup)(
+            Sub(f)
+                f.txtCta.Text = "5101 0001" : f.grdCuenta.CurrentRowIndex = 0 : Llamar(f, "grdCuenta_Click")
+                f.txtPreMes.Text = "1000" : Tecla(f, "txtPreMes")
+                f.txtAdiMes.Text = "200" : Tecla(f, "txtAdiMes")
+                f.txtPreAnu.Text = "12000" : Tecla(f, "txtPreAnu")
+                f.txtAdiAnu.Text = "2400" : Tecla(f, "txtAdiAnu")
+                Boton(f, 8) : f.Close()
+            End Sub)
+        Llamar(m, "mnuAltPre_Click")
         modMesOpe = "01"
     End Sub
 

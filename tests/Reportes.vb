@@ -290,6 +290,35 @@ Public Class Reportes
         End Using
     End Sub
 
+    ' Presupuesto de enero de Papelería: 1,000 contra 3,000 ejercidos: 300% y -2,000 por ejercer (los 200 adicionales del
+    ' mes sólo se guardan con la opción de presupuesto por mes, el carácter 19 de CntPrm_VecCnt).
+    <Fact> Public Sub J34_Presupuesto_mensual()
+        Dim rep As ReportDocument = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPresup)("mnuRepPresup_Click",
+            Sub(f)
+                Boton(f, 6)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Dim r = rep.Datos.Select("aCta LIKE '5101 0001*'")(0)
+        Assert.Equal({1000D, 0D, 3000D, 300D, -2000D}, {"aMes", "aAdi", "aEje", "aPor", "aPej"}.Select(Function(c) CDec(r(c))).ToArray)
+    End Sub
+
+    ' Presupuesto anual a febrero: 12,000 + 2,400 contra 3,000 ejercidos.
+    <Fact> Public Sub J35_Presupuesto_anual()
+        Dim rep As ReportDocument = Nothing
+        modMesOpe = "02"
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPresupAnual)("mnuRepPresupAnual_Click",
+            Sub(f)
+                Boton(f, 6)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Dim r = rep.Datos.Select("aCta LIKE '5101 0001*'")(0)
+        Assert.Equal({12000D, 2400D, 3000D, 11400D}, {"aAnu", "aAdi", "aEje", "aPej"}.Select(Function(c) CDec(r(c))).ToArray)
+        Assert.Equal(20.8333D, Math.Round(CDec(r("aPor")), 4))
+    End Sub
+
     ' Abre la forma T con la opción del menú y en ella oprime el botón que abre la forma U, donde corre la acción.
     Private Sub Abrir_Desde(Of T As Form, U As Form)(ByVal strOpcion As String, ByVal intBoton As Integer, ByVal accion As Action(Of U))
         Dim err As Exception = Nothing
