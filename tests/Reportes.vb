@@ -319,6 +319,40 @@ Public Class Reportes
         Assert.Equal(20.8333D, Math.Round(CDec(r("aPor")), 4))
     End Sub
 
+    ' Razones financieras (J36): en el concentrador, las cuentas por concepto (Activo circulante = 11, Pasivo
+    ' circulante = 21) y luego la razón circulante: 68,000 / 18,000 = 3.78.
+    <Fact> Public Sub J36_Razones_financieras()
+        Dim rep As ReportDocument = Nothing, strRes = "", v As New List(Of Decimal)
+        Contabilidad.Abrir(Of frmAnf_AltaCtas2)(
+            Sub(f)
+                For Each c In {({"002", "11"}), ({"011", "21"})}
+                    Dim dav = CType(Campo(f, "davCdx"), DataView)
+                    f.grdCdx.CurrentRowIndex = Enumerable.Range(0, dav.Count).First(Function(i) CStr(dav(i)("aCve")) = c(0))
+                    Llamar(f, "grdCdx_Click")
+                    f.txtCta.Text = c(1) : Contabilidad.Tecla(f, "txtCta")
+                Next
+                rep = Contabilidad.Imprimir(f, 4)
+                f.Close()
+            End Sub)
+        Contabilidad.Abrir(Of frmAnf_RazFin2)(
+            Sub(f)
+                strRes = f.lblRes.Text
+                For Each r As DataRowView In CType(f.grdRf.DataSource, DataView)
+                    v.Add(CDec(r("aImp")))
+                Next
+                f.Close()
+            End Sub)
+        Contabilidad.Menu_Abrir(Of frmAnf_MenuPrincipal)("mnuRazFin_Click",
+            Sub(f)
+                Boton(f, 4)
+                f.lstRazFin.SelectedIndex = 0
+                Boton(f, 2)
+            End Sub)
+        Assert.Equal({"11", "21"}, rep.Datos.Select("aCve IN ('002', '011')", "aCve").Select(Function(r) CStr(r("aCtaCnt")).Trim).ToArray)
+        Assert.Equal("3.78", strRes)
+        Assert.Equal({68000D, 18000D}, v.Skip(v.Count - 2).ToArray)
+    End Sub
+
     ' Abre la forma T con la opción del menú y en ella oprime el botón que abre la forma U, donde corre la acción.
     Private Sub Abrir_Desde(Of T As Form, U As Form)(ByVal strOpcion As String, ByVal intBoton As Integer, ByVal accion As Action(Of U))
         Dim err As Exception = Nothing
