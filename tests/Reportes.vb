@@ -353,6 +353,46 @@ Public Class Reportes
         Assert.Equal({68000D, 18000D}, v.Skip(v.Count - 2).ToArray)
     End Sub
 
+    ' Diseñadores (J49, J50, J51) sobre los formatos que capturó la prueba: sus fórmulas y su reporte de enero.
+    <Fact> Public Sub J49_Disenador_del_estado_de_situacion_financiera()
+        Dim v As New List(Of Decimal)
+        Contabilidad.Menu_Abrir(Of frmCnt_CrearBalGrlC)("mnuCrearBalGrl_Click",
+            Sub(f)
+                f.chkRep.Checked = True
+                v.Add(Contabilidad.Imprimir(f, 12).Datos.Rows.Count)
+                f.chkRep.Checked = False
+                Dim rep = Contabilidad.Imprimir(f, 12)
+                v.AddRange(Columna(rep, "aTot1", 3)) : v.AddRange(Columna(rep, "aTot2", 4))
+            End Sub)
+        Assert.Equal({4D, 18000D, 47000D, 65000D, 20000D, 40000D, 5000D, 65000D}, v)
+    End Sub
+
+    <Fact> Public Sub J50_Disenador_del_estado_de_resultados()
+        Dim v As New List(Of Decimal)
+        Contabilidad.Menu_Abrir(Of frmCnt_CrearEdoResC)("mnuCrearEdoRes_Click",
+            Sub(f)
+                f.chkRep.Checked = True
+                v.Add(Contabilidad.Imprimir(f, 12).Datos.Rows.Count)
+                f.chkRep.Checked = False
+                v.AddRange(Columna(Contabilidad.Imprimir(f, 12), "aTot1", 3))
+                v.AddRange(Columna(Contabilidad.Imprimir(f, 14), "aTot", 4))
+            End Sub)
+        Assert.Equal({3D, 8000D, 3000D, 5000D, 8000D, 0D, 3000D, 5000D}, v)
+    End Sub
+
+    <Fact> Public Sub J51_Disenador_de_reportes_personalizados()
+        Dim v As New List(Of Decimal)
+        Contabilidad.Menu_Abrir(Of frmCnt_CrearRepPer)("mnuCrearRepPer_Click",
+            Sub(f)
+                f.txtRep.Text = "001"
+                f.chkRep.Checked = True
+                v.Add(Contabilidad.Imprimir(f, 14).Datos.Rows.Count)
+                f.chkRep.Checked = False
+                v.AddRange(Columna(Contabilidad.Imprimir(f, 14), "aTot1", 3))
+            End Sub)
+        Assert.Equal({3D, 8000D, 3000D, 5000D}, v)
+    End Sub
+
     ' Abre la forma T con la opción del menú y en ella oprime el botón que abre la forma U, donde corre la acción.
     Private Sub Abrir_Desde(Of T As Form, U As Form)(ByVal strOpcion As String, ByVal intBoton As Integer, ByVal accion As Action(Of U))
         Dim err As Exception = Nothing
