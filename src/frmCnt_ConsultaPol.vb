@@ -275,7 +275,7 @@ Public Class frmCnt_ConsultaPol
             Case 6
                 ' Imprimir
                 Cursor.Current = Cursors.WaitCursor
-                If grdCdx.CurrentRowIndex <> -1 Then
+                If grdCdx.DataSource.Count > 0 Then
                     Try
                         ' The previous display mode is restored after printing, even if the print
                         ' failed, because the Catch below swallows errors.
@@ -392,7 +392,7 @@ Public Class frmCnt_ConsultaPol
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         If bLoad = False Then
             Procesa_grid()
-            If grdPol.CurrentRowIndex <> -1 Then
+            If grdPol.DataSource.Count > 0 Then
                 grdPol.Select(0)
                 Asigna_campos()
                 Exhibe_cdx()
@@ -402,7 +402,7 @@ Public Class frmCnt_ConsultaPol
     Private Sub dtpFechaIni_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpFechaIni.ValueChanged
         If bLoad = False Then
             Procesa_grid()
-            If grdPol.CurrentRowIndex <> -1 Then
+            If grdPol.DataSource.Count > 0 Then
                 grdPol.Select(0)
                 Asigna_campos()
                 Exhibe_cdx()
@@ -412,7 +412,7 @@ Public Class frmCnt_ConsultaPol
     Private Sub dtpFechaFin_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpFechaFin.ValueChanged
         If bLoad = False Then
             Procesa_grid()
-            If grdPol.CurrentRowIndex <> -1 Then
+            If grdPol.DataSource.Count > 0 Then
                 grdPol.Select(0)
                 Asigna_campos()
                 Exhibe_cdx()
@@ -424,7 +424,7 @@ Public Class frmCnt_ConsultaPol
     ''' query per move.
     ''' </summary>
     Private Sub grdPol_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPol.Click, grdPol.CurrentCellChanged
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             grdPol.Select(grdPol.CurrentRowIndex)
             Asigna_campos()
             Exhibe_cdx()
@@ -435,7 +435,7 @@ Public Class frmCnt_ConsultaPol
     ''' both places.
     ''' </summary>
     Private Sub grdPol_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPol.DoubleClick
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             Asigna_campos()
             mSel = 1
             If modStaMod = 1 Then
@@ -481,14 +481,15 @@ Public Class frmCnt_ConsultaPol
         End If
     End Sub
     Private Sub grdCdx_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.Click, grdCdx.CurrentCellChanged, grdCdx.DoubleClick
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If grdCdx.DataSource.Count > 0 Then
             grdCdx.Select(grdCdx.CurrentRowIndex)
         End If
     End Sub
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
-        grdPol.DataSource = davPol
-        If grdPol.CurrentRowIndex <> -1 Then
+        ' Bound anew: Mono's DataGrid keeps the rows it had before the filter otherwise.
+        grdPol.DataSource = Nothing : grdPol.DataSource = davPol
+        If grdPol.DataSource.Count > 0 Then
             grdPol.Select(0)
         End If
     End Sub
@@ -571,7 +572,7 @@ Public Class frmCnt_ConsultaPol
                 davPol = New DataView
                 davPol = dasPol.Tables("grdPol").DefaultView
                 grdPol.DataSource = davPol
-                If grdPol.CurrentRowIndex <> -1 Then
+                If grdPol.DataSource.Count > 0 Then
                     If Mid(modVecCnt, 20, 1) = "1" Then
                         ' With character 20 of modVecCnt set, the month is applied as a view
                         ' filter, not in the query. Any later Ejecuta_Proceso replaces RowFilter
@@ -619,7 +620,7 @@ Public Class frmCnt_ConsultaPol
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("grdCdx").DefaultView
                 grdCdx.DataSource = davCdx
-                If grdCdx.CurrentRowIndex <> -1 Then
+                If grdCdx.DataSource.Count > 0 Then
                     grdCdx.Select(0)
                 End If
             End If
