@@ -518,9 +518,8 @@ Partial Public Class frmCnt_BalCom
             cnnBDCntNomCta.Open()
             cmdNomCta = New SqlClient.SqlCommand(strNomCta, cnnBDCntNomCta)
             strCtaM123 = cmdNomCta.ExecuteScalar()
-            ' bolExisteCta becomes True whenever the scalar call completes, whatever it returns.
-            ' Only an exception leaves it False.
-            bolExisteCta = True
+            ' bolExisteCta becomes True when the account has a name.
+            bolExisteCta = strCtaM123 <> Nothing
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally

@@ -177,7 +177,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                 '//Imprimir
                 Cursor.Current = Cursors.WaitCursor
                 ' CurrentRowIndex is -1 when the filtered view has no rows.
-                If grdPol.CurrentRowIndex <> -1 Then
+                If grdPol.DataSource.Count > 0 Then
                     Try
                         modRep = 8
                         '//Fecha de corte
@@ -417,7 +417,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         lblDeb.Text = Strings.Format$(decDeb, "#,##0.00").ToString
         lblHab.Text = Strings.Format$(decHab, "#,##0.00").ToString
         ' Leaves the cursor on the first row after walking the whole view.
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             grdPol.CurrentRowIndex = 0
             grdPol.Select(grdPol.CurrentRowIndex)
         End If
@@ -436,7 +436,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
     ''' Highlights the clicked row so the selection follows the cursor.
     ''' </summary>
     Private Sub grdPol_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPol.Click
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             grdPol.Select(grdPol.CurrentRowIndex)
         End If
     End Sub
@@ -445,7 +445,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         Call Ejecuta_Proceso()
         grdPol.DataSource = davPol
         lblReg.Text = davPol.Count.ToString
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             ' Selects the first row of the newly filtered view.
             grdPol.Select(0)
         End If
@@ -555,7 +555,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                 davPol = New Data.DataView
                 davPol = dasPol.Tables("tabPol").DefaultView
                 grdPol.DataSource = davPol
-                If grdPol.CurrentRowIndex <> -1 Then
+                If grdPol.DataSource.Count > 0 Then
                     grdPol.Select(0)
                 End If
             End If

@@ -434,7 +434,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         ' After the export, the selection returns to the first row when the grid has a current
         ' row.
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             grdPol.CurrentRowIndex = 0
             grdPol.Select(0)
         End If

@@ -246,7 +246,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         cnnBDCntDes.Close()
         cnnBDCntDes.Dispose()
         ' After the loop, selection goes back to the first row when the grid has any rows.
-        If grdPol.CurrentRowIndex <> -1 Then
+        If grdPol.DataSource.Count > 0 Then
             grdPol.CurrentRowIndex = 0
             grdPol.Select(0)
         End If
@@ -348,7 +348,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
                 grdCdx.DataSource = davCdx
-                If grdCdx.CurrentRowIndex <> -1 Then
+                If grdCdx.DataSource.Count > 0 Then
                     grdCdx.Select(0)
                 End If
             End If

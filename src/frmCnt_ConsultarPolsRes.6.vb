@@ -225,7 +225,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         ' After the loop, selection returns to the first row, but only when the grid has a current
         ' row.
-        If Me.grdPol.CurrentRowIndex <> -1 Then
+        If Me.grdPol.DataSource.Count > 0 Then
             Me.grdPol.CurrentRowIndex = 0
             Me.grdPol.Select(0)
         End If
@@ -592,7 +592,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         'Fin de Limpiar Conexión**************************************
 
-        If Me.grdPol.CurrentRowIndex <> -1 Then
+        If Me.grdPol.DataSource.Count > 0 Then
             Me.grdPol.CurrentRowIndex = 0
             Me.grdPol.Select(0)
         End If

@@ -676,8 +676,7 @@ Partial Public Class frmCnt_LibroMayor
         End If
     End Sub
     Private Sub Leer_NomCta()
-        ' bolExisteCta becomes True whenever the command runs without an exception. The returned
-        ' value is kept in strCtaM123.
+        ' bolExisteCta becomes True when the account has a name; the name is kept in strCtaM123.
         bolExisteCta = False
         Try
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
@@ -685,7 +684,7 @@ Partial Public Class frmCnt_LibroMayor
             cmdNomCta = New SqlCommand(strNomCta, cnnBDCntNomCta)
             cmdNomCta.Parameters.AddWithValue("@Cta", ValorParam(strCtaContab))
             strCtaM123 = cmdNomCta.ExecuteScalar
-            bolExisteCta = True
+            bolExisteCta = strCtaM123 <> Nothing
         Catch ex1 As Exception
             MessageBox.Show(ex1.Message.ToString)
         Finally
