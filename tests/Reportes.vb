@@ -79,17 +79,19 @@ Public Class Reportes
     End Sub
 
     <Fact> Public Sub J19_Estado_de_situacion_financiera_personalizado()
-        Dim rep As ReportDocument = Nothing
+        Dim rep As ReportDocument = Nothing, graf As ReportDocument = Nothing
         Contabilidad.Menu_Abrir(Of frmCnt_BalGrlC)("mnuRepBalPer_Click",
             Sub(f)
                 f.cmbMes.SelectedIndex = 0
                 Boton(f, 6)
                 Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
                 rep = Contabilidad.Imprimir(f, 2)
+                graf = Contabilidad.Imprimir(f, 4)
             End Sub)
         ' Enero: Caja 18,000, Bancos 47,000; Proveedores 20,000, Capital 40,000, resultado 5,000.
         Assert.Equal({18000D, 47000D, 65000D}, Columna(rep, "aTot1", 3))
         Assert.Equal({20000D, 40000D, 5000D, 65000D}, Columna(rep, "aTot2", 4))
+        Assert.Equal({65000D, 20000D, 40000D, 5000D}, Columna(graf, "aTot", 4))
     End Sub
 
     ' Formato de J50: Ventas, Gastos y UTILIDAD = 4101-5101; del mes (aTot1) y acumulado (aTot2).
@@ -109,17 +111,21 @@ Public Class Reportes
     End Sub
 
     <Fact> Public Sub J21_Estado_de_resultados_anual()
-        Dim rep As ReportDocument = Nothing
+        Dim rep As ReportDocument = Nothing, v As New List(Of Decimal)
         Contabilidad.Menu_Abrir(Of frmCnt_EdoResAnu2)("mnuRepResAnu_Click",
             Sub(f)
                 f.cmbMes.SelectedIndex = 1
                 Boton(f, 8)
                 Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
                 rep = Contabilidad.Imprimir(f, 2)
+                v.AddRange(Columna(Contabilidad.Imprimir(f, 4), "Tot", 1))
+                v.AddRange(Columna(Contabilidad.Imprimir(f, 6), "aTot", 4))
             End Sub)
         Assert.Equal({8000D, 3000D, 5000D}, Columna(rep, "Ene", 3))
         Assert.Equal({5000D, 0D, 5000D}, Columna(rep, "Feb", 3))
         Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "Tot", 3))
+        ' Gráfica de barras del renglón actual (Ventas) y de pastel por grupo.
+        Assert.Equal({13000D, 13000D, 0D, 3000D, 10000D}, v)
     End Sub
 
     <Fact> Public Sub J22_Una_poliza()
