@@ -171,6 +171,29 @@ Public Class Reportes
         Mensajes.Remove(Mensajes.Find(Function(m) m.StartsWith("Desea crear archivo TXT")))
     End Sub
 
+    ' Las exportaciones de J24 por tipo de póliza (TipPol.TXT da la referencia de cada tipo; bajo Mono, "C:\" es la
+    ' carpeta "C:" del directorio actual): la de Compaq (P y M1 por póliza y movimiento) y la de Lansato (una línea
+    ' por movimiento, separada por |, con la referencia del tipo y la cuenta como 1102.001 y C/A de cargo o abono).
+    <Fact> Public Sub J24_Exportaciones_Compaq_y_Lansato()
+        Dim strDir = Mid(CurDir(), 1, 2) & "\SierraDocs\Contabilidad", lineas As New List(Of String())
+        IO.Directory.CreateDirectory(strDir)
+        IO.Directory.CreateDirectory(IO.Path.Combine(CurDir(), "C:", "SierraDocs", "Contabilidad"))
+        IO.File.WriteAllLines(IO.Path.Combine(CurDir(), "C:", "SierraDocs", "Contabilidad", "TipPol.TXT"), {"DI,1", "PA,2"})
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click",
+            Sub(f)
+                For Each chk In {f.chkExpCom, f.chkExpInn}
+                    chk.Checked = True
+                    Boton(f, 10)
+                    lineas.Add(IO.File.ReadAllLines(strDir & "\P012026.txt"))
+                Next
+            End Sub)
+        Assert.Equal(3, lineas(0).Count(Function(l) l.StartsWith("P  2026013")))
+        Assert.Equal(8, lineas(0).Count(Function(l) l.StartsWith("M1 ")))
+        Assert.Equal(8, lineas(1).Length)
+        Assert.Contains(lineas(1), Function(l) l.StartsWith("2|000001|31/01/2026|") AndAlso l.Contains("|1102.001|C|50000.00|"))
+        Mensajes.RemoveAll(Function(m) m.StartsWith("Desea crear archivo TXT"))
+    End Sub
+
     ' Auxiliar de Bancos de enero a febrero: saldo inicial de la apertura, saldo final llevado renglón a renglón.
     <Fact> Public Sub J25_Auxiliar()
         Dim rep As ReportDocument = Nothing, strIni = "", strFin = ""
