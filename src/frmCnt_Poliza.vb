@@ -287,7 +287,7 @@ Partial Public Class frmCnt_Poliza
     Private ctrlMenuTs() As ToolStripMenuItem
     Private ctrlMenuTs2() As ToolStripMenuItem
 
-    Private strClaveInt As String
+    Private strClaveInt As String = "01"
     Private intVec As Integer
     Private intMensaje As Integer
     ''' <summary>
