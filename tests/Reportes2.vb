@@ -34,6 +34,21 @@ Public Module Ayudas16b
             End Sub)
     End Sub
 
+    ' Un tipo PV y dos pólizas de venta del día, del 3 y del 4 de febrero, que marcan sus días.
+    Public Sub Ventas_del_dia()
+        Con_Forma(Of frmCnt_AltaTipo)("mnuAltTipPol_Click",
+            Sub(f)
+                f.txtTip.Text = "PV" : f.txtDesc.Text = "VENTAS" : f.cmbTipSat.SelectedIndex = 2 : f.cmbTraSat.SelectedIndex = 3 : Boton(f, 4)
+            End Sub)
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                For Each intDia In {3, 4}
+                    f.dtpFecha.Value = New Date(2026, 2, intDia)
+                    Poliza(f, "PV", "VENTA DEL DIA " & intDia, "1101 0001|VENTA|100|0", "4101 0001|VENTA||100")
+                Next
+            End Sub)
+    End Sub
+
     Public Function Numeros(ByVal rpt As ReportDocument, ByVal strCol As String) As Decimal()
         Return rpt.Datos.Rows.Cast(Of DataRow).Select(Function(r) CDec(r(strCol))).ToArray
     End Function
@@ -128,6 +143,58 @@ Public Class Reportes2
         Assert.Equal("B", Valor(bd, "SELECT CntSeguridad_Tipo FROM CntSeguridad"))
         Assert.Equal("1", Valor(bd, "SELECT COUNT(*) FROM CntSeguridad"))
     End Sub
+    ' J53: los días de venta registrados con sus pólizas PV; uno liberado.
+    <Fact> Public Sub J53_Dias_registrados()
+        Ventas_del_dia()
+        Dim strPol = Valor(bd, "SELECT CONCAT(CntPol_Tip, TRIM(CntPol_Fol)) FROM CntPol WHERE CntPol_Tip='PV' AND DAY(CntPol_Fec)=4")
+        Con_Forma(Of frmCnt_DiasRegVta)("mnuManDiaReg_Click",
+            Sub(f)
+                Assert.Equal("2", f.lblReg.Text)
+                Dim dav = CType(Campo(f, "davDia"), DataView)
+                Assert.Equal({New Date(2026, 2, 3), New Date(2026, 2, 4)}, {dav(0)("aFec"), dav(1)("aFec")})
+                Assert.Equal(strPol, dav(1)("aPol"))
+                Assert.Equal("VENTA DEL DIA 4", dav(1)("aDescPol"))
+                f.grdDia.CurrentRowIndex = 0 : Boton(f, 4)
+                Assert.Equal("1", f.lblReg.Text)
+            End Sub)
+        Dim strVec = Valor(bd, "SELECT CntInterfase_Vector FROM CntInterfase WHERE CntInterfase_Clave='01'")
+        Assert.Equal("01", Mid(strVec, 34, 2))
+        Assert.Equal(strVec, modVecDia)
+    End Sub
+
+    ' J36: los conceptos activo total y capital contable asignados a sus cuentas, impresos, y la razón de
+    ' activos totales a capital contable: (2,060 + 650) / 1,500.
+    <Fact> Public Sub J36_Razones_financieras()
+        Dim rpt = Reporte()
+        Dim strRes = "", strCtas = "", decImp() As Decimal = Nothing
+        Con_Forma(Of frmAnf_MenuPrincipal)("mnuRazFin_Click",
+            Sub(f)
+                Al_Manejar(Of frmAnf_AltaCtas2)(
+                    Sub(c)
+                        For Each strPar In {"001|1", "016|3"}
+                            Dim p = strPar.Split("|"c), dav = CType(Campo(c, "davCdx"), DataView)
+                            c.grdCdx.CurrentRowIndex = Enumerable.Range(0, dav.Count).First(Function(i) dav(i)("aCve").ToString = p(0))
+                            Llamar(c, "grdCdx_Click")
+                            c.txtCta.Text = p(1) : Tecla(c, c.txtCta, Keys.Enter)
+                        Next
+                        Boton(c, 4)
+                    End Sub)
+                Boton(f, 4)
+                Al_Manejar(Of frmAnf_RazFin2)(
+                    Sub(r)
+                        strRes = r.lblRes.Text
+                        Dim dav = CType(r.grdRf.DataSource, DataView)
+                        strCtas = String.Join(",", Enumerable.Range(0, dav.Count).Select(Function(i) dav(i)("aCta").ToString.Trim))
+                        decImp = Enumerable.Range(0, dav.Count).Select(Function(i) CDec(dav(i)("aImp"))).ToArray
+                    End Sub)
+                f.lstRazFin.SelectedIndex = 11 : Boton(f, 2)
+            End Sub)
+        Assert.Equal("cyrCtas", rpt().GetType.Name)
+        Assert.Equal("ACTIVO|CAPITAL", Valor(bd, "SELECT CONCAT(TRIM(AnfCta_CtaDes),'|',(SELECT TRIM(AnfCta_CtaDes) FROM AnfCta WHERE AnfCta_Cve='016')) FROM AnfCta WHERE AnfCta_Cve='001'"))
+        Assert.Equal("1,3", strCtas)
+        Assert.Equal({2710D, 1500D}, decImp)
+        Assert.Equal("1.81", strRes)
+    End Sub
 End Class
 
 ' Las reglas y los errores de estos reportes.
@@ -183,5 +250,28 @@ Public Class Reportes2Reglas
                 Assert.Contains("No existen registros de seguridad hasta el " & Today.AddDays(-1).ToShortDateString, Mensajes)
             End Sub)
         Assert.NotEqual("0", Valor(modstrBDCnt, "SELECT COUNT(*) FROM CntSeguridad"))
+    End Sub
+    <Fact> Public Sub Dia_de_venta_ya_registrado_se_avisa_y_cuenta_de_razon_inexistente()
+        Ventas_del_dia()
+        Respuestas.Enqueue(DialogResult.No)
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                f.dtpFecha.Value = New Date(2026, 2, 4)
+                Poliza(f, "PV", "OTRA VENTA", "1101 0001|VENTA|50|0", "4101 0001|VENTA||50")
+            End Sub)
+        Assert.Contains("Esta fecha de venta ya fué registrada." & vbCr & "Desea crear otra póliza de venta?.", Mensajes)
+        Assert.Equal("2", Valor(modstrBDCnt, "SELECT COUNT(*) FROM CntPol WHERE CntPol_Tip='PV'"))
+        Dim strErr = ""
+        Con_Forma(Of frmAnf_MenuPrincipal)("mnuRazFin_Click",
+            Sub(f)
+                Al_Manejar(Of frmAnf_AltaCtas2)(Sub(c)
+                                                    c.grdCdx.CurrentRowIndex = 0 : Llamar(c, "grdCdx_Click")
+                                                    c.txtCta.Text = "1999" : Tecla(c, c.txtCta, Keys.Enter)
+                                                    strErr = c.ErrorProv.GetError(c.txtCta)
+                                                End Sub)
+                Boton(f, 4)
+            End Sub)
+        Assert.Equal("No existe la cuenta contable", strErr)
+        Assert.Equal("", Valor(modstrBDCnt, "SELECT COALESCE(AnfCta_CtaCnt,'') FROM AnfCta WHERE AnfCta_Cve='001'"))
     End Sub
 End Class
