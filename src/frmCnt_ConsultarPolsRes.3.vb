@@ -591,6 +591,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             If Not dasCdx Is Nothing Then
                 davCdx = New Data.DataView
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
+                If Not grdCdx.IsHandleCreated Then grdCdx.Handle.ToString()
                 grdCdx.DataSource = davCdx
 
             End If

@@ -345,6 +345,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             If Not dasCdx Is Nothing Then
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
+                If Not grdCdx.IsHandleCreated Then grdCdx.Handle.ToString()
                 grdCdx.DataSource = davCdx
                 If grdCdx.CurrentRowIndex <> -1 Then
                     grdCdx.Select(0)

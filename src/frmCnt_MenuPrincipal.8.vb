@@ -587,7 +587,7 @@ Partial Public Class frmCnt_MenuPrincipal
 
     End Sub
 
-    Private Sub picNet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub picNet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picNet.Click
         Dim Frm As New frmCnt_AccesoSierra()
 
         Frm.ShowDialog()
