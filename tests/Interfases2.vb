@@ -143,10 +143,15 @@ Public Class ContabilidadElectronica
     End Sub
 
     <Fact> Public Sub J59_Polizas_XML()
+        Dim strErr = ""
         Con_Forma(Of frmCnt_ConsultarPolsRes)("mnuPolizas_Click",
             Sub(f)
-                f.cmbTipSol.SelectedIndex = 0 : f.txtNumOrd.Text = "ABC1234567890" : Boton(f, 6)
+                f.cmbTipSol.SelectedIndex = 0 : f.txtNumOrd.Text = "ABC" : Boton(f, 6)   ' la orden debe tener 13 caracteres
+                strErr = f.ErrorProv.GetError(f.txtNumOrd)
+                f.txtNumOrd.Text = "ABC1234567890" : Boton(f, 6)
+                strErr &= "|" & f.ErrorProv.GetError(f.txtNumOrd)
             End Sub)
+        Assert.Equal("Debe ser de 13 caracteres|", strErr)
         Dim strXml = Xml_del_zip("Polizas", "EPR010101AB1202601PL")
         Assert.Contains("VENTA DE CONTADO", strXml)
         Assert.Contains("COMPRA DE PAPELERIA", strXml)
@@ -207,5 +212,49 @@ Public Class Desatendidos
         falla()
         Assert.Contains("No se localizó ningún problema...", Mensajes)
         Assert.False(bolImp)
+    End Sub
+End Class
+
+' Reglas y errores de la interfase de ventas y de la contabilidad electrónica.
+Public Class ReglasInterfases2
+    Public Sub New()
+        Preparar()
+    End Sub
+
+    ' Abre una forma del menú de la interfase de ventas.
+    Private Shared Sub Con_Interfase(Of T As Form)(ByVal strMenu As String, ByVal accion As Action(Of T))
+        Con_Forma(Of frmCnt_InterfaseVentas)("mnuManDefPlu_Click", Sub(h)
+                                                                       Dim falla = Al_Manejar(accion)
+                                                                       Llamar(h, strMenu)
+                                                                       falla()
+                                                                   End Sub)
+    End Sub
+
+    ' Sólo los conceptos 01-08 y 36-55 se definen; un número fuera de ellos se rehúsa.
+    <Fact> Public Sub Concepto_fuera_de_rango()
+        Con_Interfase(Of frmCnt_DefPluVta)("mnuDefConIntVta_Click", Sub(f) f.txtNum.Text = "20")
+        Assert.Contains("No se permite modificar este registro", Mensajes)
+    End Sub
+
+    ' Sin respaldo del día en la carpeta de ventas ni servidor, la consulta dice que la venta no existe.
+    <Fact> Public Sub Venta_sin_respaldo()
+        Dim strImp = "x"
+        Con_Interfase(Of frmCnt_IntVta)("mnuConIntVta_Click",
+            Sub(f)
+                f.dtpFecha.Value = New Date(2026, 2, 3) : Boton(f, 2)
+                strImp = CType(Campo(f, "lblImp"), Label())(9).Text
+            End Sub)
+        Assert.Contains("La información solicitada, no existe...", Mensajes)
+        Assert.Equal("", strImp)
+    End Sub
+
+    ' Sin nombre de archivo no se crea el XML.
+    <Fact> Public Sub XML_sin_nombre()
+        Dim strErr1 = ""
+        Con_Forma(Of frmCnt_ConsultaCuentas)("mnuCatalogo_Click",
+            Sub(f)
+                f.txtXml.Text = "" : Boton(f, 8) : strErr1 = f.ErrorProv.GetError(f.txtXml)
+            End Sub)
+        Assert.Equal("Debe indicar un nombre del archivo...", strErr1)
     End Sub
 End Class
