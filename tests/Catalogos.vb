@@ -43,7 +43,14 @@ Public Module Ayudas15
                                             rpt = CType(f.CrystalReportViewer1.ReportSource, ReportDocument)
                                             f.Close()
                                         End Sub)
-        Return Function() rpt
+        ' Un visor abierto sin ShowDialog se atiende en el siguiente Tick: se espera a lo más 10 s.
+        Return Function()
+                   Dim t0 = Now
+                   Do While rpt Is Nothing AndAlso (Now - t0).TotalSeconds < 10
+                       Application.DoEvents() : Threading.Thread.Sleep(20)
+                   Loop
+                   Return rpt
+               End Function
     End Function
 
     ' Oprime una tecla en un control: corre su manejador KeyDown (el fallo sale con su propia pila).
