@@ -10,25 +10,9 @@ Public Class InterfaseVentas
         bd = modstrBDCnt
     End Sub
 
-    Private Sub Tipos_Ope()   ' los tipos de la base de operaciones (los da de alta el sistema de operaciones)
-        Using cnn As New SqlClient.SqlConnection(modstrCnnBDOpe)
-            cnn.Open()
-            Call New SqlClient.SqlCommand("INSERT INTO OpeTip VALUES ('0', 'ALIMENTOS'), ('1', 'BEBIDAS')", cnn).ExecuteNonQuery()
-        End Using
-    End Sub
-
-    ' Un renglón de order1.que: pares posición (base 1), texto.
-    Private Shared Function Renglon(ParamArray campos() As Object) As String
-        Dim c = New String(" "c, 130).ToCharArray
-        For i = 0 To campos.Length - 1 Step 2
-            CStr(campos(i + 1)).CopyTo(0, c, CInt(campos(i)) - 1, CStr(campos(i + 1)).Length)
-        Next
-        Return New String(c)
-    End Function
-
     ' El respaldo BK<mmddaaaa>.zip del punto de venta: una cuenta con dos artículos de la supercategoría 1
     ' (116 y 58) pagada con la forma 92101.
-    Public Shared Sub Respaldo(ByVal strZip As String)
+    Private Shared Sub Respaldo(ByVal strZip As String)
         Dim lineas = {"ORDER1",
             Renglon(9, "0", 28, "02", 46, "  174.00", 54, "   24.00", 70, "    0.00", 95, "0001"),
             Renglon(5, "14", 9, "1", 29, "1", 31, "1", 70, "  116.00", 111, "1"),
@@ -47,7 +31,7 @@ Public Class InterfaseVentas
     ' J52 a J52e: conceptos y PLU definidos, carpeta de ventas, parámetros de iva y supercategorías, listado
     ' impreso, y la venta del día leída del respaldo del punto de venta.
     <Fact> Public Sub J52_Interfase_de_ventas()
-        Tipos_Ope()
+        Ejecutar(modstrBDOpe, "INSERT INTO OpeTip VALUES ('0', 'ALIMENTOS'), ('1', 'BEBIDAS')")   ' del sistema de operaciones
         Dim rpt = Reporte()
         Dim strVenta = "", strPlu = "", strSup = ""
         Con_Forma(Of frmCnt_InterfaseVentas)("mnuManDefPlu_Click",
