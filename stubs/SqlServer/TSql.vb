@@ -204,8 +204,9 @@ Public Module TSql
             For Each it In Commas(t, 1, fr)
                 Dim a = it.Count - 2
                 If a < 2 OrElse Not it(a).Iz("AS") Then Continue For
+                Dim ex = Emit(it.GetRange(0, a))
                 For j = t.Count - a To hv + 1 Step -1
-                    If Enumerable.Range(0, a).All(Function(m) String.Equals(t(j + m).T, it(m).T, StringComparison.OrdinalIgnoreCase)) Then t.RemoveRange(j, a) : t.Insert(j, it(a + 1))
+                    If String.Equals(Emit(t.GetRange(j, a)), ex, StringComparison.OrdinalIgnoreCase) Then t.RemoveRange(j, a) : t.Insert(j, it(a + 1))
                 Next
             Next
         End If
