@@ -206,7 +206,7 @@ Public Module TSql
                 If a < 2 OrElse Not it(a).Iz("AS") Then Continue For
                 Dim ex = Emit(it.GetRange(0, a))
                 For j = t.Count - a To hv + 1 Step -1
-                    If String.Equals(Emit(t.GetRange(j, a)), ex, StringComparison.OrdinalIgnoreCase) Then t.RemoveRange(j, a) : t.Insert(j, it(a + 1))
+                    If j + a <= t.Count AndAlso String.Equals(Emit(t.GetRange(j, a)), ex, StringComparison.OrdinalIgnoreCase) Then t.RemoveRange(j, a) : t.Insert(j, it(a + 1))
                 Next
             Next
         End If
