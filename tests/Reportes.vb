@@ -1,10 +1,19 @@
 Imports CrystalDecisions.CrystalReports.Engine
+Imports System.Linq
 
-' Un trabajo por prueba, abierto desde su opción del menú sobre los datos de Contabilidad (tests/Captura.vb).
+' Un trabajo por prueba, abierto desde su opción del menú sobre los datos de Contabilidad (tests/Captura.vb);
+' los botones se oprimen sólo si están activos, y los totales se comparan con las pólizas capturadas.
 <Collection("Contabilidad")>
 Public Class Reportes
+    Implements IDisposable
+
     Public Sub New()
         modMesOpe = "01" : Mensajes.Clear()
+    End Sub
+
+    ' Un trabajo corrido como lo corre el usuario no muestra ningún mensaje (ni de error).
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Assert.Empty(Mensajes)
     End Sub
 
     <Fact> Public Sub J15_Diario_general()
@@ -72,7 +81,7 @@ Public Class Reportes
         Contabilidad.Menu_Abrir(Of frmCnt_BalGrlC)("mnuRepBalPer_Click",
             Sub(f)
                 f.cmbMes.SelectedIndex = 0
-                Contabilidad.Boton(f, 6)
+                Boton(f, 6)
                 Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
                 rep = Contabilidad.Imprimir(f, 2)
             End Sub)
@@ -87,7 +96,7 @@ Public Class Reportes
         Contabilidad.Menu_Abrir(Of frmCnt_EdoRes2)("mnuRepResMes_Click",
             Sub(f)
                 f.cmbMes.SelectedIndex = 1
-                Contabilidad.Boton(f, 6)
+                Boton(f, 6)
                 Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
                 rep = Contabilidad.Imprimir(f, 2)
                 graf = Contabilidad.Imprimir(f, 4)
@@ -95,6 +104,137 @@ Public Class Reportes
         Assert.Equal({5000D, 0D, 5000D}, Columna(rep, "aTot1", 3))
         Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "aTot2", 3))
         Assert.Equal({13000D, 0D, 3000D, 10000D}, Columna(graf, "aTot", 4))
+    End Sub
+
+    <Fact> Public Sub J21_Estado_de_resultados_anual()
+        Dim rep As ReportDocument = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_EdoResAnu2)("mnuRepResAnu_Click",
+            Sub(f)
+                f.cmbMes.SelectedIndex = 1
+                Boton(f, 8)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 2)
+            End Sub)
+        Assert.Equal({8000D, 3000D, 5000D}, Columna(rep, "Ene", 3))
+        Assert.Equal({5000D, 0D, 5000D}, Columna(rep, "Feb", 3))
+        Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "Tot", 3))
+    End Sub
+
+    <Fact> Public Sub J22_Una_poliza()
+        Dim rep As ReportDocument = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultaPol)("mnuPolUna_Click",
+            Sub(f)
+                Dim dav = CType(Campo(f, "davPol"), DataView)
+                f.grdPol.CurrentRowIndex = Enumerable.Range(0, dav.Count).First(Function(i) CStr(dav(i)("aPol")) = "DI000002")
+                rep = Contabilidad.Imprimir(f, 6)
+            End Sub)
+        Assert.Equal(2, rep.Datos.Rows.Count)
+        Assert.Equal(8000D, Contabilidad.Suma(rep, "aDeb")) : Assert.Equal(8000D, Contabilidad.Suma(rep, "aHab"))
+    End Sub
+
+    <Fact> Public Sub J23_Todas_las_polizas_detalle()
+        Dim rep As ReportDocument = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPols)("mnuPolDet_Click",
+            Sub(f)
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Assert.Equal(8, rep.Datos.Rows.Count)
+        Assert.Equal(71000D, Contabilidad.Suma(rep, "aDeb")) : Assert.Equal(71000D, Contabilidad.Suma(rep, "aHab"))
+    End Sub
+
+    ' Resumen de enero: una línea por póliza; el archivo de texto lleva una línea P por póliza y una M por movimiento.
+    <Fact> Public Sub J24_Todas_las_polizas_resumen()
+        Dim rep As ReportDocument = Nothing, strDeb = "", strHab = ""
+        Dim strDir = Mid(CurDir(), 1, 2) & "\SierraDocs\Contabilidad"
+        IO.Directory.CreateDirectory(strDir)
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click",
+            Sub(f)
+                strDeb = f.lblDeb.Text : strHab = f.lblHab.Text
+                rep = Contabilidad.Imprimir(f, 4)
+                Boton(f, 10)
+            End Sub)
+        Assert.Equal("71,000.00", strDeb) : Assert.Equal(strDeb, strHab)
+        Assert.Equal({"DI000001", "DI000002", "PA000001"}, rep.Datos.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("aPol"))).ToArray)
+        Assert.Equal(71000D, Contabilidad.Suma(rep, "aDeb"))
+        Dim lineas = IO.File.ReadAllLines(strDir & "\P012026.txt")
+        Assert.Equal(3, lineas.Count(Function(l) l.StartsWith("P ")))
+        Assert.Equal(8, lineas.Count(Function(l) l.StartsWith("M ")))
+        Assert.Contains(lineas, Function(l) l.StartsWith("M 1102 0001") AndAlso l.Contains(" 50000.00000 "))
+        Mensajes.Remove(Mensajes.Find(Function(m) m.StartsWith("Desea crear archivo TXT")))
+    End Sub
+
+    ' Auxiliar de Bancos de enero a febrero: saldo inicial de la apertura, saldo final llevado renglón a renglón.
+    <Fact> Public Sub J25_Auxiliar()
+        Dim rep As ReportDocument = Nothing, strIni = "", strFin = ""
+        Contabilidad.Menu_Abrir(Of frmCnt_AuxUno)("mnuRepAux_Click",
+            Sub(f)
+                f.txtCta.Text = "1102 0001"
+                f.cmbMes2.SelectedIndex = 1
+                strIni = f.lblIni.Text : strFin = f.lblFin.Text
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Assert.Equal("50,000.00", strIni) : Assert.Equal("50,000.00", strFin)
+        Dim fin = Columna(rep, "aFin", 3)
+        Assert.Equal({47000D, 50000D}, {fin(0), fin(2)})
+    End Sub
+
+    ' Relación de auxiliares de Bancos en febrero: inicial 47,000, cargos 5,000, abonos 2,000, final 50,000.
+    <Fact> Public Sub J26_Relacion_de_auxiliares()
+        Dim rep As ReportDocument = Nothing, lbl As New List(Of String)
+        modMesOpe = "02"
+        Contabilidad.Menu_Abrir(Of frmCnt_RelAuxUno)("mnuRelAux_Click",
+            Sub(f)
+                Dim dav = CType(Campo(f, "davCta"), DataView)
+                f.grdCta.CurrentRowIndex = Enumerable.Range(0, dav.Count).First(Function(i) CStr(dav(i)("aCta")).Trim = "1102")
+                lbl.AddRange({f.lblIni.Text, f.lblDeb.Text, f.lblHab.Text, f.lblFin.Text})
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Assert.Equal({"47,000.00", "5,000.00", "2,000.00", "50,000.00"}, lbl)
+        Assert.Equal(50000D, Contabilidad.Suma(rep, "aFin"))
+    End Sub
+
+    ' Relación de todo el catálogo en febrero: los saldos de las cuentas de último nivel suman cero.
+    <Fact> Public Sub J27_Relacion_de_auxiliares_todo_el_catalogo()
+        Dim rep As ReportDocument = Nothing
+        modMesOpe = "02"
+        Contabilidad.Menu_Abrir(Of frmCnt_RelAuxTodo2)("mnuRepRelAux_Click",
+            Sub(f)
+                Boton(f, 6)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Dim r = rep.Datos.Select("aCta LIKE '1102*'")
+        Assert.Equal({47000D, 5000D, 2000D, 50000D}, {CDec(r(0)("aIni")), CDec(r(0)("aDeb")), CDec(r(0)("aHab")), CDec(r(0)("aFin"))})
+        Assert.Equal({0D, 7000D, 7000D, 0D}, {"Ini", "Deb", "Hab", "Fin"}.Select(Function(p) CDec(rep.Parametros(p))).ToArray)
+    End Sub
+
+    ' Balanza anual (botón 12 de J27): apertura, movimientos del año y saldo final por cuenta.
+    <Fact> Public Sub J27a_Balanza_anual()
+        Dim rep As ReportDocument = Nothing
+        Abrir_Desde(Of frmCnt_RelAuxTodo2, frmCnt_BalAnual)("mnuRepRelAux_Click", 12,
+            Sub(f)
+                Boton(f, 6)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Dim r = rep.Datos.Select("aCta LIKE '1102*'")
+        Assert.Equal({50000D, 5000D, 5000D, 50000D}, {CDec(r(0)("aIni")), CDec(r(0)("aDeb")), CDec(r(0)("aHab")), CDec(r(0)("aFin"))})
+    End Sub
+
+    ' Abre la forma T con la opción del menú y en ella oprime el botón que abre la forma U, donde corre la acción.
+    Private Sub Abrir_Desde(Of T As Form, U As Form)(ByVal strOpcion As String, ByVal intBoton As Integer, ByVal accion As Action(Of U))
+        Dim err As Exception = Nothing
+        Contabilidad.Abrir(Of U)(Sub(f)
+                                     Try
+                                         accion(f)
+                                     Catch ex As Exception
+                                         err = ex
+                                     Finally
+                                         f.Close()
+                                     End Try
+                                 End Sub)
+        Contabilidad.Menu_Abrir(Of T)(strOpcion, Sub(f) Boton(f, intBoton))
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
     Private Function Columna(ByVal rep As ReportDocument, ByVal strCol As String, ByVal n As Integer) As Decimal()
