@@ -49,6 +49,23 @@ Public Module Ayudas16b
             End Sub)
     End Sub
 
+    ' El reporte personalizado 001 con sus renglones de mayor: ventas (4101) y gastos (5101); y el 002 sin renglones.
+    Public Sub Reporte_personalizado()
+        Con_Forma(Of frmCnt_AltaRepPer)("mnuAltaRepPer_Click",
+            Sub(f)
+                f.txtRep.Text = "001" : f.txtDesc.Text = "RESULTADOS" : Boton(f, 8)
+                f.txtRep.Text = "002" : f.txtDesc.Text = "VACIO" : Boton(f, 8)
+            End Sub)
+        Con_Forma(Of frmCnt_CrearRepPer)("mnuCrearRepPer_Click",
+            Sub(f)
+                f.txtRep.Text = "001" : Boton(f, 6)
+                For Each strCta In {"4101", "5101"}
+                    f.cmbOrd.SelectedIndex = If(strCta = "4101", 0, 1) : f.cmbReg1.SelectedIndex = 0
+                    f.txtCc1.Text = strCta : Boton(f, 10)
+                Next
+            End Sub)
+    End Sub
+
     Public Function Numeros(ByVal rpt As ReportDocument, ByVal strCol As String) As Decimal()
         Return rpt.Datos.Rows.Cast(Of DataRow).Select(Function(r) CDec(r(strCol))).ToArray
     End Function
@@ -143,6 +160,24 @@ Public Class Reportes2
         Assert.Equal("B", Valor(bd, "SELECT CntSeguridad_Tipo FROM CntSeguridad"))
         Assert.Equal("1", Valor(bd, "SELECT COUNT(*) FROM CntSeguridad"))
     End Sub
+    ' J32: el reporte personalizado anual: movimientos de enero y febrero sin la apertura, por mes y su total.
+    <Fact> Public Sub J32_Reporte_personalizado_anual()
+        Reporte_personalizado()
+        Assert.Equal("2", Valor(bd, "SELECT COUNT(*) FROM CntRep WHERE CntRep_Rep='001'"))
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_RepPerAnu2)("mnuRepPerAnu_Click",
+            Sub(f)
+                f.txtNombre.Text = "RES" : Assert.Equal("1", f.lblReg.Text)
+                f.grdRepPer.CurrentRowIndex = 0 : Boton(f, 4)
+            End Sub)
+        Assert.Equal("cyrRepPerAnu", rpt().GetType.Name)
+        Assert.Equal("RESULTADOS", modTitRep)
+        Assert.Equal({"4101", "5101"}, Columna(rpt(), "aCta1"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "Ene"))
+        Assert.Equal({0D, 0D}, Numeros(rpt(), "Feb"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "Tot"))
+    End Sub
+
     ' J53: los días de venta registrados con sus pólizas PV; uno liberado.
     <Fact> Public Sub J53_Dias_registrados()
         Ventas_del_dia()
@@ -273,5 +308,15 @@ Public Class Reportes2Reglas
             End Sub)
         Assert.Equal("No existe la cuenta contable", strErr)
         Assert.Equal("", Valor(modstrBDCnt, "SELECT COALESCE(AnfCta_CtaCnt,'') FROM AnfCta WHERE AnfCta_Cve='001'"))
+    End Sub
+    <Fact> Public Sub Reporte_anual_sin_reporte_elegido_o_sin_renglones()
+        Reporte_personalizado()
+        Con_Forma(Of frmCnt_RepPerAnu2)("mnuRepPerAnu_Click",
+            Sub(f)
+                f.txtNombre.Text = "NADA" : Boton(f, 4)
+                Assert.Contains("Debe seleccionar el reporte a imprimir", Mensajes)
+                f.txtNombre.Text = "VAC" : f.grdRepPer.CurrentRowIndex = 0 : Boton(f, 4)
+                Assert.Contains("El reporte no tiene renglones", Mensajes)
+            End Sub)
     End Sub
 End Class
