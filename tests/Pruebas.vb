@@ -95,7 +95,7 @@ Public Module Pruebas
 
     ' Crea las bases y deja el programa como lo deja el arranque, listo para un trabajo.
     Public Sub Preparar(Optional ByVal strLic As String = "000001", Optional ByVal strAno As String = "2026")
-        Mensajes.Clear() : Respuestas.Clear() : acciones.Clear()
+        Mensajes.Clear() : Respuestas.Clear() : acciones.Clear() : Fallas.Clear()
         Vigilar()
         Fijar_Globales(strLic, strAno)
         Crear_Bases(strLic, strAno)
@@ -125,8 +125,16 @@ Public Module Pruebas
 
     ' El reloj corre en el hilo de la prueba y sigue corriendo dentro de ShowDialog y de MessageBox.Show
     ' (no dentro de su propio Tick: las acciones corren después).
+    ' Una excepción que escapa al ciclo de mensajes queda en Fallas (sin el diálogo de Mono, que esperaría), y un
+    ' diálogo modal que nadie cierra en 90 s se cierra con "Tiempo agotado" en Mensajes, para que ninguna prueba se cuelgue.
+    Public Fallas As New List(Of Exception)
+    Private ReadOnly abiertas As New Dictionary(Of Form, Date)
+
     Public Sub Vigilar()
-        If reloj Is Nothing Then reloj = New Timer With {.Interval = 50}
+        If reloj Is Nothing Then
+            reloj = New Timer With {.Interval = 50}
+            AddHandler Application.ThreadException, Sub(s, e) Fallas.Add(e.Exception)
+        End If
         reloj.Enabled = True
     End Sub
 
@@ -138,7 +146,13 @@ Public Module Pruebas
                 Dim botones = CType(Campo(f, "msgbox_buttons"), MessageBoxButtons)
                 f.DialogResult = If(Respuestas.Count > 0, Respuestas.Dequeue,
                     If(botones = MessageBoxButtons.YesNo OrElse botones = MessageBoxButtons.YesNoCancel, DialogResult.Yes, DialogResult.OK))
-            Else
+            ElseIf f.Modal AndAlso Not abiertas.ContainsKey(f) Then
+                abiertas(f) = Now
+            ElseIf f.Modal AndAlso (Now - abiertas(f)).TotalSeconds > 90 Then
+                Mensajes.Add("Tiempo agotado: " & f.Name)
+                f.Close()
+            End If
+            If f.GetType.Name <> "MessageBoxForm" Then
                 Dim i = acciones.FindIndex(Function(a) a.Key Is f.GetType)
                 If i >= 0 Then
                     Dim accion = acciones(i).Value
