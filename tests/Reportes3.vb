@@ -1,0 +1,56 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+' Ayudas de las pruebas de J33, J33a, J34 y J35 (issue 16).
+Public Module Ayudas16c
+    ' El presupuesto mensual y anual de una cuenta con su forma (J08).
+    Public Sub Presupuesto(ByVal strCta As String, ByVal strMes As String, ByVal strAnu As String)
+        Con_Forma(Of frmCnt_AltaPresup)("mnuAltPre_Click",
+            Sub(f)
+                f.txtCta.Text = strCta : f.grdCuenta.CurrentRowIndex = 0 : Llamar(f, "grdCuenta_Click")
+                f.txtPreMes.Text = strMes : Tecla(f, f.txtPreMes, Keys.Enter)
+                f.txtPreAnu.Text = strAnu : Tecla(f, f.txtPreAnu, Keys.Enter)
+                Boton(f, 8)
+            End Sub)
+    End Sub
+
+    ' Oprime Calcular y espera (a lo más 20 s) a que el BackgroundWorker termine.
+    Public Sub Calcular(ByVal f As Form, ByVal intBoton As Integer, ByVal bw As ComponentModel.BackgroundWorker)
+        Boton(f, intBoton)
+        Dim t0 = Now
+        Do While bw.IsBusy AndAlso (Now - t0).TotalSeconds < 20
+            Application.DoEvents() : Threading.Thread.Sleep(20)
+        Loop
+        Application.DoEvents()
+    End Sub
+End Module
+
+' Presupuesto contra lo ejercido, sobre los datos de Datos_Reportes (ventas 1,460 y papelería 250 en enero).
+Public Class Reportes3
+    Private ReadOnly bd As String
+
+    Public Sub New()
+        Preparar()
+        bd = modstrBDCnt
+        Datos_Reportes()
+        Periodo(1)
+        Presupuesto("4101 0001", "2000", "24000")
+        Presupuesto("5101 0001", "200", "3000")
+    End Sub
+
+    ' J34: presupuesto mensual de enero: ventas 2,000 (ejercido 1,460, 73 %), papelería 200 (ejercido 250).
+    <Fact> Public Sub J34_Presupuesto_mensual()
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_ConsultarPresup)("mnuRepPresup_Click",
+            Sub(f)
+                Assert.Equal("2", f.lblReg.Text)
+                Calcular(f, 6, f.Bw1)
+                Boton(f, 4)
+            End Sub)
+        Assert.Equal("cyrPresup", rpt().GetType.Name)
+        Assert.Equal({"4101 0001", "5101 0001"}, Columna(rpt(), "aCta"))
+        Assert.Equal({2000D, 200D}, Numeros(rpt(), "aMes"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "aEje"))
+        Assert.Equal({540D, -50D}, Numeros(rpt(), "aPej"))
+        Assert.Equal({73D, 125D}, Numeros(rpt(), "aPor"))
+    End Sub
+End Class
