@@ -53,4 +53,27 @@ Public Class Reportes3
         Assert.Equal({540D, -50D}, Numeros(rpt(), "aPej"))
         Assert.Equal({73D, 125D}, Numeros(rpt(), "aPor"))
     End Sub
+
+    ' J35: presupuesto anual a febrero, con 100 más de papelería en febrero: ventas 24,000 (ejercido 1,460),
+    ' papelería 3,000 (ejercido 350).
+    <Fact> Public Sub J35_Presupuesto_anual()
+        Periodo(2)
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                f.dtpFecha.Value = New Date(2026, 2, 12)
+                Poliza(f, "DI", "PLUMAS", "5101 0001|PLUMAS|100|0", "1101 0001|PAGO||100")
+            End Sub)
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_ConsultarPresupAnual)("mnuRepPresupAnual_Click",
+            Sub(f)
+                Assert.Equal("2", f.lblReg.Text)
+                Calcular(f, 6, f.Bw1)
+                Boton(f, 4)
+            End Sub)
+        Assert.Equal("cyrPresupAnual", rpt().GetType.Name)
+        Assert.Equal({"4101 0001", "5101 0001"}, Columna(rpt(), "aCta"))
+        Assert.Equal({24000D, 3000D}, Numeros(rpt(), "aAnu"))
+        Assert.Equal({1460D, 350D}, Numeros(rpt(), "aEje"))
+        Assert.Equal({22540D, 2650D}, Numeros(rpt(), "aPej"))
+    End Sub
 End Class
