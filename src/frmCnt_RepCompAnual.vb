@@ -227,7 +227,7 @@ Public Class frmCnt_RepCompAnual
         Iniciar_forma()
         Cursor.Current = Cursors.Default
         intCon = 0
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If davCdx.Count > 0 Then
             grdCdx.Select(0)
             Asigna_Campos()
         End If
@@ -1313,7 +1313,8 @@ Public Class frmCnt_RepCompAnual
     End Sub
     Private Sub Exhibe_Grid()
         Try
-            dasCdx.Clear()
+            ' Unbound while refilled: Mono's DataGrid keeps the rows of the old fill otherwise.
+            grdCdx.DataSource = Nothing : dasCdx.Clear()
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
             strCdx = "SELECT CntRep.CntRep_Con AS aCon, CntRep.CntRep_Rep AS aRep, CntRepCat.CntRepCat_Tit AS aTit, " & _
@@ -1328,7 +1329,7 @@ Public Class frmCnt_RepCompAnual
             davCdx = New DataView
             davCdx = dasCdx.Tables("tblGrid").DefaultView
             grdCdx.DataSource = davCdx
-            If grdCdx.CurrentRowIndex <> -1 Then
+            If davCdx.Count > 0 Then
                 grdCdx.Select(0) : Asigna_Campos()
             End If
         Catch Err As Exception
