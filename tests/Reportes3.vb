@@ -77,3 +77,34 @@ Public Class Reportes3
         Assert.Equal({22540D, 2650D}, Numeros(rpt(), "aPej"))
     End Sub
 End Class
+
+' Comparativo anual entre dos años: 2025 con las pólizas de Alta_Polizas (ventas 1,160, papelería 250) y 2026
+' con las de Datos_Reportes (ventas 1,460, papelería 250) y el reporte personalizado 001 (4101 y 5101).
+Public Class Reportes3Anual
+    Public Sub New()
+        Preparar("000001", "2025")
+        Alta_Catalogo()
+        Alta_Polizas()
+        Preparar("000001", "2026")
+        Datos_Reportes()
+        Reporte_personalizado()
+    End Sub
+
+    ' J33: los años sin base (2022 a 2024) se avisan y se saltan; 2025 y 2026 quedan en sus columnas.
+    <Fact> Public Sub J33_Comparativo_anual()
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
+            Sub(f)
+                f.cmbAno.SelectedItem = "2026"
+                f.txtRep.Text = "001"
+                Assert.Equal("2", f.lblReg.Text)
+                Calcular(f, 6, f.Bw1)
+                Boton(f, 2)
+            End Sub)
+        Assert.Contains("de Contabilidad de los años 2022, 2023, 2024", Mensajes(0))
+        Assert.Equal({"4101", "5101"}, Columna(rpt(), "aCta1"))
+        Assert.Equal({1160D, 250D}, Numeros(rpt(), "Abr"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "May"))
+        Assert.Equal({0D, 0D}, Numeros(rpt(), "Mar"))
+    End Sub
+End Class
