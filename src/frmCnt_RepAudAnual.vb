@@ -203,7 +203,7 @@ Public Class frmCnt_RepAudAnual
         Cursor.Current = Cursors.Default
 
         intCon = 0
-        If grdCdx.CurrentRowIndex <> -1 Then
+        If davCdx.Count > 0 Then
             grdCdx.Select(0)
             Asigna_Campos()
         End If
@@ -215,7 +215,7 @@ Public Class frmCnt_RepAudAnual
 
         tbaPrincipal.Buttons(2).Enabled = False
         tbaPrincipal.Buttons(4).Enabled = False
-        tbaPrincipal.Buttons(6).Enabled = False
+        tbaPrincipal.Buttons(4).Enabled = False
 
         Select Case CInt(modMesOpe)
             Case 1, 2
@@ -224,7 +224,7 @@ Public Class frmCnt_RepAudAnual
                 cmbMes.SelectedIndex = CInt(modMesOpe) - 2
         End Select
 
-        tbaPrincipal.Buttons(6).Enabled = False
+        tbaPrincipal.Buttons(4).Enabled = False
 
         ' Items are strings, so the current year is selected by its text. Setting it runs
         ' cmbAno_SelectedIndexChanged.
@@ -391,14 +391,14 @@ Public Class frmCnt_RepAudAnual
 
             tbaPrincipal.Buttons(2).Enabled = False
             tbaPrincipal.Buttons(4).Enabled = False
-            tbaPrincipal.Buttons(6).Enabled = True
+            tbaPrincipal.Buttons(4).Enabled = True
 
         Else
             Beep()
             ErrorProv.SetError(txtRep, "No existe el reporte")
             tbaPrincipal.Buttons(2).Enabled = False
             tbaPrincipal.Buttons(4).Enabled = False
-            tbaPrincipal.Buttons(6).Enabled = False
+            tbaPrincipal.Buttons(4).Enabled = False
             txtRep.Focus()
         End If
 
@@ -555,7 +555,7 @@ Public Class frmCnt_RepAudAnual
             PBar1.Visible = False
             tbaPrincipal.Buttons(2).Enabled = True
             tbaPrincipal.Buttons(4).Enabled = True
-            tbaPrincipal.Buttons(6).Enabled = False
+            tbaPrincipal.Buttons(4).Enabled = False
             Beep()
         End If
         ' Resets the bar on every outcome, including an error.
@@ -623,7 +623,7 @@ Public Class frmCnt_RepAudAnual
                                     Case 1
                                         AsignaDecTot_Mes()
                                     Case 2
-                                        AsignaDecSum_Ano()
+                                        decSum = decTot : AsignaDecSum_Ano()
                                 End Select
 
                                 ' The subtotal keeps the amount before averaging.
@@ -646,7 +646,7 @@ Public Class frmCnt_RepAudAnual
                                     Case 1
                                         AsignaDecTot_Mes()
                                     Case 2
-                                        AsignaDecSum_Ano()
+                                        decSum = decTot : AsignaDecSum_Ano()
                                 End Select
 
 
@@ -1046,7 +1046,7 @@ Public Class frmCnt_RepAudAnual
     Private Sub cmbMes_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMes.SelectedIndexChanged
         tbaPrincipal.Buttons(2).Enabled = False
         tbaPrincipal.Buttons(4).Enabled = False
-        tbaPrincipal.Buttons(6).Enabled = True
+        tbaPrincipal.Buttons(4).Enabled = True
     End Sub
 
     Private Sub Leer_Parametros()
@@ -1128,8 +1128,8 @@ Public Class frmCnt_RepAudAnual
     Private Sub Exhibe_Grid()
         Try
             ' Clearing first keeps Fill from adding a second copy of the layout to rows already in
-            ' tblGrid.
-            dasCdx.Clear()
+            ' tblGrid. Unbound while refilled: Mono's DataGrid keeps the rows of the old fill otherwise.
+            grdCdx.DataSource = Nothing : dasCdx.Clear()
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
 
@@ -1170,7 +1170,7 @@ Public Class frmCnt_RepAudAnual
             davCdx = New DataView
             davCdx = dasCdx.Tables("tblGrid").DefaultView
             grdCdx.DataSource = davCdx
-            If grdCdx.CurrentRowIndex <> -1 Then
+            If davCdx.Count > 0 Then
                 grdCdx.Select(0)
                 Asigna_Campos()
             End If
@@ -1257,7 +1257,7 @@ Public Class frmCnt_RepAudAnual
 
         tbaPrincipal.Buttons(2).Enabled = True
         tbaPrincipal.Buttons(4).Enabled = True
-        tbaPrincipal.Buttons(6).Enabled = False
+        tbaPrincipal.Buttons(4).Enabled = False
 
         Beep()
 
@@ -1436,7 +1436,7 @@ Public Class frmCnt_RepAudAnual
     Private Sub Iniciar_botones()
         tbaPrincipal.Buttons(2).Enabled = False
         tbaPrincipal.Buttons(4).Enabled = False
-        tbaPrincipal.Buttons(6).Enabled = True
+        tbaPrincipal.Buttons(4).Enabled = True
     End Sub
 
 End Class
