@@ -108,3 +108,36 @@ Public Class Reportes3Anual
         Assert.Equal({0D, 0D}, Numeros(rpt(), "Mar"))
     End Sub
 End Class
+
+' J33a: el reporte de auditoría anual (frmCnt_RepAudAnual, que el botón 8 del comparativo abre con ShowDialog; la
+' barra del comparativo no tiene ese botón): 2025 y 2026 en sus columnas.
+Public Class Reportes3Auditoria
+    Public Sub New()
+        Preparar("000001", "2025")
+        Alta_Catalogo()
+        Alta_Polizas()
+        Preparar("000001", "2026")
+        Datos_Reportes()
+        Reporte_personalizado()
+    End Sub
+
+    <Fact> Public Sub J33a_Auditoria_anual()
+        Dim rpt = Reporte()
+        Dim falla = Al_Manejar(Of frmCnt_RepAudAnual)(
+            Sub(a)
+                a.cmbAno.SelectedItem = "2026"
+                a.txtRep.Text = "001"
+                Assert.Equal("2", a.lblReg.Text)
+                Calcular(a, 4, a.Bw1)
+                Boton(a, 2)
+            End Sub)
+        Using frmGraficaCta As New frmCnt_RepAudAnual
+            frmGraficaCta.ShowDialog()
+        End Using
+        falla()
+        Assert.Empty(Mensajes)
+        Assert.Equal({"4101", "5101"}, Columna(rpt(), "aCta1"))
+        Assert.Equal({1160D, 250D}, Numeros(rpt(), "Ene"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "Feb"))
+    End Sub
+End Class
