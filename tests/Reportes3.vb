@@ -141,3 +141,63 @@ Public Class Reportes3Auditoria
         Assert.Equal({1460D, 250D}, Numeros(rpt(), "Feb"))
     End Sub
 End Class
+
+' Las reglas de estos reportes: reporte inexistente o vacío, años sin base, centro de costo inexistente e
+' impresión antes de calcular.
+Public Class Reportes3Reglas
+    Public Sub New()
+        Preparar()
+        Datos_Reportes()
+        Reporte_personalizado()
+        Periodo(1)
+        Presupuesto("4101 0001", "2000", "24000")
+        Presupuesto("5101 0001", "200", "3000")
+    End Sub
+
+    <Fact> Public Sub Comparativo_sin_reporte_o_sin_años_no_se_calcula()
+        Con_Forma(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
+            Sub(f)
+                f.cmbAno.SelectedItem = "2026"
+                f.txtRep.Text = "005"
+                Assert.Equal("No existe el reporte", f.ErrorProv.GetError(f.txtRep))
+                Assert.False(f.tbaPrincipal.Buttons(6).Enabled)
+                f.txtRep.Text = "001" : f.txtRep.Text = ""
+                Boton(f, 6)
+                Assert.Equal("Debe seleccionar un reporte personalizado", Mensajes.Last)
+                f.txtRep.Text = "001"
+                Respuestas.Enqueue(DialogResult.No)
+                Boton(f, 6)
+                Assert.Contains("de Contabilidad de los años 2022, 2023, 2024", Mensajes.Last)
+                Assert.False(f.Bw1.IsBusy)
+                Assert.False(f.tbaPrincipal.Buttons(2).Enabled)
+            End Sub)
+        Dim falla = Al_Manejar(Of frmCnt_RepAudAnual)(
+            Sub(a)
+                a.cmbAno.SelectedItem = "2026"
+                a.txtRep.Text = "001" : a.txtRep.Text = ""
+                Boton(a, 4)
+            End Sub)
+        Using frmGraficaCta As New frmCnt_RepAudAnual
+            frmGraficaCta.ShowDialog()
+        End Using
+        falla()
+        Assert.Equal("Debe seleccionar un reporte personalizado", Mensajes.Last)
+    End Sub
+
+    <Fact> Public Sub Presupuesto_centro_inexistente_y_sin_calcular_no_imprime()
+        Con_Forma(Of frmCnt_ConsultarPresup)("mnuRepPresup_Click",
+            Sub(f)
+                Assert.False(f.tbaPrincipal.Buttons(4).Enabled)
+                f.txtCta.Text = "5101" : Assert.Equal("1", f.lblReg.Text)
+                f.txtCc.Text = "999"
+                Assert.Equal("No existe el centro de costo", f.ErrorProv.GetError(f.txtCc))
+            End Sub)
+        Con_Forma(Of frmCnt_ConsultarPresupAnual)("mnuRepPresupAnual_Click",
+            Sub(f)
+                Assert.False(f.tbaPrincipal.Buttons(4).Enabled)
+                f.txtCta.Text = "4101" : Assert.Equal("1", f.lblReg.Text)
+                f.txtCc.Text = "999"
+                Assert.Equal("No existe el centro de costo", f.ErrorProv.GetError(f.txtCc))
+            End Sub)
+    End Sub
+End Class
