@@ -92,7 +92,7 @@ Public Class Reportes3Anual
 
     ' J33: los años sin base (2022 a 2024) se avisan y se saltan; 2025 y 2026 quedan en sus columnas.
     <Fact> Public Sub J33_Comparativo_anual()
-        Dim rpt = Reporte()
+        Dim rpt = Reporte(), graf As Func(Of ReportDocument) = Nothing
         Con_Forma(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
             Sub(f)
                 f.cmbAno.SelectedItem = "2026"
@@ -100,7 +100,12 @@ Public Class Reportes3Anual
                 Assert.Equal("2", f.lblReg.Text)
                 Calcular(f, 6, f.Bw1)
                 Boton(f, 2)
+                graf = Reporte() : Boton(f, 4)
             End Sub)
+        Assert.Equal("cyrCompAnual", rpt().GetType.Name)
+        Assert.Equal("cyrCompAnualGraf", graf().GetType.Name)
+        Assert.Equal({"4101"}, Columna(graf(), "aCta1"))
+        Assert.Equal({1460D}, Numeros(graf(), "May"))
         Assert.Contains("de Contabilidad de los años 2022, 2023, 2024", Mensajes(0))
         Assert.Equal({"4101", "5101"}, Columna(rpt(), "aCta1"))
         Assert.Equal({1160D, 250D}, Numeros(rpt(), "Abr"))
