@@ -1,0 +1,208 @@
+Imports CrystalDecisions.CrystalReports.Engine
+
+' Ayudas de las pruebas de J33, J33a, J34 y J35 (issue 16).
+Public Module Ayudas16c
+    ' El presupuesto mensual y anual de una cuenta con su forma (J08).
+    Public Sub Presupuesto(ByVal strCta As String, ByVal strMes As String, ByVal strAnu As String)
+        Con_Forma(Of frmCnt_AltaPresup)("mnuAltPre_Click",
+            Sub(f)
+                f.txtCta.Text = strCta : f.grdCuenta.CurrentRowIndex = 0 : Llamar(f, "grdCuenta_Click")
+                f.txtPreMes.Text = strMes : Tecla(f, f.txtPreMes, Keys.Enter)
+                f.txtPreAnu.Text = strAnu : Tecla(f, f.txtPreAnu, Keys.Enter)
+                Boton(f, 8)
+            End Sub)
+    End Sub
+
+    ' Oprime Calcular y espera (a lo más 20 s) a que el BackgroundWorker termine.
+    Public Sub Calcular(ByVal f As Form, ByVal intBoton As Integer, ByVal bw As ComponentModel.BackgroundWorker)
+        Boton(f, intBoton)
+        Dim t0 = Now
+        Do While bw.IsBusy AndAlso (Now - t0).TotalSeconds < 20
+            Application.DoEvents() : Threading.Thread.Sleep(20)
+        Loop
+        Application.DoEvents()
+    End Sub
+End Module
+
+' Presupuesto contra lo ejercido, sobre los datos de Datos_Reportes (ventas 1,460 y papelería 250 en enero).
+Public Class Reportes3
+    Private ReadOnly bd As String
+
+    Public Sub New()
+        Preparar()
+        bd = modstrBDCnt
+        Datos_Reportes()
+        Periodo(1)
+        Presupuesto("4101 0001", "2000", "24000")
+        Presupuesto("5101 0001", "200", "3000")
+    End Sub
+
+    ' J34: presupuesto mensual de enero: ventas 2,000 (ejercido 1,460, 73 %), papelería 200 (ejercido 250).
+    <Fact> Public Sub J34_Presupuesto_mensual()
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_ConsultarPresup)("mnuRepPresup_Click",
+            Sub(f)
+                Assert.Equal("2", f.lblReg.Text)
+                Calcular(f, 6, f.Bw1)
+                Boton(f, 4)
+            End Sub)
+        Assert.Equal("cyrPresup", rpt().GetType.Name)
+        Assert.Equal({"4101 0001", "5101 0001"}, Columna(rpt(), "aCta"))
+        Assert.Equal({2000D, 200D}, Numeros(rpt(), "aMes"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "aEje"))
+        Assert.Equal({540D, -50D}, Numeros(rpt(), "aPej"))
+        Assert.Equal({73D, 125D}, Numeros(rpt(), "aPor"))
+    End Sub
+
+    ' J35: presupuesto anual a febrero, con 100 más de papelería en febrero: ventas 24,000 (ejercido 1,460),
+    ' papelería 3,000 (ejercido 350).
+    <Fact> Public Sub J35_Presupuesto_anual()
+        Periodo(2)
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                f.dtpFecha.Value = New Date(2026, 2, 12)
+                Poliza(f, "DI", "PLUMAS", "5101 0001|PLUMAS|100|0", "1101 0001|PAGO||100")
+            End Sub)
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_ConsultarPresupAnual)("mnuRepPresupAnual_Click",
+            Sub(f)
+                Assert.Equal("2", f.lblReg.Text)
+                Calcular(f, 6, f.Bw1)
+                Boton(f, 4)
+            End Sub)
+        Assert.Equal("cyrPresupAnual", rpt().GetType.Name)
+        Assert.Equal({"4101 0001", "5101 0001"}, Columna(rpt(), "aCta"))
+        Assert.Equal({24000D, 3000D}, Numeros(rpt(), "aAnu"))
+        Assert.Equal({1460D, 350D}, Numeros(rpt(), "aEje"))
+        Assert.Equal({22540D, 2650D}, Numeros(rpt(), "aPej"))
+    End Sub
+End Class
+
+' Comparativo anual entre dos años: 2025 con las pólizas de Alta_Polizas (ventas 1,160, papelería 250) y 2026
+' con las de Datos_Reportes (ventas 1,460, papelería 250) y el reporte personalizado 001 (4101 y 5101).
+Public Class Reportes3Anual
+    Public Sub New()
+        Preparar("000001", "2025")
+        Alta_Catalogo()
+        Alta_Polizas()
+        Preparar("000001", "2026")
+        Datos_Reportes()
+        Reporte_personalizado()
+    End Sub
+
+    ' J33: los años sin base (2022 a 2024) se avisan y se saltan; 2025 y 2026 quedan en sus columnas.
+    <Fact> Public Sub J33_Comparativo_anual()
+        Dim rpt = Reporte(), graf As Func(Of ReportDocument) = Nothing
+        Con_Forma(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
+            Sub(f)
+                f.cmbAno.SelectedItem = "2026"
+                f.txtRep.Text = "001"
+                Assert.Equal("2", f.lblReg.Text)
+                Calcular(f, 6, f.Bw1)
+                Boton(f, 2)
+                graf = Reporte() : Boton(f, 4)
+            End Sub)
+        Assert.Equal("cyrCompAnual", rpt().GetType.Name)
+        Assert.Equal("cyrCompAnualGraf", graf().GetType.Name)
+        Assert.Equal({"4101"}, Columna(graf(), "aCta1"))
+        Assert.Equal({1460D}, Numeros(graf(), "May"))
+        Assert.Contains("de Contabilidad de los años 2022, 2023, 2024", Mensajes(0))
+        Assert.Equal({"4101", "5101"}, Columna(rpt(), "aCta1"))
+        Assert.Equal({1160D, 250D}, Numeros(rpt(), "Abr"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "May"))
+        Assert.Equal({0D, 0D}, Numeros(rpt(), "Mar"))
+    End Sub
+End Class
+
+' J33a: el reporte de auditoría anual (frmCnt_RepAudAnual, que el botón 8 del comparativo abre con ShowDialog; la
+' barra del comparativo no tiene ese botón): 2025 y 2026 en sus columnas.
+Public Class Reportes3Auditoria
+    Public Sub New()
+        Preparar("000001", "2025")
+        Alta_Catalogo()
+        Alta_Polizas()
+        Preparar("000001", "2026")
+        Datos_Reportes()
+        Reporte_personalizado()
+    End Sub
+
+    <Fact> Public Sub J33a_Auditoria_anual()
+        Dim rpt = Reporte()
+        Dim falla = Al_Manejar(Of frmCnt_RepAudAnual)(
+            Sub(a)
+                a.cmbAno.SelectedItem = "2026"
+                a.txtRep.Text = "001"
+                Assert.Equal("2", a.lblReg.Text)
+                Calcular(a, 4, a.Bw1)
+                Boton(a, 2)
+            End Sub)
+        Using frmGraficaCta As New frmCnt_RepAudAnual
+            frmGraficaCta.ShowDialog()
+        End Using
+        falla()
+        Assert.Empty(Mensajes)
+        Assert.Equal({"4101", "5101"}, Columna(rpt(), "aCta1"))
+        Assert.Equal({1160D, 250D}, Numeros(rpt(), "Ene"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "Feb"))
+    End Sub
+End Class
+
+' Las reglas de estos reportes: reporte inexistente o vacío, años sin base, centro de costo inexistente e
+' impresión antes de calcular.
+Public Class Reportes3Reglas
+    Public Sub New()
+        Preparar()
+        Datos_Reportes()
+        Reporte_personalizado()
+        Periodo(1)
+        Presupuesto("4101 0001", "2000", "24000")
+        Presupuesto("5101 0001", "200", "3000")
+    End Sub
+
+    <Fact> Public Sub Comparativo_sin_reporte_o_sin_años_no_se_calcula()
+        Con_Forma(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
+            Sub(f)
+                f.cmbAno.SelectedItem = "2026"
+                f.txtRep.Text = "005"
+                Assert.Equal("No existe el reporte", f.ErrorProv.GetError(f.txtRep))
+                Assert.False(f.tbaPrincipal.Buttons(6).Enabled)
+                f.txtRep.Text = "001" : f.txtRep.Text = ""
+                Boton(f, 6)
+                Assert.Equal("Debe seleccionar un reporte personalizado", Mensajes.Last)
+                f.txtRep.Text = "001"
+                Respuestas.Enqueue(DialogResult.No)
+                Boton(f, 6)
+                Assert.Contains("de Contabilidad de los años 2022, 2023, 2024", Mensajes.Last)
+                Assert.False(f.Bw1.IsBusy)
+                Assert.False(f.tbaPrincipal.Buttons(2).Enabled)
+            End Sub)
+        Dim falla = Al_Manejar(Of frmCnt_RepAudAnual)(
+            Sub(a)
+                a.cmbAno.SelectedItem = "2026"
+                a.txtRep.Text = "001" : a.txtRep.Text = ""
+                Boton(a, 4)
+            End Sub)
+        Using frmGraficaCta As New frmCnt_RepAudAnual
+            frmGraficaCta.ShowDialog()
+        End Using
+        falla()
+        Assert.Equal("Debe seleccionar un reporte personalizado", Mensajes.Last)
+    End Sub
+
+    <Fact> Public Sub Presupuesto_centro_inexistente_y_sin_calcular_no_imprime()
+        Con_Forma(Of frmCnt_ConsultarPresup)("mnuRepPresup_Click",
+            Sub(f)
+                Assert.False(f.tbaPrincipal.Buttons(4).Enabled)
+                f.txtCta.Text = "5101" : Assert.Equal("1", f.lblReg.Text)
+                f.txtCc.Text = "999"
+                Assert.Equal("No existe el centro de costo", f.ErrorProv.GetError(f.txtCc))
+            End Sub)
+        Con_Forma(Of frmCnt_ConsultarPresupAnual)("mnuRepPresupAnual_Click",
+            Sub(f)
+                Assert.False(f.tbaPrincipal.Buttons(4).Enabled)
+                f.txtCta.Text = "4101" : Assert.Equal("1", f.lblReg.Text)
+                f.txtCc.Text = "999"
+                Assert.Equal("No existe el centro de costo", f.ErrorProv.GetError(f.txtCc))
+            End Sub)
+    End Sub
+End Class
