@@ -104,7 +104,7 @@ Public Class Mantenimiento
             Sub(f)
                 Assert.Equal("2", f.lblReg.Text)
                 f.grdPol.CurrentRowIndex = 1 : Boton(f, 2)
-                f.grdPol.CurrentRowIndex = 1 : Boton(f, 4)
+                f.grdPol.CurrentRowIndex = 1 : f.grdCdx.CurrentRowIndex = 0 : Boton(f, 4)
             End Sub)
         Assert.Contains(Mensajes, Function(m) m.StartsWith("Desea cancelar la póliza " & vbCr & "DI000002"))
         Assert.Equal("C A N C E L A D O|0.00|0.00", Valor(bd, "SELECT CONCAT(MIN(CntCdx_Nom),'|',SUM(CntCdx_Deb),'|',SUM(CntCdx_Hab)) FROM CntCdx WHERE CntCdx_Clave='DI01000002'"))
