@@ -178,15 +178,20 @@ Public Class Reportes
         Dim strDir = Mid(CurDir(), 1, 2) & "\SierraDocs\Contabilidad", lineas As New List(Of String())
         IO.Directory.CreateDirectory(strDir)
         IO.Directory.CreateDirectory(IO.Path.Combine(CurDir(), "C:", "SierraDocs", "Contabilidad"))
-        IO.File.WriteAllLines(IO.Path.Combine(CurDir(), "C:", "SierraDocs", "Contabilidad", "TipPol.TXT"), {"DI,1", "PA,2"})
-        Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click",
-            Sub(f)
-                For Each chk In {f.chkExpCom, f.chkExpInn}
-                    chk.Checked = True
-                    Boton(f, 10)
-                    lineas.Add(IO.File.ReadAllLines(strDir & "\P012026.txt"))
-                Next
-            End Sub)
+        Dim strTipPol = IO.Path.Combine(CurDir(), "C:", "SierraDocs", "Contabilidad", "TipPol.TXT")
+        IO.File.WriteAllLines(strTipPol, {"DI,1", "PA,2"})
+        Try
+            Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click",
+                Sub(f)
+                    For Each chk In {f.chkExpCom, f.chkExpInn}
+                        chk.Checked = True
+                        Boton(f, 10)
+                        lineas.Add(IO.File.ReadAllLines(strDir & "\P012026.txt"))
+                    Next
+                End Sub)
+        Finally
+            IO.File.Delete(strTipPol)
+        End Try
         Assert.Equal(3, lineas(0).Count(Function(l) l.StartsWith("P  2026013")))
         Assert.Equal(8, lineas(0).Count(Function(l) l.StartsWith("M1 ")))
         Assert.Equal(8, lineas(1).Length)
@@ -298,23 +303,36 @@ Public Class Reportes
     ' base: el programa lo avisa y, con la respuesta Sí, sigue.
     <Fact> Public Sub J33_Comparativo_anual()
         Dim rep As ReportDocument = Nothing
+        Borrar_Bases("2022", "2023", "2024", "2025")
         For Each strAno In {"2022", "2023", "2024"}
             Contabilidad.Crear_Base("BDCnt_000001_" & strAno, "BDCnt")
         Next
-        Contabilidad.Menu_Abrir(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
-            Sub(f)
-                f.txtRep.Text = "001"
-                Boton(f, 6)
-                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
-                rep = Contabilidad.Imprimir(f, 2)
-            End Sub)
+        Try
+            Contabilidad.Menu_Abrir(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
+                Sub(f)
+                    f.txtRep.Text = "001"
+                    Boton(f, 6)
+                    Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                    rep = Contabilidad.Imprimir(f, 2)
+                End Sub)
+        Finally
+            Borrar_Bases("2022", "2023", "2024")
+        End Try
         Assert.Equal({13000D, 3000D, 10000D}, Columna(rep, "May", 3))
         Assert.Equal({0D, 0D, 0D}, Columna(rep, "Ene", 3))
         Assert.True(Mensajes.Remove("No hay conexión con la Base de Datos " & vbCr & "de Contabilidad del año 2025" & vbCr & vbCr & "Desea continuar ?"))
+    End Sub
+
+    ' Borra, si existen, las bases de contabilidad de los años dados (las de otras pruebas o de una corrida anterior).
+    Private Sub Borrar_Bases(ParamArray anos() As String)
+        GC.Collect() : GC.WaitForPendingFinalizers()
         Using cnn As New SqlClient.SqlConnection(Cadena("master"))
             cnn.Open()
-            For Each strAno In {"2022", "2023", "2024"}
-                Call New SqlClient.SqlCommand("DROP DATABASE BDCnt_000001_" & strAno, cnn).ExecuteNonQuery()
+            For Each strAno In anos
+                Try
+                    Call New SqlClient.SqlCommand("DROP DATABASE BDCnt_000001_" & strAno, cnn).ExecuteNonQuery()
+                Catch ex As SqlClient.SqlException
+                End Try
             Next
         End Using
     End Sub
