@@ -140,8 +140,6 @@ Partial Public Class frmCnt_RelAuxTodo2
         Tool_tips()
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        ' Mono moves no current row on a hidden grid until it has a window handle.
-        grdCdx.Handle.ToString()
         Exhibe_grdCta()
         ' bLoad stays True while Inicializa_Campos fills the filter boxes, so their change
         ' handlers do not refilter halfway through.
