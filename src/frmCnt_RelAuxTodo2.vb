@@ -804,7 +804,6 @@ Partial Public Class frmCnt_RelAuxTodo2
         ' SUM over no matching rows still returns one row, holding NULLs. CDec of DBNull throws,
         ' so an account with no entries ends up with 0 debit and 0 credit.
         If davCdx.Count > 0 Then
-            grdCdx.CurrentRowIndex = 0
             Try
                 decDeb = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aDeb"))
             Catch ex As Exception
@@ -850,7 +849,6 @@ Partial Public Class frmCnt_RelAuxTodo2
         decDeb = 0
         decHab = 0
         If davCdx.Count > 0 Then
-            grdCdx.CurrentRowIndex = 0
             Try
                 decDeb = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aDeb"))
             Catch ex As Exception
@@ -899,7 +897,6 @@ Partial Public Class frmCnt_RelAuxTodo2
         decDeb = 0
         decHab = 0
         If davCdx.Count > 0 Then
-            grdCdx.CurrentRowIndex = 0
             Try
                 decDeb = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aDeb"))
             Catch ex As Exception
