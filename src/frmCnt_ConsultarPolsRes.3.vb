@@ -591,6 +591,8 @@ Partial Public Class frmCnt_ConsultarPolsRes
             If Not dasCdx Is Nothing Then
                 davCdx = New Data.DataView
                 davCdx = dasCdx.Tables("tabCdx").DefaultView
+                ' Mono moves no current row on a hidden grid until it has a window handle.
+                If Not grdCdx.IsHandleCreated Then grdCdx.Handle.ToString()
                 grdCdx.DataSource = davCdx
 
             End If
