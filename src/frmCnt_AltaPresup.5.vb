@@ -251,7 +251,7 @@ Partial Public Class frmCnt_AltaPresup
         'Asigna data view a grid
         grdCuenta.DataSource = davCuenta
         'Selecciona primer elemento de grid
-        If Not grdCuenta.CurrentRowIndex = -1 Then
+        If davCuenta.Count > 0 Then
             grdCuenta.Select(0)
         End If
     End Sub
@@ -484,7 +484,7 @@ Partial Public Class frmCnt_AltaPresup
                 davCec = dasCec.Tables("grdCen").DefaultView
                 '3
                 grdCen.DataSource = davCec
-                If Not grdCen.CurrentRowIndex = -1 Then
+                If davCec.Count > 0 Then
                     grdCen.Select(0)
                 End If
             End If
@@ -515,7 +515,7 @@ Partial Public Class frmCnt_AltaPresup
                 davCuenta = dasCuenta.Tables("grdCuenta").DefaultView
                 '3
                 grdCuenta.DataSource = davCuenta
-                If Not grdCuenta.CurrentRowIndex = -1 Then
+                If davCuenta.Count > 0 Then
                     grdCuenta.Select(0)
                 End If
             End If

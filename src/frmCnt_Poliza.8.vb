@@ -43,6 +43,8 @@ Partial Public Class frmCnt_Poliza
         End If
 
         If bolNuevoCdx = True Then
+            ' Added with the grid unbound: Mono's DataGrid stops following the current row when a row is added under it.
+            grdCdx.DataSource = Nothing
             ' Character 25 of modVecCnt picks the amount source. "0" takes debit and credit from
             ' the text boxes, "1" from decDeb and decHab. Any other value writes no row, but
             ' totals are still recalculated.
@@ -88,6 +90,7 @@ Partial Public Class frmCnt_Poliza
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             End If
+            grdCdx.DataSource = davCdx
         Else
             strOpc = Mid(modVecCnt, 25, 1)
             If strOpc = "0" Then

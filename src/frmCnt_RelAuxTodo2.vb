@@ -805,12 +805,12 @@ Partial Public Class frmCnt_RelAuxTodo2
         ' so an account with no entries ends up with 0 debit and 0 credit.
         If davCdx.Count > 0 Then
             Try
-                decDeb = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aDeb"))
+                decDeb = CDec(davCdx.Item(0)("aDeb"))
             Catch ex As Exception
                 decDeb = 0
             End Try
             Try
-                decHab = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aHab"))
+                decHab = CDec(davCdx.Item(0)("aHab"))
             Catch ex As Exception
                 decHab = 0
             End Try
@@ -850,12 +850,12 @@ Partial Public Class frmCnt_RelAuxTodo2
         decHab = 0
         If davCdx.Count > 0 Then
             Try
-                decDeb = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aDeb"))
+                decDeb = CDec(davCdx.Item(0)("aDeb"))
             Catch ex As Exception
                 decDeb = 0
             End Try
             Try
-                decHab = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aHab"))
+                decHab = CDec(davCdx.Item(0)("aHab"))
             Catch ex As Exception
                 decHab = 0
             End Try
@@ -898,12 +898,12 @@ Partial Public Class frmCnt_RelAuxTodo2
         decHab = 0
         If davCdx.Count > 0 Then
             Try
-                decDeb = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aDeb"))
+                decDeb = CDec(davCdx.Item(0)("aDeb"))
             Catch ex As Exception
                 decDeb = 0
             End Try
             Try
-                decHab = CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aHab"))
+                decHab = CDec(davCdx.Item(0)("aHab"))
             Catch ex As Exception
                 decHab = 0
             End Try

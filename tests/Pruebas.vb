@@ -49,6 +49,8 @@ Public Module Pruebas
     ' Crea (de nuevo) el juego de bases de una licencia y un año con db/crear.
     Public Sub Crear_Bases(ByVal strLic As String, ByVal strAno As String)
         Arrancar_Servidor()
+        ' Las conexiones que las formas de una prueba anterior dejaron abiertas se cierran al finalizarlas.
+        GC.Collect() : GC.WaitForPendingFinalizers() : GC.Collect()
         Using cnn As New SqlClient.SqlConnection(Cadena("master"))
             cnn.Open()
             For Each strBD In {"BDCnt_" & strLic & "_" & strAno, "BDOpe_" & strLic & "_" & strAno, "BDNom_" & strLic & "_" & strAno,
@@ -88,11 +90,12 @@ Public Module Pruebas
         modstrBDPdv = "BDPdv" : modstrcnnBDPdv = Cadena("BDPdv") : modstrcnnBDPdv2 = modstrcnnBDPdv
         modstrBDDot = "BDDot_" & strLic : modstrcnnBDDot = Cadena(modstrBDDot)
         modExhPol = "1"
+        modCnx = "0"
     End Sub
 
     ' Crea las bases y deja el programa como lo deja el arranque, listo para un trabajo.
     Public Sub Preparar(Optional ByVal strLic As String = "000001", Optional ByVal strAno As String = "2026")
-        Mensajes.Clear() : Respuestas.Clear() : acciones.Clear()
+        Mensajes.Clear() : Respuestas.Clear() : acciones.Clear() : Fallas.Clear()
         Vigilar()
         Fijar_Globales(strLic, strAno)
         Crear_Bases(strLic, strAno)
@@ -109,7 +112,8 @@ Public Module Pruebas
         Try
             Return mi.Invoke(objeto, If(args.Length = 0 AndAlso mi.GetParameters.Length = 2, {objeto, EventArgs.Empty}, args))
         Catch ex As TargetInvocationException
-            Throw ex.InnerException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+            Return Nothing
         End Try
     End Function
 
@@ -119,9 +123,18 @@ Public Module Pruebas
         Vigilar()
     End Sub
 
-    ' El reloj corre en el hilo de la prueba y sigue corriendo dentro de ShowDialog y de MessageBox.Show.
+    ' El reloj corre en el hilo de la prueba y sigue corriendo dentro de ShowDialog y de MessageBox.Show
+    ' (no dentro de su propio Tick: las acciones corren después).
+    ' Una excepción que escapa al ciclo de mensajes queda en Fallas (sin el diálogo de Mono, que esperaría), y un
+    ' diálogo modal que nadie cierra en 90 s se cierra con "Tiempo agotado" en Mensajes, para que ninguna prueba se cuelgue.
+    Public Fallas As New List(Of Exception)
+    Private ReadOnly abiertas As New Dictionary(Of Form, Date)
+
     Public Sub Vigilar()
-        If reloj Is Nothing Then reloj = New Timer With {.Interval = 50}
+        If reloj Is Nothing Then
+            reloj = New Timer With {.Interval = 50}
+            AddHandler Application.ThreadException, Sub(s, e) Fallas.Add(e.Exception)
+        End If
         reloj.Enabled = True
     End Sub
 
@@ -133,20 +146,18 @@ Public Module Pruebas
                 Dim botones = CType(Campo(f, "msgbox_buttons"), MessageBoxButtons)
                 f.DialogResult = If(Respuestas.Count > 0, Respuestas.Dequeue,
                     If(botones = MessageBoxButtons.YesNo OrElse botones = MessageBoxButtons.YesNoCancel, DialogResult.Yes, DialogResult.OK))
-            Else
+            ElseIf f.Modal AndAlso Not abiertas.ContainsKey(f) Then
+                abiertas(f) = Now
+            ElseIf f.Modal AndAlso (Now - abiertas(f)).TotalSeconds > 90 Then
+                Mensajes.Add("Tiempo agotado: " & f.Name)
+                f.Close()
+            End If
+            If f.GetType.Name <> "MessageBoxForm" Then
                 Dim i = acciones.FindIndex(Function(a) a.Key Is f.GetType)
                 If i >= 0 Then
                     Dim accion = acciones(i).Value
                     acciones.RemoveAt(i)
-                    ' Mono no vuelve a disparar un reloj ocupado: otro contesta mientras corre la acción.
-                    Dim actual = reloj
-                    reloj = New Timer With {.Interval = 50, .Enabled = True}
-                    Try
-                        accion(f)
-                    Finally
-                        reloj.Dispose()
-                        reloj = actual
-                    End Try
+                    f.BeginInvoke(accion, f)   ' fuera del Tick, para que el reloj siga contestando mensajes
                 End If
             End If
         Next
@@ -161,6 +172,31 @@ Public Module Pruebas
         Loop While t IsNot Nothing
         Throw New MissingFieldException(objeto.GetType.Name, strNombre)
     End Function
+
+    ' Oprime el botón N de la barra de la forma (que debe estar activo, como para el usuario).
+    Public Sub Boton(ByVal f As Form, ByVal intBoton As Integer)
+        Dim tba = CType(f.GetType.GetProperty("tbaPrincipal", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), ToolBar)
+        Assert.True(tba.Buttons(intBoton).Enabled, f.Name & ": botón " & intBoton & " inactivo")
+        Llamar(f, "tbaPrincipal_ButtonClick", tba, New ToolBarButtonClickEventArgs(tba.Buttons(intBoton)))
+    End Sub
+
+    ' Cuando se vea el diálogo de archivos, escribe la ruta y oprime Abrir.
+    Private WithEvents relojArchivo As Timer
+    Private strArchivo As String
+    Public Sub Al_Abrir_Archivo(ByVal strRuta As String)
+        strArchivo = strRuta
+        relojArchivo = New Timer With {.Interval = 50, .Enabled = True}
+    End Sub
+    Private Sub relojArchivo_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles relojArchivo.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If f.Visible AndAlso f.GetType.Name = "DialogForm" Then
+                relojArchivo.Enabled = False
+                Dim dlg = Campo(f, "owner")
+                CType(Campo(dlg, "fileNameComboBox"), ComboBox).Text = strArchivo
+                CType(Campo(dlg, "openSaveButton"), Button).PerformClick()
+            End If
+        Next
+    End Sub
 
     ' Consulta directa a una base, para comprobar lo que el programa grabó.
     Public Function Consultar(ByVal strBD As String, ByVal strSql As String) As DataTable
