@@ -49,11 +49,8 @@ Partial Public Class frmCnt_Poliza
             ' the text boxes, "1" from decDeb and decHab. Any other value writes no row, but
             ' totals are still recalculated.
             strOpc = Mid(modVecCnt, 25, 1)
-            ' Lines are added with the grid unbound: under Mono a read-only grid stops following its
-            ' current row once the first line is added under it.
             If strOpc = "0" Then
                 Try
-                    grdCdx.DataSource = Nothing
                     arow = davCdx.AddNew()
                     arow.BeginEdit()
                     arow("aCta") = strCtaContab.Trim
@@ -66,13 +63,11 @@ Partial Public Class frmCnt_Poliza
                     arow("aRfcCdx") = strRfc
                     arow("aTcCdx") = decTc
                     arow.EndEdit()
-                    grdCdx.DataSource = davCdx
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             ElseIf strOpc = "1" Then
                 Try
-                    grdCdx.DataSource = Nothing
                     arow2 = davCdx.AddNew()
                     arow2.BeginEdit()
                     arow2("aCta") = strCtaContab.Trim
@@ -85,7 +80,6 @@ Partial Public Class frmCnt_Poliza
                     arow2("aRfcCdx") = strRfc
                     arow2("aTcCdx") = decTc
                     arow2.EndEdit()
-                    grdCdx.DataSource = davCdx
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
                 End Try
