@@ -192,9 +192,9 @@ Partial Public Class frmCnt_AuxUno
                     'Crear XML y empaquetar
                     ErrorProv.SetError(txtNumOrd, "")
                     ErrorProv.SetError(txtNumTra, "")
-                    strNumOrd = ""
-                    strNumTra = ""
-                    strTipSol = ""
+                    strNumOrd = txtNumOrd.Text.Trim
+                    strNumTra = txtNumTra.Text.Trim
+                    strTipSol = Mid(CStr(cmbTipSol.SelectedItem), 1, 2)
                     ' When position 14 of modVecCnt is "1", the request-type checks are skipped.
                     ' Files are then also built even if Validar_Polizas counted records without
                     ' assigned fields.
