@@ -578,8 +578,9 @@ Partial Public Class frmCnt_Poliza
         intReg = davCdx.Count.ToString
 
         ' Totals are read by moving the grid's current row. The loop leaves it one past the end,
-        ' and it is reset to the last row afterwards; with zero rows that is -1.
-        grdCdx.CurrentRowIndex = 0
+        ' and it is reset to the last row afterwards. An empty grid is left alone (Mono's grid throws
+        ' when a current row is set on it).
+        If intReg > 0 Then grdCdx.CurrentRowIndex = 0
         For intI = 1 To intReg
             decDebe = decDebe + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aDeb"))
             decHaber = decHaber + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aHab"))
@@ -612,7 +613,7 @@ Partial Public Class frmCnt_Poliza
         If Val(lblReg.Text) = 0 Then
             dtpFecha.Enabled = True
         End If
-        grdCdx.CurrentRowIndex = intReg - 1
+        If intReg > 0 Then grdCdx.CurrentRowIndex = intReg - 1
     End Sub
 
 End Class
