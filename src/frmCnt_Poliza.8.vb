@@ -49,11 +49,8 @@ Partial Public Class frmCnt_Poliza
             ' the text boxes, "1" from decDeb and decHab. Any other value writes no row, but
             ' totals are still recalculated.
             strOpc = Mid(modVecCnt, 25, 1)
-            ' Lines are added with the grid unbound: under Mono a read-only grid stops following its
-            ' current row once the first line is added under it.
             If strOpc = "0" Then
                 Try
-                    grdCdx.DataSource = Nothing
                     arow = davCdx.AddNew()
                     arow.BeginEdit()
                     arow("aCta") = strCtaContab.Trim
@@ -66,13 +63,11 @@ Partial Public Class frmCnt_Poliza
                     arow("aRfcCdx") = strRfc
                     arow("aTcCdx") = decTc
                     arow.EndEdit()
-                    grdCdx.DataSource = davCdx
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             ElseIf strOpc = "1" Then
                 Try
-                    grdCdx.DataSource = Nothing
                     arow2 = davCdx.AddNew()
                     arow2.BeginEdit()
                     arow2("aCta") = strCtaContab.Trim
@@ -85,7 +80,6 @@ Partial Public Class frmCnt_Poliza
                     arow2("aRfcCdx") = strRfc
                     arow2("aTcCdx") = decTc
                     arow2.EndEdit()
-                    grdCdx.DataSource = davCdx
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString)
                 End Try
@@ -584,8 +578,9 @@ Partial Public Class frmCnt_Poliza
         intReg = davCdx.Count.ToString
 
         ' Totals are read by moving the grid's current row. The loop leaves it one past the end,
-        ' and it is reset to the last row afterwards; with zero rows that is -1.
-        grdCdx.CurrentRowIndex = 0
+        ' and it is reset to the last row afterwards. An empty grid is left alone (Mono's grid throws
+        ' when a current row is set on it).
+        If intReg > 0 Then grdCdx.CurrentRowIndex = 0
         For intI = 1 To intReg
             decDebe = decDebe + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aDeb"))
             decHaber = decHaber + CDec(davCdx.Item(grdCdx.CurrentRowIndex()).Item("aHab"))
@@ -618,7 +613,7 @@ Partial Public Class frmCnt_Poliza
         If Val(lblReg.Text) = 0 Then
             dtpFecha.Enabled = True
         End If
-        grdCdx.CurrentRowIndex = intReg - 1
+        If intReg > 0 Then grdCdx.CurrentRowIndex = intReg - 1
     End Sub
 
 End Class
