@@ -13,15 +13,6 @@ Public Module Ayudas16c
             End Sub)
     End Sub
 
-    ' Oprime Calcular y espera (a lo más 20 s) a que el BackgroundWorker termine.
-    Public Sub Calcular(ByVal f As Form, ByVal intBoton As Integer, ByVal bw As ComponentModel.BackgroundWorker)
-        Boton(f, intBoton)
-        Dim t0 = Now
-        Do While bw.IsBusy AndAlso (Now - t0).TotalSeconds < 20
-            Application.DoEvents() : Threading.Thread.Sleep(20)
-        Loop
-        Application.DoEvents()
-    End Sub
 End Module
 
 ' Presupuesto contra lo ejercido, sobre los datos de Datos_Reportes (ventas 1,460 y papelería 250 en enero).
@@ -43,7 +34,7 @@ Public Class Reportes3
         Con_Forma(Of frmCnt_ConsultarPresup)("mnuRepPresup_Click",
             Sub(f)
                 Assert.Equal("2", f.lblReg.Text)
-                Calcular(f, 6, f.Bw1)
+                Calcular(f, 6, "Bw1")
                 Boton(f, 4)
             End Sub)
         Assert.Equal("cyrPresup", rpt().GetType.Name)
@@ -67,7 +58,7 @@ Public Class Reportes3
         Con_Forma(Of frmCnt_ConsultarPresupAnual)("mnuRepPresupAnual_Click",
             Sub(f)
                 Assert.Equal("2", f.lblReg.Text)
-                Calcular(f, 6, f.Bw1)
+                Calcular(f, 6, "Bw1")
                 Boton(f, 4)
             End Sub)
         Assert.Equal("cyrPresupAnual", rpt().GetType.Name)
@@ -98,7 +89,7 @@ Public Class Reportes3Anual
                 f.cmbAno.SelectedItem = "2026"
                 f.txtRep.Text = "001"
                 Assert.Equal("2", f.lblReg.Text)
-                Calcular(f, 6, f.Bw1)
+                Calcular(f, 6, "Bw1")
                 Boton(f, 2)
                 graf = Reporte() : Boton(f, 4)
             End Sub)
@@ -133,7 +124,7 @@ Public Class Reportes3Auditoria
                 a.cmbAno.SelectedItem = "2026"
                 a.txtRep.Text = "001"
                 Assert.Equal("2", a.lblReg.Text)
-                Calcular(a, 4, a.Bw1)
+                Calcular(a, 4, "Bw1")
                 Boton(a, 2)
             End Sub)
         Using frmGraficaCta As New frmCnt_RepAudAnual
