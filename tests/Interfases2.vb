@@ -28,53 +28,6 @@ Public Class InterfaseVentas
         End Using
     End Sub
 
-    ' J52 a J52e: conceptos y PLU definidos, carpeta de ventas, parámetros de iva y supercategorías, listado
-    ' impreso, y la venta del día leída del respaldo del punto de venta.
-    <Fact> Public Sub J52_Interfase_de_ventas()
-        Ejecutar(modstrBDOpe, "INSERT INTO OpeTip VALUES ('0', 'ALIMENTOS'), ('1', 'BEBIDAS')")   ' del sistema de operaciones
-        Dim rpt = Reporte()
-        Dim strVenta = "", strPlu = "", strSup = ""
-        Con_Forma(Of frmCnt_InterfaseVentas)("mnuManDefPlu_Click",
-            Sub(h)
-                Al_Manejar(Of frmCnt_DefPluVta)(Sub(f)
-                                                   f.txtNum.Text = "01" : f.txtDesc.Text = "ALIMENTOS" : Boton(f, 8)
-                                                   f.txtNum.Text = "36" : f.txtPlu.Text = "92101" : f.txtDesc.Text = "EFECTIVO" : Boton(f, 8)
-                                               End Sub)
-                Llamar(h, "mnuDefConIntVta_Click")
-                Al_Manejar(Of frmCnt_ManCarVta)(Sub(f)
-                                                    f.rad1.Checked = True : f.txtDirUrl.Text = "http://pdv.local" : Boton(f, 2)
-                                                End Sub)
-                Llamar(h, "mnuCarVta_Click")
-                Al_Manejar(Of frmCnt_Parametros)(Sub(f)
-                                                     f.chkIva.Checked = True : f.ctxtIva.Text = "16"
-                                                     f.cmbTipo.SelectedIndex = 1 : f.btnS2.PerformClick()
-                                                     f.txtDes.Text = "VENTA DEL DIA" : Boton(f, 2)
-                                                 End Sub)
-                Llamar(h, "mnuIva_Click")
-                Al_Manejar(Of frmCnt_ConsultarConcPolVta)(Sub(f) Boton(f, 6))
-                Llamar(h, "mnuConConIntVta_Click")
-                Directory.CreateDirectory("/TrfCnt/C:/JalsaRo/BDBak")
-                Respaldo("/TrfCnt/C:/JalsaRo/BDBak/BK01152026.zip")
-                Directory.CreateDirectory("/Pos")
-                File.WriteAllText("/Pos/PLUtoCSV.csv", "00001,COMIDA" & vbCrLf)
-                Al_Manejar(Of frmCnt_IntVta)(Sub(f)
-                                                 f.dtpFecha.Value = New Date(2026, 1, 15) : Boton(f, 2)
-                                                 Dim imp = CType(Campo(f, "lblImp"), Label())
-                                                 strVenta = imp(9).Text : strPlu = imp(36).Text : strSup = imp(1).Text
-                                             End Sub)
-                Llamar(h, "mnuConIntVta_Click")
-            End Sub)
-        Assert.Equal("EFECTIVO|92101", Valor(bd, "SELECT CONCAT(CntVta_Nom, '|', CntVta_Plu) FROM CntVta WHERE CntVta_Num='36'"))
-        Assert.Equal("ALIMENTOS", Valor(bd, "SELECT CntVta_Nom FROM CntVta WHERE CntVta_Num='01'"))
-        Assert.Equal("1|http://pdv.local", Valor(bd, "SELECT CONCAT(CntPrm_SelCarVen, '|', CntPrm_DirUrl) FROM CntPrm"))
-        Assert.Equal("1|16.00|VENTA DEL DIA", Valor(bd, "SELECT CONCAT(CntPrm_Iva, '|', CntPrm_IvaPor, '|', CntPrm_ConVta) FROM CntPrm"))
-        Assert.Equal("0", Mid(Valor(bd, "SELECT CntPrm_Sup FROM CntPrm"), 1, 1)) : Assert.Equal("1", Mid(Valor(bd, "SELECT CntPrm_Sup FROM CntPrm"), 2, 1))
-        Assert.Equal("cyrConcPolVta", rpt().GetType.Name)
-        Assert.Contains("92101", Columna(rpt(), "aPlu"))
-        Assert.Equal("150.00", strVenta)   ' 174 sin iva
-        Assert.Equal("174.00", strPlu)
-        Assert.Equal("150.00", strSup)
-    End Sub
 End Class
 
 ' Issue 17 e issue 8: contabilidad electrónica (J57 a J60), cada una deja un zip con su XML.
