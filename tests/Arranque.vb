@@ -46,6 +46,7 @@ Public Class Arranque
     <Fact> Public Sub El_año_elegido_es_el_de_trabajo()
         Preparar("000001", "2025")
         Preparar("000001", "2026")
+        Borrar_Bases("BDCnt_000001_2024")
         For Each par In {New With {.Ano = "2024", .Esperado = "2026"}, New With {.Ano = "2025", .Esperado = "2025"}}
             Dim strAno = par.Ano
             Al_Abrir(Of frmCnt_AnoOperacion)(

@@ -51,19 +51,24 @@ Public Module Pruebas
         Arrancar_Servidor()
         ' Las conexiones que las formas de una prueba anterior dejaron abiertas se cierran al finalizarlas.
         GC.Collect() : GC.WaitForPendingFinalizers() : GC.Collect()
+        Borrar_Bases("BDCnt_" & strLic & "_" & strAno, "BDOpe_" & strLic & "_" & strAno, "BDNom_" & strLic & "_" & strAno,
+                     "BDACT_" & strLic, "BDDot_" & strLic, "BDRfc_" & strLic & "_" & strAno, "BDSeg", "BDPdv", "BDAut")
+        Dim p = Process.Start(New ProcessStartInfo("bash", """" & IO.Path.Combine(Raiz, "db", "crear") & """ " & strLic & " " & strAno) With {.UseShellExecute = False})
+        p.WaitForExit()
+        If p.ExitCode <> 0 Then Throw New Exception("db/crear falló")
+    End Sub
+
+    ' Borra las bases que existan de la lista (las de otros años que dejó una prueba anterior, por ejemplo).
+    Public Sub Borrar_Bases(ParamArray strBDs() As String)
         Using cnn As New SqlClient.SqlConnection(Cadena("master"))
             cnn.Open()
-            For Each strBD In {"BDCnt_" & strLic & "_" & strAno, "BDOpe_" & strLic & "_" & strAno, "BDNom_" & strLic & "_" & strAno,
-                               "BDACT_" & strLic, "BDDot_" & strLic, "BDRfc_" & strLic & "_" & strAno, "BDSeg", "BDPdv", "BDAut"}
+            For Each strBD In strBDs
                 Try
                     Call New SqlClient.SqlCommand("DROP DATABASE " & strBD, cnn).ExecuteNonQuery()
                 Catch ex As SqlClient.SqlException
                 End Try
             Next
         End Using
-        Dim p = Process.Start(New ProcessStartInfo("bash", """" & IO.Path.Combine(Raiz, "db", "crear") & """ " & strLic & " " & strAno) With {.UseShellExecute = False})
-        p.WaitForExit()
-        If p.ExitCode <> 0 Then Throw New Exception("db/crear falló")
     End Sub
 
     Public Function Cadena(ByVal strBD As String) As String

@@ -74,6 +74,7 @@ End Class
 Public Class Reportes3Anual
     Public Sub New()
         Preparar("000001", "2025")
+        Borrar_Bases("BDCnt_000001_2022", "BDCnt_000001_2023", "BDCnt_000001_2024")
         Alta_Catalogo()
         Alta_Polizas()
         Preparar("000001", "2026")
@@ -110,6 +111,7 @@ End Class
 Public Class Reportes3Auditoria
     Public Sub New()
         Preparar("000001", "2025")
+        Borrar_Bases("BDCnt_000001_2022", "BDCnt_000001_2023", "BDCnt_000001_2024")
         Alta_Catalogo()
         Alta_Polizas()
         Preparar("000001", "2026")
@@ -143,6 +145,7 @@ End Class
 Public Class Reportes3Reglas
     Public Sub New()
         Preparar()
+        Borrar_Bases("BDCnt_000001_2022", "BDCnt_000001_2023", "BDCnt_000001_2024")
         Datos_Reportes()
         Reporte_personalizado()
         Periodo(1)
