@@ -665,7 +665,7 @@ Public Class Session
     Sub RefreshProcs()
         SyncLock Sessions   ' a temporary table: this connection sees this stand-in's sessions only
             Exec1("DROP TEMPORARY TABLE IF EXISTS master.sysprocesses")
-            Exec1("CREATE TEMPORARY TABLE master.sysprocesses (spid smallint, dbid smallint, dbname varchar(128), loginame char(128), hostname char(128), program_name char(128), cmd char(16), status char(30))")
+            Exec1("CREATE TEMPORARY TABLE master.sysprocesses (spid int, dbid smallint, dbname varchar(128), loginame char(128), hostname char(128), program_name char(128), cmd char(16), status char(30))")
             For Each x In Sessions.Values
                 Exec1("INSERT INTO master.sysprocesses VALUES (@p0, 0, @p1, @p2, @p3, @p4, @p5, 'sleeping')", x.Spid, x.Db, x.LoginName, x.Host, x.App, If(x Is Me, "SELECT", "AWAITING COMMAND"))
             Next
