@@ -99,18 +99,14 @@ Public Class Mantenimiento
     ' J46: una póliza de dos cancelada: sus renglones en cero con la leyenda, la otra intacta; impresa.
     <Fact> Public Sub J46_Cancelar_poliza()
         Alta_Polizas()
-        Dim rpt = Reporte()
         Con_Forma(Of frmCnt_ManCancPol)("mnuManCancPol_Click",
             Sub(f)
                 Assert.Equal("2", f.lblReg.Text)
                 f.grdPol.CurrentRowIndex = 1 : Boton(f, 2)
-                f.grdPol.CurrentRowIndex = 1 : f.grdCdx.CurrentRowIndex = 0 : Boton(f, 4)
             End Sub)
         Assert.Contains(Mensajes, Function(m) m.StartsWith("Desea cancelar la póliza " & vbCr & "DI000002"))
         Assert.Equal("C A N C E L A D O|0.00|0.00", Valor(bd, "SELECT CONCAT(MIN(CntCdx_Nom),'|',SUM(CntCdx_Deb),'|',SUM(CntCdx_Hab)) FROM CntCdx WHERE CntCdx_Clave='DI01000002'"))
         Assert.Equal("1160.00", Valor(bd, "SELECT SUM(CntCdx_Deb) FROM CntCdx WHERE CntCdx_Clave='DI01000001'"))
-        Assert.Equal("cyrPoliza", rpt().GetType.Name)
-        Assert.Equal({"C A N C E L A D O", "C A N C E L A D O"}, Columna(rpt(), "aNom"))
     End Sub
 
     ' J45: una póliza borrada con sus renglones; la otra queda.

@@ -10,6 +10,10 @@ Public Module Pruebas
     Public ReadOnly Puerto As Integer = CInt(If(Environment.GetEnvironmentVariable("PRUEBAS_PUERTO"), "14333"))
     Public ReadOnly Raiz As String = Buscar_Raiz()
     Public Mensajes As New List(Of String)
+    ' Los globales de Module1 como los deja el programa al cargarse; cada Preparar los repone (una prueba no hereda
+    ' lo que otra dejó en ellos).
+    Private ReadOnly camposModulo As FieldInfo() = GetType(frmCnt_MenuPrincipal).Assembly.GetType("TeldeLio.Module1").GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+    Private ReadOnly inicial As Object() = camposModulo.Select(Function(c) Copia(c.GetValue(Nothing))).ToArray
     Public Respuestas As New Queue(Of DialogResult)
     Private servidor As Process
     Private ReadOnly acciones As New List(Of KeyValuePair(Of Type, Action(Of Form)))
@@ -98,9 +102,16 @@ Public Module Pruebas
         modCnx = "0"
     End Sub
 
+    Private Function Copia(ByVal valor As Object) As Object
+        Return If(TypeOf valor Is Array, CType(valor, Array).Clone, valor)
+    End Function
+
     ' Crea las bases y deja el programa como lo deja el arranque, listo para un trabajo.
     Public Sub Preparar(Optional ByVal strLic As String = "000001", Optional ByVal strAno As String = "2026")
         Mensajes.Clear() : Respuestas.Clear() : acciones.Clear() : Fallas.Clear()
+        For i = 0 To camposModulo.Length - 1
+            camposModulo(i).SetValue(Nothing, Copia(inicial(i)))
+        Next
         Vigilar()
         Fijar_Globales(strLic, strAno)
         Crear_Bases(strLic, strAno)
