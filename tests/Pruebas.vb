@@ -10,6 +10,10 @@ Public Module Pruebas
     Public ReadOnly Puerto As Integer = CInt(If(Environment.GetEnvironmentVariable("PRUEBAS_PUERTO"), "14333"))
     Public ReadOnly Raiz As String = Buscar_Raiz()
     Public Mensajes As New List(Of String)
+    ' Los globales de Module1 como los deja el programa al cargarse; cada Preparar los repone (una prueba no hereda
+    ' lo que otra dejó en ellos).
+    Private ReadOnly camposModulo As FieldInfo() = GetType(frmCnt_MenuPrincipal).Assembly.GetType("TeldeLio.Module1").GetFields(BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+    Private ReadOnly inicial As Object() = camposModulo.Select(Function(c) Copia(c.GetValue(Nothing))).ToArray
     Public Respuestas As New Queue(Of DialogResult)
     Private servidor As Process
     Private ReadOnly acciones As New List(Of KeyValuePair(Of Type, Action(Of Form)))
@@ -51,19 +55,24 @@ Public Module Pruebas
         Arrancar_Servidor()
         ' Las conexiones que las formas de una prueba anterior dejaron abiertas se cierran al finalizarlas.
         GC.Collect() : GC.WaitForPendingFinalizers() : GC.Collect()
+        Borrar_Bases("BDCnt_" & strLic & "_" & strAno, "BDOpe_" & strLic & "_" & strAno, "BDNom_" & strLic & "_" & strAno,
+                     "BDACT_" & strLic, "BDDot_" & strLic, "BDRfc_" & strLic & "_" & strAno, "BDSeg", "BDPdv", "BDAut")
+        Dim p = Process.Start(New ProcessStartInfo("bash", """" & IO.Path.Combine(Raiz, "db", "crear") & """ " & strLic & " " & strAno) With {.UseShellExecute = False})
+        p.WaitForExit()
+        If p.ExitCode <> 0 Then Throw New Exception("db/crear falló")
+    End Sub
+
+    ' Borra las bases que existan de la lista (las de otros años que dejó una prueba anterior, por ejemplo).
+    Public Sub Borrar_Bases(ParamArray strBDs() As String)
         Using cnn As New SqlClient.SqlConnection(Cadena("master"))
             cnn.Open()
-            For Each strBD In {"BDCnt_" & strLic & "_" & strAno, "BDOpe_" & strLic & "_" & strAno, "BDNom_" & strLic & "_" & strAno,
-                               "BDACT_" & strLic, "BDDot_" & strLic, "BDRfc_" & strLic & "_" & strAno, "BDSeg", "BDPdv", "BDAut"}
+            For Each strBD In strBDs
                 Try
                     Call New SqlClient.SqlCommand("DROP DATABASE " & strBD, cnn).ExecuteNonQuery()
                 Catch ex As SqlClient.SqlException
                 End Try
             Next
         End Using
-        Dim p = Process.Start(New ProcessStartInfo("bash", """" & IO.Path.Combine(Raiz, "db", "crear") & """ " & strLic & " " & strAno) With {.UseShellExecute = False})
-        p.WaitForExit()
-        If p.ExitCode <> 0 Then Throw New Exception("db/crear falló")
     End Sub
 
     Public Function Cadena(ByVal strBD As String) As String
@@ -93,9 +102,16 @@ Public Module Pruebas
         modCnx = "0"
     End Sub
 
+    Private Function Copia(ByVal valor As Object) As Object
+        Return If(TypeOf valor Is Array, CType(valor, Array).Clone, valor)
+    End Function
+
     ' Crea las bases y deja el programa como lo deja el arranque, listo para un trabajo.
     Public Sub Preparar(Optional ByVal strLic As String = "000001", Optional ByVal strAno As String = "2026")
         Mensajes.Clear() : Respuestas.Clear() : acciones.Clear() : Fallas.Clear()
+        For i = 0 To camposModulo.Length - 1
+            camposModulo(i).SetValue(Nothing, Copia(inicial(i)))
+        Next
         Vigilar()
         Fijar_Globales(strLic, strAno)
         Crear_Bases(strLic, strAno)
