@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports CrystalDecisions.CrystalReports.Engine
 
 ' Ayudas de las pruebas de catálogos, listados y parámetros (issues 11, 13, 14 y 15).
@@ -55,11 +54,7 @@ Public Module Ayudas15
 
     ' Oprime una tecla en un control: corre su manejador KeyDown (el fallo sale con su propia pila).
     Public Sub Tecla(ByVal f As Form, ByVal ctl As Control, ByVal tecla As Keys)
-        Try
-            f.GetType.GetMethod(ctl.Name & "_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {ctl, New KeyEventArgs(tecla)})
-        Catch ex As TargetInvocationException
-            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
-        End Try
+        Llamar(f, ctl.Name & "_KeyDown", ctl, New KeyEventArgs(tecla))
     End Sub
 
     ' Da de alta una cuenta en la forma de cuentas contables como el usuario: niveles, Enter, código SAT, nombre, Grabar.

@@ -16,7 +16,7 @@ Public Module Pruebas
     Private ReadOnly inicial As Object() = camposModulo.Select(Function(c) Copia(c.GetValue(Nothing))).ToArray
     Public Respuestas As New Queue(Of DialogResult)
     Private servidor As Process
-    Private ReadOnly acciones As New List(Of KeyValuePair(Of Type, Action(Of Form)))
+    Public ReadOnly acciones As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Private WithEvents reloj As Timer
 
     Private Function Buscar_Raiz() As String

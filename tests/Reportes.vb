@@ -10,7 +10,7 @@ Public Class Reportes
     Public Sub New()
         modMesOpe = "01" : Mensajes.Clear()
         ' Lo que una prueba fallida dejó pendiente en Al_Abrir no pasa a la siguiente.
-        CType(GetType(Pruebas).GetField("acciones", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), IList).Clear()
+        acciones.Clear()
     End Sub
 
     ' Un trabajo corrido como lo corre el usuario no muestra ningún mensaje (ni de error).
