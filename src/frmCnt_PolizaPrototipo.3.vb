@@ -110,6 +110,31 @@ Partial Public Class frmCnt_PolizaPrototipo
         End If
     End Sub
 
+    Private Sub mnuConLocal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConLocal.Click
+        Consulta_Activos(txtLoc, "aCveLoc", "")
+    End Sub
+
+    Private Sub mnuConTipAct_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConTipAct.Click
+        Consulta_Activos(txtTip, "aCveTip", txtLoc.Text.Trim)
+    End Sub
+
+    ''' <summary>
+    ''' Localities and asset types have no catalogue: the dialog lists the codes of the fixed assets
+    ''' (vwDepAct) that frmCnt_Poliza loads by them; the types, of the locality typed when there is one.
+    ''' </summary>
+    Private Sub Consulta_Activos(ByVal txtCampo As TextBox, ByVal strCol As String, ByVal strLoc As String)
+        Dim fConAct As New frmCnt_ConsultaActivos
+        fConAct.strCol = strCol
+        fConAct.strLoc = strLoc
+        fConAct.ShowDialog()
+        fConAct.Dispose()
+        If modClaveCat = "" Then
+            txtCampo.Focus()
+        Else
+            txtCampo.Text = modClaveCat
+        End If
+    End Sub
+
     Private Sub Consulta_PolizasPrototipo()
         Dim fExhPolPro As New frmCnt_ConsultaPolPro
         fExhPolPro.ShowDialog()

@@ -173,6 +173,31 @@ Public Class Polizas
     End Sub
 
 
+    ' J47: la localización y el tipo de activo de un renglón se toman de los activos fijos (BDACT) con su menú contextual;
+    ' los tipos son los de la localización escrita, y cerrar sin elegir deja el campo como estaba.
+    <Fact> Public Sub J47_Localizacion_y_tipo_de_activo()
+        Ejecutar(modstrBDAct, "INSERT INTO ActAct (ActAct_Cve, ActAct_Nom, ActAct_Loc, ActAct_Tip) VALUES ('A1', 'ESCRITORIO', '001', '010'), ('A2', 'CAMIONETA', '002', '020')")
+        Con_Forma(Of frmCnt_PolizaPrototipo)("mnuManPolPro_Click",
+            Sub(f)
+                Dim listas As New List(Of String)
+                Dim falla = Al_Manejar(Of frmCnt_ConsultaActivos)(Sub(c)
+                                                                     listas.Add(c.lblReg.Text) : c.txtCve.Text = "00" : c.txtCve.Text = "002" : listas.Add(c.lblReg.Text) : Boton(c, 4)
+                                                                 End Sub)
+                Llamar(f, "mnuConLocal_Click") : falla()
+                Assert.Equal("002", f.txtLoc.Text)
+                falla = Al_Manejar(Of frmCnt_ConsultaActivos)(Sub(c)
+                                                                 listas.Add(c.lblReg.Text) : Llamar(c, "grdAct_DoubleClick")
+                                                             End Sub)
+                Llamar(f, "mnuConTipAct_Click") : falla()
+                Assert.Equal("020", f.txtTip.Text)
+                Al_Manejar(Of frmCnt_ConsultaActivos)(Sub(c) c.txtCve.Text = "9")
+                Llamar(f, "mnuConTipAct_Click")
+                Assert.Equal({"2", "1", "1"}, listas)
+                Assert.Equal({"002", "020"}, {f.txtLoc.Text, f.txtTip.Text})
+            End Sub)
+    End Sub
+
+
     ' J01g: la captura carga los renglones de la prototipo en una póliza nueva y la graba.
     <Fact> Public Sub J01g_Poliza_desde_prototipo()
         Alta_Prototipo()
