@@ -181,7 +181,7 @@ Public Class Polizas
             Sub(f)
                 Dim listas As New List(Of String)
                 Dim falla = Al_Manejar(Of frmCnt_ConsultaActivos)(Sub(c)
-                                                                     listas.Add(c.lblReg.Text) : c.txtCve.Text = "00" : c.txtCve.Text = "002" : listas.Add(c.lblReg.Text) : Boton(c, 4)
+                                                                     listas.Add(c.lblReg.Text) : c.txtCve.Text = "002" : listas.Add(c.lblReg.Text) : Boton(c, 4)
                                                                  End Sub)
                 Llamar(f, "mnuConLocal_Click") : falla()
                 Assert.Equal("002", f.txtLoc.Text)
