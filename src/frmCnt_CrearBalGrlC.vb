@@ -346,6 +346,7 @@ Public Class frmCnt_CrearBalGrlC
     End Sub
 
     Private Sub cmCatMay2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmCatMay2.Click
+        modBalRes = 1
         Dim frmConsultarMayores As New frmCnt_ConsultarMayores
         frmConsultarMayores.ShowDialog()
         frmConsultarMayores.Dispose()
