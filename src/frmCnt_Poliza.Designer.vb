@@ -1316,7 +1316,7 @@ Partial Public Class frmCnt_Poliza
         '
         'txtCtaDes
         '
-        Me.txtCtaDes.ContextMenuStrip = Me.cmsConBanOri
+        Me.txtCtaDes.ContextMenuStrip = Me.cmsConBanDes
         Me.txtCtaDes.Location = New System.Drawing.Point(212, 61)
         Me.txtCtaDes.MaxLength = 20
         Me.txtCtaDes.Name = "txtCtaDes"
