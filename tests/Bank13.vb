@@ -39,7 +39,8 @@ Public Class Bank13
     End Function
 
     ' El alta de bancos (origen): clave vacía y repetida rechazadas, banco SAT tomado de su consulta; la consulta
-    ' lista, filtra y pone el banco elegido en origen y destino (la cuenta destino abre el menú del destino); cerrada sin elegir (tras imprimir) deja el campo como estaba.
+    ' lista, filtra y pone el banco elegido en origen y destino (la cuenta destino abre el menú del destino);
+    ' cerrada sin elegir (tras imprimir) deja el campo como estaba.
     <Fact> Public Sub Bancos_alta_y_consulta_desde_la_poliza()
         Con_Poliza(Sub(f)
                        Dialogo(Of frmCnt_AltaBancos)(f, "mnuAltaBancos_Click",
