@@ -109,18 +109,9 @@ Public Class Contabilidad
 
     ' Abre la forma T con la opción del menú dada, corre la acción y la cierra; lo que falle en la acción falla aquí.
     Public Shared Sub Menu_Abrir(Of T As Form)(ByVal strOpcion As String, ByVal accion As Action(Of T))
-        Dim err As Exception = Nothing
-        Abrir(Of T)(Sub(f)
-                        Try
-                            accion(f)
-                        Catch ex As Exception
-                            err = ex
-                        Finally
-                            f.Close()
-                        End Try
-                    End Sub)
+        Dim fin = Al_Manejar(Of T)(accion)
         Llamar(Menu, strOpcion)
-        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+        fin()
     End Sub
 
     ' Oprime el botón de imprimir de la forma y devuelve el reporte que muestra frmCnt_ImpReportes.

@@ -329,18 +329,9 @@ Public Class Reportes
 
     ' Abre la forma T con la opción del menú y en ella oprime el botón que abre la forma U, donde corre la acción.
     Private Sub Abrir_Desde(Of T As Form, U As Form)(ByVal strOpcion As String, ByVal intBoton As Integer, ByVal accion As Action(Of U))
-        Dim err As Exception = Nothing
-        Contabilidad.Abrir(Of U)(Sub(f)
-                                     Try
-                                         accion(f)
-                                     Catch ex As Exception
-                                         err = ex
-                                     Finally
-                                         f.Close()
-                                     End Try
-                                 End Sub)
+        Dim fin = Al_Manejar(Of U)(accion)
         Contabilidad.Menu_Abrir(Of T)(strOpcion, Sub(f) Boton(f, intBoton))
-        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+        fin()
     End Sub
 
     Private Function Columna(ByVal rep As ReportDocument, ByVal strCol As String, ByVal n As Integer) As Decimal()
