@@ -13,6 +13,10 @@ Partial Public Class frmCnt_CatMaySub2
     Dim frmImpCatalogo As New frmCnt_ImpReportes
     Dim strFiltro As String
     Dim bLoad As Boolean = True
+    ' The levels listed and the report printed; frmCnt_CatMaySub3, frmCnt_ConsultarMayores and frmCnt_ConsultarSubCta set their own.
+    Friend strNombre As String = "a tres niveles"
+    Friend strNiveles As String = "4, 9, 14"
+    Friend intRep As Integer = 17
 
     Private Sub frmCnt_CatMaySub2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
@@ -41,11 +45,11 @@ Partial Public Class frmCnt_CatMaySub2
             Case 6 ' Imprimir
                 Cursor.Current = Cursors.WaitCursor
                 Try
-                    modRep = 17
+                    modRep = intRep
                     modDataView = davCuenta
                     frmImpCatalogo.ShowDialog()
                     strTipo = "R"
-                    strActividad = "Reporte: Catálogo de cuentas a tres niveles."
+                    strActividad = "Reporte: Catálogo de cuentas " & strNombre & "."
                     Registra_seguridad()
                 Catch ex As Exception
                 End Try
@@ -104,7 +108,7 @@ Partial Public Class frmCnt_CatMaySub2
         Try
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
-            strCuenta = "SELECT * FROM vwCatCta WHERE LEN(aCve) IN (4, 9, 14) ORDER BY aCve"
+            strCuenta = "SELECT * FROM vwCatCta WHERE LEN(aCve) IN (" & strNiveles & ") ORDER BY aCve"
             dapCuenta.SelectCommand = New SqlCommand(strCuenta, cnnBDCnt)
             dasCuenta = New DataSet
             dapCuenta.Fill(dasCuenta, "grdCuenta")

@@ -124,7 +124,11 @@ Public Module Pruebas
     End Sub
 
     Public Function Llamar(ByVal objeto As Object, ByVal strProc As String, ParamArray args() As Object) As Object
-        Dim mi = objeto.GetType.GetMethod(strProc, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Dim t = objeto.GetType, mi = t.GetMethod(strProc, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        ' Las privadas de una forma base (frmCnt_CatMaySub2 de frmCnt_CatMaySub3) están en su propio tipo.
+        Do While mi Is Nothing AndAlso t.BaseType IsNot Nothing
+            t = t.BaseType : mi = t.GetMethod(strProc, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
+        Loop
         Try
             Return mi.Invoke(objeto, If(args.Length = 0 AndAlso mi.GetParameters.Length = 2, {objeto, EventArgs.Empty}, args))
         Catch ex As TargetInvocationException
