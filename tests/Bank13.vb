@@ -27,16 +27,6 @@ Public Class Bank13
             End Sub)
     End Sub
 
-    ' Corre el manejador de la forma que abre el diálogo T, maneja el diálogo y lo cierra; un fallo sale después.
-    Private Shared Sub Dialogo(Of T As Form)(ByVal f As Form, ByVal strManejador As String, ByVal accion As Action(Of T))
-        Dim falla = Al_Manejar(accion)
-        Llamar(f, strManejador)
-        falla()
-    End Sub
-
-    Private Function Filas(ByVal strBD As String, ByVal strSql As String) As String()
-        Return Consultar(strBD, strSql).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray
-    End Function
 
     ' El alta de bancos (origen): clave vacía y repetida rechazadas, banco SAT tomado de su consulta; la consulta
     ' lista, filtra y pone el banco elegido en origen y destino (la cuenta destino abre el menú del destino);

@@ -35,6 +35,18 @@ Public Module Ayudas15
     End Function
 
 
+    ' Corre el manejador de la forma f que abre el diálogo T y maneja el diálogo con la acción; un fallo sale después.
+    Public Sub Dialogo(Of T As Form)(ByVal f As Form, ByVal strManejador As String, ByVal accion As Action(Of T))
+        Dim falla = Al_Manejar(accion)
+        Llamar(f, strManejador)
+        falla()
+    End Sub
+
+    ' La primera columna de cada fila de una consulta.
+    Public Function Filas(ByVal strBD As String, ByVal strSql As String) As String()
+        Return Consultar(strBD, strSql).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray
+    End Function
+
     ' El siguiente reporte que se abra: se guarda y se cierra el visor.
     Public Function Reporte() As Func(Of ReportDocument)
         Dim rpt As ReportDocument = Nothing

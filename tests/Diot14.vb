@@ -52,7 +52,7 @@ Public Class Diot14
         Assert.Equal("116.00", strTot)
         Assert.Contains("Ya existe la factura F-1 del proveedor P1", Mensajes)
         Assert.Equal({"P1|F-1|" & dtmPol.ToString("yyyy-MM-dd") & "|100.00|16.00|116.00"},
-                     Consultar(modstrBDDot, "SELECT CONCAT(DotCom_Prv,'|',DotCom_Fac,'|',DATE(DotCom_Fec),'|',DotCom_Sub,'|',DotCom_Iva,'|',DotCom_Tot) FROM DotCom").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+                     Filas(modstrBDDot, "SELECT CONCAT(DotCom_Prv,'|',DotCom_Fac,'|',DATE(DotCom_Fec),'|',DotCom_Sub,'|',DotCom_Iva,'|',DotCom_Tot) FROM DotCom"))
     End Sub
 
     ' J01: la póliza que abona el banco de pagos abre la Diot de pagos con el proveedor de esa cuenta y el total; sin factura
@@ -70,7 +70,7 @@ Public Class Diot14
         Assert.Equal("Este campo requiere información", strErr)
         Assert.Contains("Ya existe el pago de la factura F-9 del proveedor P1 en esa fecha", Mensajes)
         Assert.Equal({"P1|F-9|" & dtmPol.ToString("yyyy-MM-dd") & "|58.00|8.00"},
-                     Consultar(modstrBDDot, "SELECT CONCAT(DotPag_Prv,'|',DotPag_Fac,'|',DATE(DotPag_Fec),'|',DotPag_Imp,'|',DotPag_Iva) FROM DotPag").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
+                     Filas(modstrBDDot, "SELECT CONCAT(DotPag_Prv,'|',DotPag_Fac,'|',DATE(DotPag_Fec),'|',DotPag_Imp,'|',DotPag_Iva) FROM DotPag"))
     End Sub
 
     ' La ayuda de la definición de conceptos de venta se abre con Ayuda, muestra los conceptos y se cierra con Salir.

@@ -6,13 +6,6 @@ Public Class Look13
         Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click", Sub(f) Cuenta(f, "1101 0001 0001", "FONDO FIJO", "101.01"))
     End Sub
 
-    ' Corre el manejador de la forma que abre el diálogo T y maneja el diálogo con la acción.
-    Private Sub Consulta(Of T As Form)(ByVal f As Form, ByVal strManejador As String, ByVal accion As Action(Of T))
-        Dim falla = Al_Manejar(accion)
-        Llamar(f, strManejador)
-        falla()
-    End Sub
-
     Private Sub Enter_En(ByVal c As Form)
         Llamar(c, "ProcessCmdKey", New Message, Keys.Enter)
     End Sub
@@ -33,22 +26,22 @@ Public Class Look13
     ' Mayores de balance desde el estado de situación financiera, para cada lado del renglón (Enter, botón Insertar),
     ' también después de que el catálogo del estado de resultados dejó sus cuentas en modBalRes.
     <Fact> Public Sub ConsultarMayores_desde_el_balance()
-        Con_Forma(Of frmCnt_CrearEdoResC)("mnuCrearEdoRes_Click", Sub(f) Consulta(Of frmCnt_CatMaySub3)(f, "mnuConCatCta_Click", Sub(c) c.txtCve.Text = ""))
+        Con_Forma(Of frmCnt_CrearEdoResC)("mnuCrearEdoRes_Click", Sub(f) Dialogo(Of frmCnt_CatMaySub3)(f, "mnuConCatCta_Click", Sub(c) c.txtCve.Text = ""))
         Con_Forma(Of frmCnt_CrearBalGrlC)("mnuCrearBalGrl_Click",
             Sub(f)
-                Consulta(Of frmCnt_ConsultarMayores)(f, "cmCatMay2_Click",
+                Dialogo(Of frmCnt_ConsultarMayores)(f, "cmCatMay2_Click",
                     Sub(c)
                         Assert.Equal("3", c.lblReg.Text)
                         c.txtNombre.Text = "RES" : Enter_En(c)
                     End Sub)
                 Assert.Equal({"3101", "RESULTADOS"}, {f.txtCc2.Text, f.txtDes2.Text})
-                Consulta(Of frmCnt_ConsultarMayores)(f, "mnuConCatCta_Click",
+                Dialogo(Of frmCnt_ConsultarMayores)(f, "mnuConCatCta_Click",
                     Sub(c)
                         c.txtCve.Text = "110" : Assert.Equal("2", c.lblReg.Text)
                         c.grdCuenta.CurrentRowIndex = 1 : Boton(c, 4)
                     End Sub)
                 Assert.Equal({"1102", "BANCOS"}, {f.txtCc1.Text, f.txtDes1.Text})
-                Consulta(Of frmCnt_ConsultarMayores)(f, "mnuConCatCta_Click", Sub(c) c.txtNombre.Text = "CAJA")
+                Dialogo(Of frmCnt_ConsultarMayores)(f, "mnuConCatCta_Click", Sub(c) c.txtNombre.Text = "CAJA")
                 Assert.Equal({"1102", "BANCOS"}, {f.txtCc1.Text, f.txtDes1.Text})
             End Sub)
     End Sub
@@ -57,16 +50,16 @@ Public Class Look13
     <Fact> Public Sub CatMaySub3_desde_el_estado_de_resultados()
         Con_Forma(Of frmCnt_CrearEdoResC)("mnuCrearEdoRes_Click",
             Sub(f)
-                Consulta(Of frmCnt_CatMaySub3)(f, "mnuConCatCta_Click",
+                Dialogo(Of frmCnt_CatMaySub3)(f, "mnuConCatCta_Click",
                     Sub(c)
                         Assert.Equal("5", c.lblReg.Text)
                         c.txtNombre.Text = "PAP" : Assert.Equal("1", c.lblReg.Text)
                         Llamar(c, "grdCuenta_DoubleClick")
                     End Sub)
                 Assert.Equal({"5101", "0001", "", "PAPELERIA"}, {f.txtCc1.Text, f.txtCc2.Text, f.txtCc3.Text, f.txtDes1.Text})
-                Consulta(Of frmCnt_CatMaySub3)(f, "mnuConCatCta_Click", Sub(c) c.txtCve.Text = "4")
+                Dialogo(Of frmCnt_CatMaySub3)(f, "mnuConCatCta_Click", Sub(c) c.txtCve.Text = "4")
                 Assert.Equal({"5101", "0001", "", "PAPELERIA"}, {f.txtCc1.Text, f.txtCc2.Text, f.txtCc3.Text, f.txtDes1.Text})
-                Consulta(Of frmCnt_CatMaySub3)(f, "mnuConCatCta_Click",
+                Dialogo(Of frmCnt_CatMaySub3)(f, "mnuConCatCta_Click",
                     Sub(c)
                         c.cmbBalRes.SelectedIndex = 0 : Assert.Equal("12", c.lblReg.Text)
                         c.txtCve.Text = "1101 0001 " : Enter_En(c)
