@@ -40,7 +40,7 @@ Public Class Contabilidad
         Abrir(Of frmCnt_AltaCtaContab)(
             Sub(f)
                 For Each c In Cuentas
-                    Alta_Cuenta(f, c)
+                    Cuenta(f, c(0), c(1), "000000", CInt(If(c.Length > 2, c(2), "0")), CInt(If(c.Length > 2, c(3), "0")))
                 Next
                 f.Close()
             End Sub)
@@ -157,18 +157,6 @@ Public Class Contabilidad
 
     Public Shared Sub Tecla(ByVal f As Form, ByVal strCtl As String, Optional ByVal k As Keys = Keys.Enter)
         Llamar(f, strCtl & "_KeyDown", Campo(f, "_" & strCtl), New KeyEventArgs(k))
-    End Sub
-
-    ' Clave con sus niveles separados por espacio; tipo y naturaleza sólo en las de mayor (4 dígitos).
-    Private Shared Sub Alta_Cuenta(ByVal f As frmCnt_AltaCtaContab, ByVal c As String())
-        Dim p = c(0).Split(" "c)
-        f.txtCc1.Text = p(0)
-        If p.Length > 1 Then f.txtCc2.Text = p(1)
-        Tecla(f, If(p(0).Length < 4, "txtCc1", "txtCc" & (p.Length + 1)))
-        f.txtCodAgr.Text = "000000"
-        f.txtDesc.Text = c(1)
-        If c.Length > 2 Then f.cmbTip.SelectedIndex = CInt(c(2)) : f.cmbNat.SelectedIndex = CInt(c(3))
-        Boton(f, 8)
     End Sub
 
     ' Una póliza por frmCnt_Poliza: tipo, mes (por el combo de período), descripción y pares cuenta, importe
