@@ -20,7 +20,7 @@ Public Module Pruebas
     Private WithEvents reloj As Timer
 
     Private Function Buscar_Raiz() As String
-        Dim strDir = AppDomain.CurrentDomain.BaseDirectory
+        Dim strDir = IO.Path.GetDirectoryName(GetType(Pruebas).Assembly.Location)
         Do Until IO.Directory.Exists(IO.Path.Combine(strDir, "db"))
             strDir = IO.Path.GetDirectoryName(strDir.TrimEnd(IO.Path.DirectorySeparatorChar))
         Loop
@@ -37,7 +37,7 @@ Public Module Pruebas
             {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         servidor = Process.Start(psi)
         servidor.BeginOutputReadLine() : servidor.BeginErrorReadLine()
-        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() servidor.Kill()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() servidor.Kill()
         For i = 1 To 100
             Try
                 Using c As New TcpClient("127.0.0.1", Puerto)
