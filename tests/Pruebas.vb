@@ -109,6 +109,7 @@ Public Module Pruebas
     ' Crea las bases y deja el programa como lo deja el arranque, listo para un trabajo.
     Public Sub Preparar(Optional ByVal strLic As String = "000001", Optional ByVal strAno As String = "2026")
         Mensajes.Clear() : Respuestas.Clear() : acciones.Clear() : Fallas.Clear()
+        ChDir(Raiz)   ' las formas que hacen ChDir dejan otra carpeta actual, y las rutas de Mid(CurDir(), 1, 2) cambiarían
         For i = 0 To camposModulo.Length - 1
             camposModulo(i).SetValue(Nothing, Copia(inicial(i)))
         Next
