@@ -116,9 +116,13 @@ Public Module Pruebas
         Vigilar()
         Fijar_Globales(strLic, strAno)
         Crear_Bases(strLic, strAno)
-        ' La lectura de parámetros del arranque.
+        ' La lectura de parámetros y las carpetas del arranque. De Validar_CarpetaTrf sólo sus carpetas: la copia de
+        ' SNC_Export.exe que sigue sale de la instalación del fabricante, que aquí no está.
         Using frmMenu As New frmCnt_MenuPrincipal
-            For Each strProc In {"Leer_Parametros", "Leer_Interfase", "Nombre_Mes", "Calcular_UltDia"}
+            For Each strDir In {frmMenu.strPathBdriveZBack, frmMenu.strPathBdriveZBack2, frmMenu.strPathTrfCnt, Mid(CurDir(), 1, 2) & "\SierraDocs\Contabilidad"}
+                IO.Directory.CreateDirectory(strDir)
+            Next
+            For Each strProc In {"Leer_Parametros", "Leer_Interfase", "Nombre_Mes", "Calcular_UltDia", "Validar_CarpetaPos", "Validar_CarpetaCE"}
                 Llamar(frmMenu, strProc)
             Next
         End Using
