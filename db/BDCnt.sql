@@ -193,13 +193,13 @@ CREATE PROCEDURE sp_CdxSub2 @Cta varchar(19) AS SELECT * FROM CntCdx WHERE CntCd
 GO
 CREATE PROCEDURE sp_CdxSub3 @Cta varchar(19) AS SELECT * FROM CntCdx WHERE CntCdx_Cta = @Cta
 GO
-CREATE PROCEDURE sp_SalIni0 @Cta varchar(19) AS SELECT SUM(aDeb - aHab) FROM vwPolCdx WHERE LEFT(aCta, 4) = @Cta AND aTip = 'PA'
+CREATE PROCEDURE sp_SalIni0 @Cta varchar(19) AS SELECT COALESCE(SUM(aDeb - aHab), 0) FROM vwPolCdx WHERE LEFT(aCta, 4) = @Cta AND aTip = 'PA'
 GO
-CREATE PROCEDURE sp_SalIni0A1 @Cta varchar(19) AS SELECT SUM(aDeb - aHab) FROM vwPolCdx WHERE LEFT(aCta, 9) = @Cta AND aTip = 'PA'
+CREATE PROCEDURE sp_SalIni0A1 @Cta varchar(19) AS SELECT COALESCE(SUM(aDeb - aHab), 0) FROM vwPolCdx WHERE LEFT(aCta, 9) = @Cta AND aTip = 'PA'
 GO
-CREATE PROCEDURE sp_SalIni0A2 @Cta varchar(19) AS SELECT SUM(aDeb - aHab) FROM vwPolCdx WHERE LEFT(aCta, 14) = @Cta AND aTip = 'PA'
+CREATE PROCEDURE sp_SalIni0A2 @Cta varchar(19) AS SELECT COALESCE(SUM(aDeb - aHab), 0) FROM vwPolCdx WHERE LEFT(aCta, 14) = @Cta AND aTip = 'PA'
 GO
-CREATE PROCEDURE sp_SalIni0A3 @Cta varchar(19) AS SELECT SUM(aDeb - aHab) FROM vwPolCdx WHERE aCta = @Cta AND aTip = 'PA'
+CREATE PROCEDURE sp_SalIni0A3 @Cta varchar(19) AS SELECT COALESCE(SUM(aDeb - aHab), 0) FROM vwPolCdx WHERE aCta = @Cta AND aTip = 'PA'
 GO
 CREATE PROCEDURE sp_SalIni1 @Mes int, @Cta varchar(19) AS
  SELECT SUM(aDeb - aHab) FROM vwPolCdx WHERE LEFT(aCta, 4) = @Cta AND MONTH(aFec) <= @Mes

@@ -566,6 +566,7 @@ Partial Public Class frmCnt_AuxUno
         strClave = davCdx(grdCdx.CurrentRowIndex)("aCve").ToString.Trim
         strPoliza = davCdx(grdCdx.CurrentRowIndex)("aCve").ToString.Trim
         modFechaPol = davCdx(grdCdx.CurrentRowIndex)("aFec")
+        strTipSat = davCdx(grdCdx.CurrentRowIndex)("aTipSat").ToString.Trim
         modClavePol = strClave
     End Sub
 

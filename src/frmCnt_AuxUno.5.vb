@@ -161,6 +161,7 @@ Partial Public Class frmCnt_AuxUno
             Try
                 ' A missing row or column leaves the account empty instead of raising an error.
                 strCtaContab = davCta(grdCta.CurrentRowIndex).Item("aCta").ToString.Trim
+                strDesCta = davCta(grdCta.CurrentRowIndex).Item("aNom").ToString.Trim
             Catch ex As Exception
                 strCtaContab = ""
             End Try
@@ -675,6 +676,10 @@ Partial Public Class frmCnt_AuxUno
 
             ' ** Asignación de campos pol
             Asignar_VariablesPol()
+            ' ** Cuenta en pantalla y sus saldos (lblIni, lblFin)
+            strNumCta = strCtaContab
+            decSalIni = decI
+            decSalFin = decF
 
             ' *** | Número de cuenta |
             xmlArc.WriteStartAttribute("NumCta")

@@ -70,8 +70,8 @@ Namespace TeldeLio
         For intJ = 0 To davPol.Count - 1
             xtwXml.WriteStartElement("RepAux", "DetAuxFol", "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/AuxiliarFolios")
             PBar1.PerformStep()
-            ' Asignar_VariablesPol reads the row at grdPol.CurrentRowIndex, so the current row
-            ' must be moved to intJ before the call.
+            ' Asignar_VariablesPol reads row intJ of davPol by position (Mono's grid keeps its old
+            ' current row after a rebind).
             grdPol.CurrentRowIndex = intJ
             grdPol.UnSelect(grdPol.CurrentRowIndex)
             Asignar_VariablesPol()
@@ -201,20 +201,21 @@ Namespace TeldeLio
     ''' </summary>
     Private Sub Asignar_VariablesPol()
         Try
-            strNumPol = davPol(grdPol.CurrentRowIndex)("aCve").Trim
+            strNumPol = davPol(intJ)("aCve").Trim
         Catch exNum As Exception
             strNumPol = ""
         End Try
         Try
-            datFec = CDate(davPol(grdPol.CurrentRowIndex)("aFec"))
+            datFec = CDate(davPol(intJ)("aFec"))
         Catch exFec As Exception
             datFec = Now.Date
         End Try
         Try
-            strConcepto = davPol(grdPol.CurrentRowIndex)("aDescPol").Trim
+            strConcepto = davPol(intJ)("aDescPol").Trim
         Catch exDes As Exception
             strConcepto = ""
         End Try
+        strConceptoPol = strConcepto
     End Sub
 
     ''' <summary>
@@ -223,37 +224,37 @@ Namespace TeldeLio
     ''' </summary>
     Private Sub Asignar_VariablesCdx()
         Try
-            strNumPol = davCdx(grdCdx.CurrentRowIndex)("aCve").Trim
+            strNumPol = davCdx(intK)("aCve").Trim
         Catch exNum As Exception
             strNumPol = ""
         End Try
         Try
-            datFec = CDate(davCdx(grdCdx.CurrentRowIndex)("aFec"))
+            datFec = CDate(davCdx(intK)("aFec"))
         Catch exFec As Exception
             datFec = Now.Date
         End Try
         Try
-            strNomCta = davCdx(grdCdx.CurrentRowIndex)("aNom").Trim
+            strNomCta = davCdx(intK)("aNom").Trim
         Catch exNom As Exception
             strNomCta = ""
         End Try
         Try
-            strConcepto = davCdx(grdCdx.CurrentRowIndex)("aDes").Trim
+            strConcepto = davCdx(intK)("aDes").Trim
         Catch exDes As Exception
             strConcepto = ""
         End Try
         Try
-            strNumCta = davCdx(grdCdx.CurrentRowIndex)("aCta").Trim
+            strNumCta = davCdx(intK)("aCta").Trim
         Catch exCta As Exception
             strNumCta = ""
         End Try
         Try
-            decDebe = CDec(davCdx(grdCdx.CurrentRowIndex)("aDeb"))
+            decDebe = CDec(davCdx(intK)("aDeb"))
         Catch exDeb As Exception
             decDebe = 0
         End Try
         Try
-            decHaber = CDec(davCdx(grdCdx.CurrentRowIndex)("aHab"))
+            decHaber = CDec(davCdx(intK)("aHab"))
         Catch exHab As Exception
             decHaber = 0
         End Try
@@ -277,7 +278,7 @@ Namespace TeldeLio
     Private Sub Compacta_Arch()
         Dim exFil, exArc As Exception
 
-        strArchZip = mPathXml & modAno & "\Balanzas\" & txtXml.Text.Trim & ".zip"
+        strArchZip = mPathXml & modAno & "\Auxiliares\" & txtXml.Text.Trim & ".zip"
         Try
             Kill(strArchZip)
         Catch exFil
