@@ -119,7 +119,10 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         Parametros_ProgressBar()
 
+        ' Exhibe_grid gives a voucher one row per line description: only its first row writes it.
+        Dim hsPol As New HashSet(Of String)
         For intJ = 0 To davPol.Count - 1
+            If Not hsPol.Add(davPol(intJ)("aCve")) Then Continue For
             'PolizasPeriodo
             Xnewxmlw.WriteStartElement("PLZ", "Poliza", "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/PolizasPeriodo")
             PBar1.PerformStep()

@@ -36,7 +36,10 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         End Try
         FileOpen(1, strArch, OpenMode.Output)
+        ' Exhibe_grid gives a voucher one row per line description: only its first row writes it.
+        Dim hsPol As New HashSet(Of String)
         For Me.intJ = 0 To davPol.Count - 1
+            If Not hsPol.Add(davPol(Me.intJ)("aCve")) Then Continue For
             PBar1.PerformStep()
             grdPol.CurrentRowIndex = Me.intJ
             grdPol.UnSelect(grdPol.CurrentRowIndex)

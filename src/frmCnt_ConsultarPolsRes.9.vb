@@ -65,7 +65,10 @@ Partial Public Class frmCnt_ConsultarPolsRes
             FileOpen(1, strArch, OpenMode.Output)
         End If
 
+        ' Exhibe_grid gives a voucher one row per line description: only its first row writes it.
+        Dim hsPol As New HashSet(Of String)
         For intJ = 0 To davPol.Count - 1
+            If Not hsPol.Add(davPol(intJ)("aCve")) Then Continue For
             Carga_vwUuid()
             Me.PBar1.PerformStep()
             Me.grdPol.CurrentRowIndex = intJ

@@ -92,6 +92,7 @@ Public Class ContabilidadElectronica
         Dim strXml = Xml_del_zip("Polizas", "EPR010101AB1202601PL")
         Assert.Contains("VENTA DE CONTADO", strXml)
         Assert.Contains("COMPRA DE PAPELERIA", strXml)
+        Assert.Equal(2, Split(strXml, "<PLZ:Poliza ").Length - 1)   ' issue 23: una vez cada póliza, aunque tenga dos conceptos
     End Sub
 End Class
 
@@ -123,6 +124,7 @@ Public Class Desatendidos
         Dim strTxt = File.ReadAllText(strDir & "\P012026.txt")
         Assert.Contains("DI|000001|31/01/2026||COBRO||1101.001|C|1160.00|", strTxt)
         Assert.Contains("DI|000002|31/01/2026||PAGO||1102.001|A|250.00|", strTxt)
+        Assert.Equal(4, File.ReadAllLines(strDir & "\P012026.txt").Length)   ' issue 23: los movimientos una vez
     End Sub
 
     ' picNet (la imagen del menú) abre el acceso de soporte, que rehúsa como la licencia: no se abre la revisión.
