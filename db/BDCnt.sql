@@ -202,16 +202,16 @@ GO
 CREATE PROCEDURE sp_SalIni0A3 @Cta varchar(19) AS SELECT COALESCE(SUM(aDeb - aHab), 0) FROM vwPolCdx WHERE aCta = @Cta AND aTip = 'PA'
 GO
 CREATE PROCEDURE sp_SalIni1 @Mes int, @Cta varchar(19) AS
- SELECT SUM(aDeb - aHab) FROM vwPolCdx WHERE LEFT(aCta, 4) = @Cta AND MONTH(aFec) <= @Mes
+ SELECT COALESCE(SUM(aDeb - aHab), 0) FROM vwPolCdx WHERE LEFT(aCta, 4) = @Cta AND MONTH(aFec) <= @Mes
 GO
 CREATE PROCEDURE sp_SalIni1A1 @Mes int, @Cta varchar(19) AS
- SELECT SUM(aDeb - aHab) FROM vwPolCdx WHERE LEFT(aCta, 9) = @Cta AND MONTH(aFec) <= @Mes
+ SELECT COALESCE(SUM(aDeb - aHab), 0) FROM vwPolCdx WHERE LEFT(aCta, 9) = @Cta AND MONTH(aFec) <= @Mes
 GO
 CREATE PROCEDURE sp_SalIni1A2 @Mes int, @Cta varchar(19) AS
- SELECT SUM(aDeb - aHab) FROM vwPolCdx WHERE LEFT(aCta, 14) = @Cta AND MONTH(aFec) <= @Mes
+ SELECT COALESCE(SUM(aDeb - aHab), 0) FROM vwPolCdx WHERE LEFT(aCta, 14) = @Cta AND MONTH(aFec) <= @Mes
 GO
 CREATE PROCEDURE sp_SalIni1A3 @Mes int, @Cta varchar(19) AS
- SELECT SUM(aDeb - aHab) FROM vwPolCdx WHERE aCta = @Cta AND MONTH(aFec) <= @Mes
+ SELECT COALESCE(SUM(aDeb - aHab), 0) FROM vwPolCdx WHERE aCta = @Cta AND MONTH(aFec) <= @Mes
 GO
 CREATE PROCEDURE sp_BalCom01 AS
  SELECT CntCat_Clave AS aCta, CntCat_Nombre AS aNom, CntCat_Nat AS aNat,

@@ -39,10 +39,6 @@ Public Class ContabilidadElectronica
         Con_Forma(Of frmCnt_DatGrl)("mnuManGrl_Click", Sub(f)
                                                            f.txtRfc.Text = "EPR-010101-AB1" : Boton(f, 2)
                                                        End Sub)
-        Using frmMenu As New frmCnt_MenuPrincipal   ' lo que hace Load tras la licencia
-            mPathXml = Mid(CurDir(), 1, 2) & "\SierraDocs\CE\"
-            Llamar(frmMenu, "Validar_CarpetaCE")
-        End Using
     End Sub
 
     ' El XML que guarda el zip (el XML suelto ya se borró).

@@ -100,6 +100,7 @@ Public Module Pruebas
         modstrBDDot = "BDDot_" & strLic : modstrcnnBDDot = Cadena(modstrBDDot)
         modExhPol = "1"
         modCnx = "0"
+        mPathXml = Mid(CurDir(), 1, 2) & "\SierraDocs\CE\"
     End Sub
 
     Private Function Copia(ByVal valor As Object) As Object
