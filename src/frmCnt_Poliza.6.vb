@@ -774,8 +774,8 @@ Partial Public Class frmCnt_Poliza
          Exit Sub
       End If
       ' For strTraSat "3" and "4" with strStaUuid "S", the beneficiary and reference fields are
-      ' reopened first. Type "4" adds no grid row on this path, and type "3" adds one only when
-      ' mStaUuid is not 1.
+      ' reopened first and no grid row is added here: as on the credit side, the row is added
+      ' when a full folio is typed (txtUuid_TextChanged).
       Select Case strTraSat
          Case "3" 'Pago con Cheque.
             If strStaUuid = "S" Then
@@ -783,9 +783,6 @@ Partial Public Class frmCnt_Poliza
                txtRfcBenef.Enabled = True
                txtUuid.Enabled = False
                txtRfcBenef.Focus()
-               If mStaUuid <> 1 Then
-                  Registrar_Grid()
-               End If
             Else
                ' On the other paths the beneficiary and UUID fields are cleared after the row is
                ' added, so they don't carry over to the next line.
