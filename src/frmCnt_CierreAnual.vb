@@ -253,6 +253,7 @@ Public Class frmCnt_CierreAnual
         Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             Case Is = 1 ' Información del proceso
                 Try
+                    frmInformacion = New frmCnt_Informacion
                     frmInformacion.ShowDialog()
                     frmInformacion.Dispose()
                 Catch oErr As Exception
@@ -435,6 +436,7 @@ Public Class frmCnt_CierreAnual
         bolCierreAnual = True
         Mid(modVecCnt, 16, 1) = "0"
         Actualiza_Prm()
+        Me.Invoke(New MethodInvoker(AddressOf Fin_DeProceso))
     End Sub
 
     Private Sub Actualiza_Prm()

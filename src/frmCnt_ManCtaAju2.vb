@@ -118,9 +118,8 @@ Public Class frmCnt_ManCtaAju2
                 Try
                     ' Trimmed so a partial code doesn't keep trailing separators: "1101 0002" with
                     ' two empty boxes gives "1101 0002", not "1101 0002  ".
-                    modCtaCntDep = (txtCc1.Text & " " & txtCc2.Text & _
+                    modCtaAju = (txtCc1.Text & " " & txtCc2.Text & _
                     " " & txtCc3.Text & " " & txtCc4.Text).Trim
-                    modNomCtaCntDep = lblDesc.Text
                     Grabar_parametros()
                     strTipo = "M"
                     strActividad = "Modificación: Cuenta de Ajuste. " & modCtaAju

@@ -202,6 +202,7 @@ Public Class frmCnt_ManPolSalIni
         Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             Case 1
                 Try
+                    frmInformacion = New frmCnt_Informacion2
                     frmInformacion.ShowDialog()
                     frmInformacion.Dispose()
                 Catch ex As Exception

@@ -72,8 +72,8 @@ Partial Public Class frmCnt_MenuPrincipal
             Case 10     'Ayuda
                 Cursor.Current = Cursors.WaitCursor
                 Try
-                    ' This uses the form-level frmAcercaDe instance, not a new form per click.
                     ' Errors are ignored here.
+                    frmAcercaDe = New TeldeLio.frmCnt_AcercaDe
                     frmAcercaDe.ShowDialog()
                     frmAcercaDe.Dispose()
                 Catch ex As Exception
@@ -622,15 +622,12 @@ Partial Public Class frmCnt_MenuPrincipal
         ' have run.
         lblNomMes.Text = modNomMes
         Cursor.Current = Cursors.Default
-        ' When the close flag is 1, the main menu is hidden and closed, and then frmfin is shown
-        ' modally.
+        ' When the close flag is 1, the main menu is hidden and closed; its Closed handler shows
+        ' frmfin modally.
         If mCieAnu = 1 Then
             ' The form is hidden before Close so it does not stay on screen while frmfin is open.
-            ' Close does not end this method, so the lines after it still run.
             Me.Visible = False
             Me.Close()
-            frmfin.ShowDialog()
-            frmfin.Dispose()
         End If
     End Sub
 

@@ -60,6 +60,7 @@ Partial Public Class frmCnt_MenuPrincipal
     Private Sub mnuAcercaDe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAcercaDe.Click
 
         Cursor.Current = Cursors.WaitCursor
+        frmAcercaDe = New TeldeLio.frmCnt_AcercaDe
         frmAcercaDe.ShowDialog()
         frmAcercaDe.Dispose()
         Cursor.Current = Cursors.Default

@@ -576,9 +576,9 @@ Partial Public Class frmCnt_MenuPrincipal
     End Sub
 
     Private Function Entradas_DentroDeBase(ByVal strBase As String) As Boolean
-        ' The trailing backslash keeps a sibling folder such as C:\CntOld from passing the prefix
+        ' The trailing separator keeps a sibling folder such as C:\CntOld from passing the prefix
         ' test for C:\Cnt.
-        Dim strRaiz As String = System.IO.Path.GetFullPath(strBase).TrimEnd("\"c) & "\"
+        Dim strRaiz As String = System.IO.Path.GetFullPath(strBase).TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar
         Dim itmArchivo As New ComponentAce.Compression.Archiver.ArchiveItem()
         If ZipForge1.FindFirst("*.*", itmArchivo) Then
             Do
