@@ -189,9 +189,9 @@ Partial Public Class frmCnt_BalCom
     Private Sub Procesa_grid()
         'Para formar la cadena de filtro
         Ejecuta_Proceso()
-        'Resetea el datasource del datagrid
-        grdCdx.DataSource = davCdx
-        If grdCdx.CurrentRowIndex <> -1 Then
+        'Resetea el datasource del datagrid (de nuevo: el DataGrid de Mono conserva los renglones de antes del filtro)
+        grdCdx.DataSource = Nothing : grdCdx.DataSource = davCdx
+        If davCdx.Count > 0 Then
             grdCdx.Select(0)
         End If
     End Sub

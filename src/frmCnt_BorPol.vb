@@ -70,6 +70,8 @@ Partial Public Class frmCnt_BorPol
         Else
             davPol.RowFilter = "(aPol LIKE '" & Replace(txtNombre.Text, "'", "''") & "*')"
         End If
+        ' Bound anew: Mono's DataGrid keeps the rows it had before the filter otherwise.
+        grdPol.DataSource = Nothing : grdPol.DataSource = davPol
         Asigna_campos()
     End Sub
 

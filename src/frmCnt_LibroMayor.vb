@@ -758,16 +758,16 @@ Partial Public Class frmCnt_LibroMayor
                 Exit For
             End If
             Bw1.ReportProgress(intI)
-            grdCdx.CurrentRowIndex = intI
-            grdCdx.UnSelect(grdCdx.CurrentRowIndex)
+            ' The account is read from the view by position: the grid is left to the UI thread
+            ' (under Mono, moving it from this thread hangs the program).
             Try
-                strCta = davCdx(grdCdx.CurrentRowIndex).Item("aCta")
+                strCta = davCdx(intI).Item("aCta")
             Catch x As Exception
                 strCta = ""
             End Try
 
             Try
-                strNomCta = davCdx(grdCdx.CurrentRowIndex).Item("aNom").Trim
+                strNomCta = davCdx(intI).Item("aNom").Trim
             Catch y As Exception
                 strNomCta = ""
             End Try

@@ -192,7 +192,8 @@ Public Class frmCnt_ManCancPol
 
     Private Sub Procesa_grid()
         Call Ejecuta_Proceso()
-        grdPol.DataSource = davPol
+        ' Bound anew: Mono's DataGrid keeps the rows it had before the filter otherwise.
+        grdPol.DataSource = Nothing : grdPol.DataSource = davPol
         lblReg.Text = davPol.Count.ToString
         If davPol.Count > 0 Then
             grdPol.Select(0)
