@@ -68,18 +68,10 @@ Public Class Arreglos24
         Dim dtmAyer = Today.AddDays(-1), strBD = "BDPdv" & dtmAyer.ToString("yyyyMMdd")
         Preparar("000001", Today.Year.ToString)
         Catalogo()
-        Cuentas("2|PASIVO|0|1", "21|CORTO PLAZO|0|1", "2102|IVA TRASLADADO|0|1", "2102 0001|IVA 16|0|1")
-        Alta_Tipo("PV", "VENTA DIARIA")
-        Alta_Prototipo("001", "VENTA DIARIA", "PV", "1101 0001|28|C|0|0", "1102 0001|29|C|0|0", "4101 0001|09|A|0|0", "2102 0001|15|A|0|0")
-        Parametros_Venta(16, "VENTA DEL DIA")
-        Vector(26, "1")
-        Vector(28, "1")
-        IO.Directory.CreateDirectory(Ruta(mstrPathCnt))
         Quitar_Base(strBD)
-        Respaldo_Pdv(dtmAyer, mstrPathCnt & "\" & modPathVenta & "\" & dtmAyer.Year,
-                     "INSERT INTO PdvCta (PdvCta_Caj, PdvCta_91, PdvCta_92, PdvCta_93, PdvCta_94, PdvCta_95, PdvCta_96, PdvCta_97, PdvCta_98, PdvCta_99, PdvCta_Cam, " &
-                     "PdvCta_Pro, PdvCta_SubCalc, PdvCta_IvaCalc, PdvCta_Fwd, PdvCta_Sta, PdvCta_StaAbi) VALUES ('1', 116, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 100, 16, 'n', '0', '1'), " &
-                     "('1', 0, 58, 0, 0, 0, 0, 0, 0, 0, 0, 0, 50, 8, 'n', '0', '1')")
+        Prototipo_Pv()
+        Venta_Pdv(dtmAyer)
+        Vector(28, "1")
         mMet = 2
         Try
             ' Lo que hace frmCnt_MenuPrincipal_Load en Case 2 con el carácter 28 del vector en "1".
