@@ -9,22 +9,8 @@ Public Class Exporta23
 
     ' El TXT (P y M), el de Compaq (P y M1) y el de Lansato (una línea por movimiento): dos pólizas, cuatro movimientos.
     <Fact> Public Sub J24_Exportaciones_una_vez_por_poliza()
-        Dim strDir = Mid(CurDir(), 1, 2) & "\SierraDocs\Contabilidad", lineas As New List(Of String())
-        Dim strTipPol = IO.Path.Combine(CurDir(), "C:", "SierraDocs", "Contabilidad", "TipPol.TXT")
-        IO.Directory.CreateDirectory(strDir) : IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strTipPol))
-        IO.File.WriteAllLines(strTipPol, {"DI,1"})
-        Try
-            Con_Forma(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click",
-                Sub(f)
-                    For Each chk In {Nothing, f.chkExpCom, f.chkExpInn}
-                        If chk IsNot Nothing Then chk.Checked = True
-                        Boton(f, 10)
-                        lineas.Add(IO.File.ReadAllLines(strDir & "\P012026.txt"))
-                    Next
-                End Sub)
-        Finally
-            IO.File.Delete(strTipPol)
-        End Try
+        Dim lineas As List(Of String()) = Nothing
+        Con_Forma(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click", Sub(f) lineas = Reportes.Exportar(f, {"DI,1"}, Nothing, f.chkExpCom, f.chkExpInn))
         Assert.Equal({2, 2}, {lineas(0).Count(Function(l) l.StartsWith("P ")), lineas(1).Count(Function(l) l.StartsWith("P  "))})
         Assert.Equal({6, 6, 4}, lineas.Select(Function(l) l.Length))
         Assert.Equal(1, lineas(2).Count(Function(l) l.StartsWith("1|000001|31/01/2026||COBRO|")))

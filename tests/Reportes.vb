@@ -175,29 +175,33 @@ Public Class Reportes
     ' carpeta "C:" del directorio actual): la de Compaq (P y M1 por póliza y movimiento) y la de Lansato (una línea
     ' por movimiento, separada por |, con la referencia del tipo y la cuenta como 1102.001 y C/A de cargo o abono).
     <Fact> Public Sub J24_Exportaciones_Compaq_y_Lansato()
-        Dim strDir = Mid(CurDir(), 1, 2) & "\SierraDocs\Contabilidad", lineas As New List(Of String())
-        IO.Directory.CreateDirectory(strDir)
-        IO.Directory.CreateDirectory(IO.Path.Combine(CurDir(), "C:", "SierraDocs", "Contabilidad"))
-        Dim strTipPol = IO.Path.Combine(CurDir(), "C:", "SierraDocs", "Contabilidad", "TipPol.TXT")
-        IO.File.WriteAllLines(strTipPol, {"DI,1", "PA,2"})
-        Try
-            Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click",
-                Sub(f)
-                    For Each chk In {f.chkExpCom, f.chkExpInn}
-                        chk.Checked = True
-                        Boton(f, 10)
-                        lineas.Add(IO.File.ReadAllLines(strDir & "\P012026.txt"))
-                    Next
-                End Sub)
-        Finally
-            IO.File.Delete(strTipPol)
-        End Try
+        Dim lineas As List(Of String()) = Nothing
+        Contabilidad.Menu_Abrir(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click", Sub(f) lineas = Exportar(f, {"DI,1", "PA,2"}, f.chkExpCom, f.chkExpInn))
         Assert.Equal(3, lineas(0).Count(Function(l) l.StartsWith("P  2026013")))
         Assert.Equal(8, lineas(0).Count(Function(l) l.StartsWith("M1 ")))
         Assert.Equal(8, lineas(1).Length)
         Assert.Contains(lineas(1), Function(l) l.StartsWith("2|000001|31/01/2026|") AndAlso l.Contains("|1102.001|C|50000.00|"))
         Mensajes.RemoveAll(Function(m) m.StartsWith("Desea crear archivo TXT"))
     End Sub
+
+    ' El archivo de enero de cada exportación (botón 10), con la casilla de cada una marcada (Nothing: el TXT simple) y
+    ' TipPol.TXT con las referencias de los tipos (se lee al exportar).
+    Public Shared Function Exportar(ByVal f As frmCnt_ConsultarPolsRes, ByVal strTipos() As String, ParamArray chks() As CheckBox) As List(Of String())
+        Dim strDir = Mid(CurDir(), 1, 2) & "\SierraDocs\Contabilidad", lineas As New List(Of String())
+        Dim strTipPol = IO.Path.Combine(CurDir(), "C:", "SierraDocs", "Contabilidad", "TipPol.TXT")
+        IO.Directory.CreateDirectory(strDir) : IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strTipPol))
+        IO.File.WriteAllLines(strTipPol, strTipos)
+        Try
+            For Each chk In chks
+                If chk IsNot Nothing Then chk.Checked = True
+                Boton(f, 10)
+                lineas.Add(IO.File.ReadAllLines(strDir & "\P012026.txt"))
+            Next
+        Finally
+            IO.File.Delete(strTipPol)
+        End Try
+        Return lineas
+    End Function
 
     ' Auxiliar de Bancos de enero a febrero: saldo inicial de la apertura, saldo final llevado renglón a renglón.
     <Fact> Public Sub J25_Auxiliar()
