@@ -775,10 +775,11 @@ Partial Public Class frmCnt_Poliza
       End If
       ' For strTraSat "3" and "4" with strStaUuid "S", the beneficiary and reference fields are
       ' reopened first and no grid row is added here: as on the credit side, the row is added
-      ' when a full folio is typed (txtUuid_TextChanged).
+      ' when a full folio is typed (txtUuid_TextChanged). An import (bolImpPol) adds it at once
+      ' with the file's RFC and folio.
       Select Case strTraSat
          Case "3" 'Pago con Cheque.
-            If strStaUuid = "S" Then
+            If strStaUuid = "S" And Not bolImpPol Then
                txtRef.Enabled = False
                txtRfcBenef.Enabled = True
                txtUuid.Enabled = False
@@ -794,7 +795,7 @@ Partial Public Class frmCnt_Poliza
                txtUuid.Enabled = False
             End If
          Case "4" 'Pago con Tarjeta de Débito
-            If strStaUuid = "S" Then
+            If strStaUuid = "S" And Not bolImpPol Then
                txtRef.Enabled = True
                txtRfcBenef.Enabled = True
                txtUuid.Enabled = False

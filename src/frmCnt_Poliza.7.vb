@@ -92,10 +92,10 @@ Partial Public Class frmCnt_Poliza
 
         ' Types "3" and "4" with strStaUuid "S" do not register yet. Focus moves to the
         ' beneficiary (and, for "4", the foreign document), and the line is registered later, when
-        ' a full folio is typed. All other types register right away.
+        ' a full folio is typed. All other types, and an import (bolImpPol), register right away.
         Select Case strTraSat
             Case "3"
-                If strStaUuid = "S" Then
+                If strStaUuid = "S" And Not bolImpPol Then
                     txtRef.Enabled = False
                     txtRfcBenef.Enabled = True
                     txtUuid.Enabled = False
@@ -104,7 +104,7 @@ Partial Public Class frmCnt_Poliza
                     Registrar_Grid()
                 End If
             Case "4"
-                If strStaUuid = "S" Then
+                If strStaUuid = "S" And Not bolImpPol Then
                     txtRef.Enabled = True
                     txtRfcBenef.Enabled = True
                     txtUuid.Enabled = False

@@ -1,9 +1,9 @@
-' Renglones de póliza que piden UUID (issue 25): el de cargo, como el de abono, se agrega al teclear su folio.
+' Renglones de póliza que piden UUID: tecleados, el de cargo, como el de abono, se agrega al teclear su folio (issue 25);
+' importados, cada uno se agrega con el RFC y el folio del archivo (issue 28).
 Public Class Uuid25
 
-    ' J01: póliza de cheque (CO) con papelería y banco que piden UUID; el proveedor se toma del menú del RFC y cada
-    ' renglón se graba una vez, con su RFC y su folio.
-    <Fact> Public Sub J01_Cargo_y_abono_con_UUID()
+    ' Tipo CO de cheque (transacción SAT 3) y papelería y banco que piden UUID; el folio no se coteja con un CFDI.
+    Private Sub Tipo_y_cuentas_con_UUID()
         Preparar()
         Alta_Catalogo()
         Con_Forma(Of frmCnt_AltaTipo)("mnuAltTipPol_Click",
@@ -17,7 +17,12 @@ Public Class Uuid25
                     f.cmbStaUuid.SelectedIndex = 1 : Boton(f, 8)
                 Next
             End Sub)
-        Vector(15, "1")   ' el folio tecleado no se coteja con un CFDI descargado
+        Vector(15, "1")
+    End Sub
+
+    ' J01: el proveedor se toma del menú del RFC y cada renglón se graba una vez, con su RFC y su folio.
+    <Fact> Public Sub J01_Cargo_y_abono_con_UUID()
+        Tipo_y_cuentas_con_UUID()
         Ejecutar(modstrBDOpe, "INSERT INTO OpePrv (OpePrv_Cve, OpePrv_Rfc, OpePrv_Nom) VALUES ('P1', 'PUN010101AA1', 'PROVEEDOR UNO')")
         Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
             Sub(f)
@@ -36,5 +41,22 @@ Public Class Uuid25
         Assert.Empty(Fallas)
         Assert.Equal({"5101 0001|1160.00|0.00|PUN010101AA1|11111111-2222-3333-4444-555555555555", "1102 0001|0.00|1160.00|PUN010101AA1|66666666-7777-8888-9999-000000000000"},
                      Filas(modstrBDCnt, "SELECT CONCAT(TRIM(CntCdx_Cta),'|',CntCdx_Deb,'|',CntCdx_Hab,'|',CntCdx_Rfc,'|',CntCdx_Uuid) FROM CntCdx ORDER BY CntCdx_Con"))
+    End Sub
+
+    ' J01f: el archivo importado graba la póliza con sus dos renglones de UUID, cada uno con el RFC y el folio del archivo.
+    <Fact> Public Sub J01f_Importar_cargo_y_abono_con_UUID()
+        Tipo_y_cuentas_con_UUID()
+        Dim strTxt = Carpeta("Contabilidad") & "\PolizasUuid.txt"
+        IO.File.WriteAllLines(strTxt, {Renglon(1, "P", 3, "27012026", 12, "CO"),
+            Renglon(1, "M", 3, "5101 0001", 23, "700", 39, "0", 64, "HOJAS", 215, "TNO991231XY9", 229, "9A8B7C6D-5E4F-4321-8765-0123456789AB"),
+            Renglon(1, "M", 3, "1102 0001", 23, "0", 39, "700", 64, "PAGO", 215, "PUN010101AA1", 229, "66666666-7777-8888-9999-000000000000")})
+        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
+            Sub(f)
+                Al_Abrir_Archivo(strTxt)
+                Llamar(f, "mnImpTxt_Click")
+            End Sub)
+        Assert.Contains("Fueron registradas 1 pólizas.", Mensajes)
+        Assert.Equal({"CO01000001|5101 0001|700.00|0.00|TNO991231XY9|9A8B7C6D-5E4F-4321-8765-0123456789AB", "CO01000001|1102 0001|0.00|700.00|PUN010101AA1|66666666-7777-8888-9999-000000000000"},
+                     Filas(modstrBDCnt, "SELECT CONCAT(CntCdx_Clave,'|',TRIM(CntCdx_Cta),'|',CntCdx_Deb,'|',CntCdx_Hab,'|',CntCdx_Rfc,'|',CntCdx_Uuid) FROM CntCdx ORDER BY CntCdx_Con"))
     End Sub
 End Class
