@@ -135,11 +135,7 @@ Public Class Polizas
     <Fact> Public Sub J01f_Importar_polizas()
         Dim strTxt = Archivo("P|15012026|DI", "M|1101 0001|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA",
                              "P|20012026|DI", "M|5101 0001|80.00|0|HOJAS", "M|1102 0001|0|80.00|PAGO")
-        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
-            Sub(f)
-                Al_Abrir_Archivo(strTxt)
-                Llamar(f, "mnImpTxt_Click")
-            End Sub)
+        Importar_Polizas(strTxt)
         Assert.Contains(Mensajes, Function(m) m.StartsWith("Desea registrar las pólizas que contiene el archivo") AndAlso m.Contains("Total: 2 Pólizas y 4 Movimientos"))
         Assert.Contains("Fueron registradas 2 pólizas.", Mensajes)
         Assert.Equal("DI01000001|2026-01-15|DI01000002|2026-01-20", Valor(bd, "SELECT GROUP_CONCAT(CONCAT(CntPol_Clave,'|',DATE(CntPol_Fec)) ORDER BY CntPol_Clave SEPARATOR '|') FROM CntPol"))
@@ -247,11 +243,7 @@ Public Class Polizas
                 Assert.False(f.txtConc.Enabled)
             End Sub)
         Dim strTxt = Archivo("P|15012026|DI", "M|1101 0009|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
-        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
-            Sub(f)
-                Al_Abrir_Archivo(strTxt)
-                Llamar(f, "mnImpTxt_Click")
-            End Sub)
+        Importar_Polizas(strTxt)
         Assert.Equal({"No existe la cuenta contable 1101 9999", "No se permiten movimientos a nivel cuenta de mayor. " & vbCr & "La cuenta 1101 CAJA" & vbCr & "es una cuenta de mayor. ", "No existe la cuenta contable 5101 0009"},
                      Mensajes.Take(3))
         Assert.Contains("Las pólizas del archivo seleccionado no fueron registradas." & vbCr & "El archivo contiene 1 registros con error.", Mensajes)
@@ -286,11 +278,7 @@ Public Class Polizas
     <Fact> Public Sub Importar_polizas_con_importes_por_renglon()
         Mid(modVecCnt, 25, 1) = "1"
         Dim strTxt = Archivo("P|15012026|DI", "M|1101 0001|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
-        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
-            Sub(f)
-                Al_Abrir_Archivo(strTxt)
-                Llamar(f, "mnImpTxt_Click")
-            End Sub)
+        Importar_Polizas(strTxt)
         Assert.Contains("Fueron registradas 1 pólizas.", Mensajes)
         Assert.Equal({"1101 0001|500.00|0.00", "4101 0001|0.00|500.00"}, Renglones("DI01000001"))
     End Sub

@@ -50,11 +50,7 @@ Public Class Uuid25
         IO.File.WriteAllLines(strTxt, {Renglon(1, "P", 3, "27012026", 12, "CO"),
             Renglon(1, "M", 3, "5101 0001", 23, "700", 39, "0", 64, "HOJAS", 215, "TNO991231XY9", 229, "9A8B7C6D-5E4F-4321-8765-0123456789AB"),
             Renglon(1, "M", 3, "1102 0001", 23, "0", 39, "700", 64, "PAGO", 215, "PUN010101AA1", 229, "66666666-7777-8888-9999-000000000000")})
-        Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
-            Sub(f)
-                Al_Abrir_Archivo(strTxt)
-                Llamar(f, "mnImpTxt_Click")
-            End Sub)
+        Importar_Polizas(strTxt)
         Assert.Contains("Fueron registradas 1 pólizas.", Mensajes)
         Assert.Equal({"CO01000001|5101 0001|700.00|0.00|TNO991231XY9|9A8B7C6D-5E4F-4321-8765-0123456789AB", "CO01000001|1102 0001|0.00|700.00|PUN010101AA1|66666666-7777-8888-9999-000000000000"},
                      Filas(modstrBDCnt, "SELECT CONCAT(CntCdx_Clave,'|',TRIM(CntCdx_Cta),'|',CntCdx_Deb,'|',CntCdx_Hab,'|',CntCdx_Rfc,'|',CntCdx_Uuid) FROM CntCdx ORDER BY CntCdx_Con"))
