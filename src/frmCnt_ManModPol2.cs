@@ -637,12 +637,11 @@ namespace TeldeLio
 			}
 			finally
 			{
-				// This cleanup assumes the command and reader were created. If opening the
-				// connection fails, darPrv may be null and Close then throws from inside the
-				// finally block.
-				cmdPrv.Dispose();
+				// The command and reader may not exist if opening the connection fails, so they
+				// are released only when they were created.
+				cmdPrv?.Dispose();
 				dapPrv.Dispose();
-				darPrv.Close();
+				darPrv?.Close();
 				cnnBDOpe.Close();
 				cnnBDOpe.Dispose();
 			}
