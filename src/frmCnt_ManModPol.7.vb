@@ -158,9 +158,9 @@ Partial Public Class frmCnt_ManModPol
             ' Errors are only shown, not rethrown, so callers carry on with the cleared fields.
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdClientes.Dispose()
+            If cmdClientes IsNot Nothing Then cmdClientes.Dispose()
             dapClientes.Dispose()
-            darClientes.Close()
+            If darClientes IsNot Nothing Then darClientes.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -209,9 +209,9 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPrv.Dispose()
+            If cmdPrv IsNot Nothing Then cmdPrv.Dispose()
             dapPrv.Dispose()
-            darPrv.Close()
+            If darPrv IsNot Nothing Then darPrv.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

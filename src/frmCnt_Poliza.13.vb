@@ -516,9 +516,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPrv.Dispose()
+            If cmdPrv IsNot Nothing Then cmdPrv.Dispose()
             dapPrv.Dispose()
-            darPrv.Close()
+            If darPrv IsNot Nothing Then darPrv.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try
@@ -573,9 +573,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdClientes.Dispose()
+            If cmdClientes IsNot Nothing Then cmdClientes.Dispose()
             dapClientes.Dispose()
-            darClientes.Close()
+            If darClientes IsNot Nothing Then darClientes.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

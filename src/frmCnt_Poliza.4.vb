@@ -701,9 +701,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPrv.Dispose()
+            If cmdPrv IsNot Nothing Then cmdPrv.Dispose()
             dapPrv.Dispose()
-            darPrv.Close()
+            If darPrv IsNot Nothing Then darPrv.Close()
             cnnBDOpe.Close()
             cnnBDOpe.Dispose()
         End Try

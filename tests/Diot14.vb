@@ -73,6 +73,15 @@ Public Class Diot14
                      Filas(modstrBDDot, "SELECT CONCAT(DotPag_Prv,'|',DotPag_Fac,'|',DATE(DotPag_Fec),'|',DotPag_Imp,'|',DotPag_Iva) FROM DotPag"))
     End Sub
 
+    ' J01: si la base de operaciones no abre, el pago muestra el error y abre la Diot de pagos sin proveedor.
+    <Fact> Public Sub J01_Diot_de_pagos_sin_base_de_operaciones()
+        Dim strPrv = "sin abrir"
+        modstrcnnBDOpe = Cadena("NoExiste")
+        Poliza_Diot(Of frmCnt_DiotPagos2)(Sub(d) strPrv = d.txtPrv.Text, "5101 0002|PAGO|58|0", "1102 0001|BANCO||58")
+        Assert.Equal("", strPrv)
+        Assert.Contains(Mensajes, Function(m) m.Contains("NoExiste"))
+    End Sub
+
     ' La ayuda de la definición de conceptos de venta se abre con Ayuda, muestra los conceptos y se cierra con Salir.
     <Fact> Public Sub Ayuda_de_conceptos_de_venta()
         Dim strDoc = "", dlg As Form = Nothing
