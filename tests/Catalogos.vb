@@ -1,7 +1,7 @@
 Imports CrystalDecisions.CrystalReports.Engine
 
-' Ayudas de las pruebas de catálogos, listados y parámetros (issues 11, 13, 14 y 15).
-Public Module Ayudas15
+' Ayudas de las pruebas de catálogos, listados y parámetros.
+Public Module AyudasCatalogos
     ' Corre el manejador del menú principal (que muestra la forma con ShowDialog).
     Public Sub Menu(ByVal strManejador As String)
         Using frmMenu As New frmCnt_MenuPrincipal

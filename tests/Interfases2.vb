@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.IO.Compression
 
-' Issue 17: J52 interfase de ventas (J52a-e).
+' J52 interfase de ventas (J52a-e).
 Public Class InterfaseVentas
     Private ReadOnly bd As String
 
@@ -30,7 +30,7 @@ Public Class InterfaseVentas
 
 End Class
 
-' Issue 17 e issue 8: contabilidad electrónica (J57 a J60), cada una deja un zip con su XML.
+' Contabilidad electrónica (J57 a J60), cada una deja un zip con su XML.
 Public Class ContabilidadElectronica
     Public Sub New()
         Preparar()
@@ -88,11 +88,11 @@ Public Class ContabilidadElectronica
         Dim strXml = Xml_del_zip("Polizas", "EPR010101AB1202601PL")
         Assert.Contains("VENTA DE CONTADO", strXml)
         Assert.Contains("COMPRA DE PAPELERIA", strXml)
-        Assert.Equal(2, Split(strXml, "<PLZ:Poliza ").Length - 1)   ' issue 23: una vez cada póliza, aunque tenga dos conceptos
+        Assert.Equal(2, Split(strXml, "<PLZ:Poliza ").Length - 1)   ' una vez cada póliza, aunque tenga dos conceptos
     End Sub
 End Class
 
-' Issue 17: exportación desatendida (J68) y el acceso de soporte (picNet) con la auditoría de pólizas.
+' Exportación desatendida (J68) y el acceso de soporte (picNet) con la auditoría de pólizas.
 Public Class Desatendidos
     Public Sub New()
         Preparar()
@@ -120,7 +120,7 @@ Public Class Desatendidos
         Dim strTxt = File.ReadAllText(strDir & "\P012026.txt")
         Assert.Contains("DI|000001|31/01/2026||COBRO||1101.001|C|1160.00|", strTxt)
         Assert.Contains("DI|000002|31/01/2026||PAGO||1102.001|A|250.00|", strTxt)
-        Assert.Equal(4, File.ReadAllLines(strDir & "\P012026.txt").Length)   ' issue 23: los movimientos una vez
+        Assert.Equal(4, File.ReadAllLines(strDir & "\P012026.txt").Length)   ' los movimientos una vez
     End Sub
 
     ' picNet (la imagen del menú) abre el acceso de soporte, que rehúsa como la licencia: no se abre la revisión.

@@ -1,4 +1,4 @@
-' Parámetros y mantenimiento de pólizas (issues 11 y 15), sobre el catálogo y las pólizas capturados con las formas.
+' Parámetros y mantenimiento de pólizas, sobre el catálogo y las pólizas capturados con las formas.
 Public Class Mantenimiento
     Private ReadOnly bd As String
 

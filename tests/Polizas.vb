@@ -1,4 +1,4 @@
-' Captura, consulta, reportes y modificación de pólizas, importación de pólizas y pólizas prototipo (issues 9 y 10).
+' Captura, consulta, reportes y modificación de pólizas, importación de pólizas y pólizas prototipo.
 Public Class Polizas
     Private ReadOnly bd As String
 

@@ -1,7 +1,7 @@
 Imports CrystalDecisions.CrystalReports.Engine
 
-' Ayudas de las pruebas de los reportes de las issues 12 y 16 (J28, J30, J32-J36, J53-J55).
-Public Module Ayudas16b
+' Ayudas de las pruebas de los reportes (J28, J30, J32-J36, J53-J55).
+Public Module AyudasReportes
     ' Cambia el mes de operación con su forma.
     Public Sub Periodo(ByVal intMes As Integer)
         Con_Forma(Of frmCnt_ManPeriodo)("mnuManPer_Click", Sub(f)
@@ -9,7 +9,7 @@ Public Module Ayudas16b
                                                            End Sub)
     End Sub
 
-    ' El catálogo y las pólizas de Ayudas15 (enero 31) más la apertura (PA, enero 1), una venta del 15 de enero
+    ' El catálogo y las pólizas de AyudasCatalogos (enero 31) más la apertura (PA, enero 1), una venta del 15 de enero
     ' y un depósito del 10 de febrero; deja febrero como mes de operación.
     ' Caja: 1,000 + 300 + 1,160 - 400 = 2,060; bancos 500 - 250 + 400 = 650; ventas 1,460; papelería 250.
     Public Sub Datos_Reportes()

@@ -1,7 +1,7 @@
 Imports CrystalDecisions.CrystalReports.Engine
 
-' Ayudas de las pruebas de J33, J33a, J34 y J35 (issue 16).
-Public Module Ayudas16c
+' Ayudas de las pruebas de J33, J33a, J34 y J35.
+Public Module AyudasPresupuestos
     ' El presupuesto mensual y anual de una cuenta con su forma (J08).
     Public Sub Presupuesto(ByVal strCta As String, ByVal strMes As String, ByVal strAnu As String)
         Con_Forma(Of frmCnt_AltaPresup)("mnuAltPre_Click",

@@ -1,5 +1,5 @@
-' Issue 23: auxiliares (J25) con la apertura de Caja y las pólizas de enero capturadas con sus formas.
-Public Class Auxiliares23
+' Auxiliares (J25) con la apertura de Caja y las pólizas de enero capturadas con sus formas.
+Public Class Auxiliares
     Public Sub New()
         Preparar()
         Alta_Catalogo()

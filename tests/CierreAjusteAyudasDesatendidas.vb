@@ -1,6 +1,6 @@
-' Issue 24: el cierre anual termina el programa, la cuenta de ajuste llega a la sesión, Acerca De y las ayudas
+' El cierre anual termina el programa, la cuenta de ajuste llega a la sesión, Acerca De y las ayudas
 ' abren cada vez, y las pólizas desatendidas por cajero se hacen del respaldo del punto de venta.
-Public Class Arreglos24
+Public Class CierreAjusteAyudasDesatendidas
     ' J56: tras "Se cerrará la aplicación..." la forma del cierre se cierra sola y el menú termina el programa (frmCnt_Fin).
     <Fact> Public Sub J56_El_cierre_anual_termina_el_programa()
         Datos()

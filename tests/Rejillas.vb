@@ -1,9 +1,9 @@
 Imports CrystalDecisions.CrystalReports.Engine
 
-' Las rejillas bajo Mono (issue 22), cada forma a la vista en su tamaño normal, sobre el catálogo y las dos pólizas de
+' Las rejillas bajo Mono, cada forma a la vista en su tamaño normal, sobre el catálogo y las dos pólizas de
 ' enero capturados con las formas: el libro mayor impreso, la balanza con un rango invertido y la búsqueda por póliza
 ' de borrar y cancelar pólizas.
-Public Class Grids22
+Public Class Rejillas
     Public Sub New()
         Preparar()
         modCnx = "0"

@@ -1,6 +1,6 @@
-' Renglones de póliza que piden UUID: tecleados, el de cargo, como el de abono, se agrega al teclear su folio (issue 25);
-' importados, cada uno se agrega con el RFC y el folio del archivo (issue 28).
-Public Class Uuid25
+' Renglones de póliza que piden UUID: tecleados, el de cargo, como el de abono, se agrega al teclear su folio;
+' importados, cada uno se agrega con el RFC y el folio del archivo.
+Public Class Uuid
 
     ' Tipo CO de cheque (transacción SAT 3) y papelería y banco que piden UUID; el folio no se coteja con un CFDI.
     Private Sub Tipo_y_cuentas_con_UUID()

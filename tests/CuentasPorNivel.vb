@@ -1,5 +1,5 @@
-' Los diálogos de cuentas por nivel (issue 13) abiertos desde sus formas: lista, filtro, elección y cierre sin elegir.
-Public Class Look13
+' Los diálogos de cuentas por nivel abiertos desde sus formas: lista, filtro, elección y cierre sin elegir.
+Public Class CuentasPorNivel
     Public Sub New()
         Preparar()
         Alta_Catalogo()

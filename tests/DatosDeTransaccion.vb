@@ -1,6 +1,6 @@
-' Bancos, proveedores y clientes de los datos de la transacción de una póliza (issues 13 y 14): el alta y la
+' Bancos, proveedores y clientes de los datos de la transacción de una póliza: el alta y la
 ' consulta que abren los menús contextuales de la captura de pólizas (origen, destino y beneficiario).
-Public Class Bank13
+Public Class DatosDeTransaccion
     Private ReadOnly bd As String
 
     Public Sub New()

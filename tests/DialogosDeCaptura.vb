@@ -1,6 +1,6 @@
-' Diálogos de la captura de pólizas y de las interfases probados desde quien los abre (issues 13 y 14): Diot de
+' Diálogos de la captura de pólizas y de las interfases probados desde quien los abre: Diot de
 ' compras y de pagos (Proceso_Diot de frmCnt_Poliza), ayuda de los conceptos de venta y consulta de almacenes.
-Public Class Diot14
+Public Class DialogosDeCaptura
     Private ReadOnly bd As String
 
     Public Sub New()

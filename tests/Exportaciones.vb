@@ -1,6 +1,6 @@
-' Issue 23: el grid de J24 da un renglón por concepto de los movimientos de una póliza (COBRO y VENTA, HOJAS y
+' El grid de J24 da un renglón por concepto de los movimientos de una póliza (COBRO y VENTA, HOJAS y
 ' PAGO en las dos pólizas de Alta_Polizas); cada exportación escribe cada póliza una sola vez.
-Public Class Exporta23
+Public Class Exportaciones
     Public Sub New()
         Preparar()
         Alta_Catalogo()
