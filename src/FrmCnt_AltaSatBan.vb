@@ -70,6 +70,7 @@ Public Class frmCnt_AltaSatBan
                         txtDesc.Focus()
                     End If
                 Catch ex As Exception
+                    Call MessageBox.Show(ex.Message.ToString)
                 End Try
             Case 8
                 Try
@@ -211,7 +212,7 @@ Public Class frmCnt_AltaSatBan
         Finally
             cmdCat.Dispose()
             dapCat.Dispose()
-            darCat.Close()
+            If darCat IsNot Nothing Then darCat.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -234,6 +235,7 @@ Public Class frmCnt_AltaSatBan
                     Call Actualiza_datos(New SqlClient.SqlParameter("@Nom", PreparaStr(txtDesc.Text)), _
                                          New SqlClient.SqlParameter("@Des", PreparaStr(txtDesc2.Text)), _
                                          New SqlClient.SqlParameter("@Cve", PreparaStr(txtCve.Text)))
+                    If bolError Then Exit Try
                     ' The codes used are M for an update, A for an insert and B for a delete.
                     strTipo = "M"
                     strActividad = "Modificación: Catálogo Bancos Sat, " & txtCve.Text & ", " + txtDesc.Text.Trim()
@@ -250,6 +252,7 @@ Public Class frmCnt_AltaSatBan
                     Call Actualiza_datos(New SqlClient.SqlParameter("@Cve", PreparaStr(txtCve.Text)), _
                                          New SqlClient.SqlParameter("@Nom", PreparaStr(txtDesc.Text)), _
                                          New SqlClient.SqlParameter("@Des", PreparaStr(txtDesc2.Text)))
+                    If bolError Then Exit Try
                     strTipo = "A"
                     strActividad = "Alta: Catálogo Bancos Sat, " & txtCve.Text & ", " & txtDesc.Text.Trim()
                     Call Registra_seguridad()
@@ -276,6 +279,7 @@ Public Class frmCnt_AltaSatBan
             dapCat.DeleteCommand = New SqlClient.SqlCommand(strCat, cnnBDCnt)
             strDatos = strCat
             Call Actualiza_datos(New SqlClient.SqlParameter("@Cve", PreparaStr(txtCve.Text)))
+            If bolError Then Exit Try
             strTipo = "B"
             strActividad = "Baja: Catálogo Bancos Sat, " & txtCve.Text & ", " & txtDesc.Text.Trim()
             Call Registra_seguridad()
@@ -294,12 +298,14 @@ Public Class frmCnt_AltaSatBan
     ''' </summary>
     Private Sub Actualiza_datos(ByVal ParamArray prmDatos() As SqlClient.SqlParameter)
         Try
+            bolError = False
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.Parameters.AddRange(prmDatos)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
+            bolError = True
             Call MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -333,7 +339,7 @@ Public Class frmCnt_AltaSatBan
             ErrorProv.SetError(txtDesc2, MsgErr(0))
             Return False
         Else
-            ErrorProv.SetError(txtDesc, "")
+            ErrorProv.SetError(txtDesc2, "")
         End If
         Return True
     End Function
