@@ -134,7 +134,7 @@ Public Class frmAnf_AltaCtas2
                     Registra_seguridad()
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 6
         End Select
@@ -350,7 +350,7 @@ Public Class frmAnf_AltaCtas2
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
 
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
@@ -387,6 +387,7 @@ Public Class frmAnf_AltaCtas2
             Actualiza_datos(New SqlParameter("@CtaCnt", ValorParametro(strCtaCnt)), _
                             New SqlParameter("@CtaDes", ValorParametro(strDesCnt)), _
                             New SqlParameter("@Cve", ValorParametro(lblCve.Text)))
+            If bolError Then Exit Try
 
             'Modificación de razón
             strTipo = "M"
@@ -449,6 +450,7 @@ Public Class frmAnf_AltaCtas2
     ''' because a parameter cannot belong to two commands. Errors are shown here and not rethrown.
     ''' </summary>
     Private Sub Actualiza_datos(ByVal ParamArray parametros() As SqlParameter)
+        bolError = False
         Try
             cnnBDRaf.ConnectionString = modstrcnnBDCnt
             cnnBDRaf.Open()
@@ -458,6 +460,7 @@ Public Class frmAnf_AltaCtas2
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
