@@ -58,6 +58,7 @@ Public Class frmAnf_ConsultarCatCtas
         ' reset, since no data is loaded yet.
         bLoad = True
         Inicializar_filtros()
+        modBalRes = 0
         bLoad = False
 
         Exhibe_grid()
@@ -108,6 +109,7 @@ Public Class frmAnf_ConsultarCatCtas
                         strActividad = "Reporte: Catálogo de cuentas.  Completo. "
                         Registra_seguridad()
                     Catch ex As Exception
+                        MessageBox.Show("Error al imprimir: " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                     Cursor.Current = Cursors.Default
                 Else
@@ -119,6 +121,7 @@ Public Class frmAnf_ConsultarCatCtas
                         strActividad = "Reporte: Catálogo de cuentas. Solo catálogo. "
                         Registra_seguridad()
                     Catch ex As Exception
+                        MessageBox.Show("Error al imprimir: " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
         End Select
@@ -166,8 +169,8 @@ Public Class frmAnf_ConsultarCatCtas
 
     Private Sub Ejecuta_Proceso()
         ' This is a prefix match. For example, "1101" becomes (aCve LIKE '1101*').
-        strFilCta = "(aCve LIKE " & PreparaStr(txtCta.Text & "*") & ")"
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilCta = "(aCve LIKE " & PreparaStr(EscapaLike(txtCta.Text) & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         ' aRub is the first character of the account number. Classes 1-3 are balance and 4-5 are
         ' results, matching combo items 1 and 2.
         strFilBal = "(aRub = '1' OR aRub = '2' OR aRub = '3')"
@@ -282,6 +285,11 @@ Public Class frmAnf_ConsultarCatCtas
         ' 'a''b'.
         strValor = Replace(strValor, "'", "''")
         Return "'" & strValor.Trim & "'"
+    End Function
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
     End Function
 
 #End Region
