@@ -126,6 +126,7 @@ Public Class frmAnf_RazFin2
         ' Opens three connections on the same connection string. cnnBDCntRaz serves the AnfCta
         ' lookups, cnnBDCnt the CntCat lookups, and cnnBDCntSum the debit and credit sums. All
         ' three stay open for the whole Select below and are closed at the end.
+        Try
         cnnBDCntSum.ConnectionString = modstrcnnBDCnt
         cnnBDCntSum.Open()
 
@@ -380,6 +381,7 @@ Public Class frmAnf_RazFin2
                             Call Calcular_Cto()
                             decCto += decCtoTem
                             decRes(2) = decCto
+                            strCtaContab = strCtaContabAnt
                     End Select
                 Else
                     decRes(2) = 0
@@ -387,12 +389,12 @@ Public Class frmAnf_RazFin2
                 decImp = decRes(2)
                 Call Registra_EnGrid()
                 'CALCULO DE LA RAZON PRINCIPAL
-                If decRes(2) > 0 Then
+                If decRes(2) > 0 AndAlso intMes > 0 Then
                     ' Annualises the cost of sales booked over intMes months, then turns the ratio
                     ' into days. Example: a cost of 600,000 over 6 months is 100,000 a month, or
                     ' 1,200,000 a year. Inventory of 300,000 then gives 0.25 × 365 ≈ 91 days.
-                    ' intMes is set only by cmbMes_SelectedIndexChanged and must be at least 1
-                    ' here, or the Decimal division throws.
+                    ' intMes is set only by cmbMes_SelectedIndexChanged; with no months selected
+                    ' the result is left at 0.
                     mRes = decRes(1) / ((decRes(2) / CDec(intMes)) * 12)
                     mRes *= 365 'Días del año
                 Else
@@ -410,7 +412,6 @@ Public Class frmAnf_RazFin2
                 strCve = "006"
                 Call Leer_strCve()
                 If Not bolExisteCnt Then strDescCta = "CUENTAS POR COBRAR"
-                Call Leer_CtaContab()
                 Call Leer_intLen()
                 If intLen > 0 Then
                     Call Calcular_Debe() : decRes(1) = decSum
@@ -868,7 +869,7 @@ Public Class frmAnf_RazFin2
                 Me.lblMsg.Text = "Los activos fijos son  " + Format(mRes, "#0.00").ToString + "  veces, el capital contable"
 
             Case 15                  'PASIVO A LARGO PLAZO A CAPITAL DE TRABAJO
-                mInfoTit = "PASIVO A LARGO PLAZO A CAPITAL CONTABLE"
+                mInfoTit = "PASIVO A LARGO PLAZO A CAPITAL DE TRABAJO"
                 decTot = 0
                 'TOMAR PRESTAMOS HIPOTECARIOS
                 strCve = "023"
@@ -1096,6 +1097,7 @@ Public Class frmAnf_RazFin2
         Catch ex As Exception
         End Try
 
+        Finally
         'CERRAR CONEXIONES
         cnnBDCntRaz.Close()
         ' Closed only here, after every lookup and sum in the selected case has run on these
@@ -1107,6 +1109,7 @@ Public Class frmAnf_RazFin2
         'CERRAR CONEXIONES
         cnnBDCntSum.Close()
         cnnBDCntSum.Dispose()
+        End Try
 
     End Sub
     Private Sub Calcular_Cto()
@@ -1232,7 +1235,7 @@ Public Class frmAnf_RazFin2
             ' The reader must be closed before the next ExecuteReader on cnnBDCnt, because a
             ' SqlConnection allows one open reader at a time by default. Every account lookup in
             ' Calcular_Res reuses this connection.
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
         End Try
     End Sub
 
@@ -1377,7 +1380,7 @@ Public Class frmAnf_RazFin2
             dapCntRaz.Dispose()
             ' Same rule as in Leer_CtaContab: cnnBDCntRaz is reused for each key lookup, so its
             ' reader must be closed before the next one.
-            darCntRaz.Close()
+            If darCntRaz IsNot Nothing Then darCntRaz.Close()
         End Try
     End Sub
     '********************************************************************************
