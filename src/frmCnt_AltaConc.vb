@@ -182,7 +182,7 @@ Public Class frmCnt_AltaConc
         Finally
             cmdConPol.Dispose()
             dapConPol.Dispose()
-            darConPol.Close()
+            If darConPol IsNot Nothing Then darConPol.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -193,8 +193,9 @@ Public Class frmCnt_AltaConc
             Exit Sub
         End If
         Try
-            ' An existing code is updated and a new one inserted. Either way an audit record is
-            ' written with a type letter: M for modification, A for alta, B for baja.
+            ' An existing code is updated and a new one inserted. Either way, when the statement
+            ' goes through, an audit record is written with a type letter: M for modification, A
+            ' for alta, B for baja.
             If bolExisteConPol Then
                 strConPol = "UPDATE CntCon SET " & _
                             "CntCon_Nombre = " & PreparaStr(txtDesc.Text.Trim) & _
@@ -202,6 +203,7 @@ Public Class frmCnt_AltaConc
                 dapConPol.UpdateCommand = New Data.SqlClient.SqlCommand(strConPol, cnnBDCnt)
                 strDatos = strConPol
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "M"
                 strActividad = "Modificación: Concepto, " & txtCon.Text & ", " & txtDesc.Text()
                 Registra_seguridad()
@@ -212,6 +214,7 @@ Public Class frmCnt_AltaConc
                 dapConPol.InsertCommand = New Data.SqlClient.SqlCommand(strConPol, cnnBDCnt)
                 strDatos = strConPol
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "A"
                 strActividad = "Alta: Concepto, " & txtCon.Text & ", " & txtDesc.Text()
                 Registra_seguridad()
@@ -248,6 +251,7 @@ Public Class frmCnt_AltaConc
                 dapConPol.DeleteCommand = New Data.SqlClient.SqlCommand(strConPol, cnnBDCnt)
                 strDatos = strConPol
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "B"
                 strActividad = "Baja: Concepto, " & txtCon.Text & ", " & txtDesc.Text()
                 Registra_seguridad()
@@ -267,6 +271,7 @@ Public Class frmCnt_AltaConc
         Try
             ' Dispose clears the connection string, and the connection is disposed after every
             ' use, so the string is set again before each Open.
+            bolError = False
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
             cmdDatos = New Data.SqlClient.SqlCommand(strDatos, cnnBDCnt)
@@ -274,6 +279,7 @@ Public Class frmCnt_AltaConc
         Catch Excep As System.Exception
             ' Controla excepciones generadas por la acción de agregar nuevas filas.
             MessageBox.Show(Excep.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
