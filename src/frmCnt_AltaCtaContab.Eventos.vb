@@ -466,6 +466,7 @@ Partial Public Class frmCnt_AltaCtaContab
                     txtCc4.Text = ""
                     txtCc4.SelectAll()
                     txtCc4.Focus()
+                    Exit Sub
                 Else
                     Verifica_Cc()
                     Verifica_CuentaAnt()
@@ -737,9 +738,9 @@ Partial Public Class frmCnt_AltaCtaContab
 
     Private Sub Leer_NivelInf()
 
-        'Pone a True bolExisteNivInf sólo en caso de que existan registros
+        'Pone a True bolExisteNivInf en caso de que existan registros o falle la consulta
         Try
-            ' Reset first, so the flag is True only when the query returns at least one row.
+            ' Reset first, so the flag is True only when the query returns at least one row or fails.
             bolExisteNivInf = False
             cnnBDCnt2.ConnectionString = modstrcnnBDCnt
             cnnBDCnt2.Open()
@@ -750,11 +751,12 @@ Partial Public Class frmCnt_AltaCtaContab
                 bolExisteNivInf = True
             End If
         Catch ex As Exception
+            bolExisteNivInf = True
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
