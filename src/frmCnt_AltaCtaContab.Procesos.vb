@@ -192,7 +192,7 @@ Partial Public Class frmCnt_AltaCtaContab
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -225,7 +225,7 @@ Partial Public Class frmCnt_AltaCtaContab
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -257,7 +257,7 @@ Partial Public Class frmCnt_AltaCtaContab
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
 
         End Try
     End Sub
@@ -290,7 +290,7 @@ Partial Public Class frmCnt_AltaCtaContab
         Finally
             cmdMon.Dispose()
             dapMon.Dispose()
-            darMon.Close()
+            If darMon IsNot Nothing Then darMon.Close()
             cnnBDCntMon.Close()
             cnnBDCntMon.Dispose()
         End Try
@@ -317,7 +317,7 @@ Partial Public Class frmCnt_AltaCtaContab
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -456,6 +456,7 @@ Partial Public Class frmCnt_AltaCtaContab
                                   "Alta de cuenta no permitida",
                                   MessageBoxButtons.OK, MessageBoxIcon.Error)
             Call Proceso_cancelar()
+            Exit Sub
         End If
         strCtaContab = strCtaContabAnt
         Call Leer_CtaContab()
@@ -527,7 +528,7 @@ Partial Public Class frmCnt_AltaCtaContab
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDCdx.Close()
             cnnBDCdx.Dispose()
         End Try
