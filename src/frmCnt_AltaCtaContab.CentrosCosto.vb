@@ -188,7 +188,7 @@ Partial Public Class frmCnt_AltaCtaContab
         Finally
             cmdCec.Dispose()
             dapCec.Dispose()
-            darCec.Close()
+            If darCec IsNot Nothing Then darCec.Close()
             cnnBDCec.Close()
             cnnBDCec.Dispose()
         End Try
@@ -212,7 +212,7 @@ Partial Public Class frmCnt_AltaCtaContab
         Finally
             cmdTrans.Dispose()
             dapTrans.Dispose()
-            darTrans.Close()
+            If darTrans IsNot Nothing Then darTrans.Close()
             cnnBDCntTrans.Close()
             cnnBDCntTrans.Dispose()
         End Try
@@ -469,6 +469,7 @@ Partial Public Class frmCnt_AltaCtaContab
             ' connection stays open for the whole loop because Actualiza_datos2 does not open it.
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
+            Try
             For intI = 0 To davCuenta.Count - 1
                 Try
                     strCtaContabTemp = davCuenta.Item(intI).Item("aCve").ToString.Trim
@@ -488,8 +489,10 @@ Partial Public Class frmCnt_AltaCtaContab
                     Actualiza_datos2()
                 End If
             Next intI
-            cnnBDCnt.Close()
-            cnnBDCnt.Dispose()
+            Finally
+                cnnBDCnt.Close()
+                cnnBDCnt.Dispose()
+            End Try
             Beep()
         End If
 
