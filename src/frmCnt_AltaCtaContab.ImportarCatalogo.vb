@@ -54,6 +54,7 @@ Partial Public Class frmCnt_AltaCtaContab
                                               "Confirmar...",
                                               "Alta de cuentas contables...", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
 
+                intAlt = 0
                 If Respuesta = MsgBoxResult.Yes Then
                     Registrar_Catalogo()
                 End If
@@ -86,6 +87,7 @@ Partial Public Class frmCnt_AltaCtaContab
 
     Private Sub Registrar_Catalogo()
         FileOpen(1, strTxt, OpenMode.Input)
+        Try
         intPriReg = 0
         intAlt = 0
         intMod = 0
@@ -117,7 +119,7 @@ Partial Public Class frmCnt_AltaCtaContab
                 intPriReg = 1
             Else
                 Dim strArr() As String = Nothing
-                strArr = Split(strLinea, ",")
+                strArr = Dividir_LineaCsv(strLinea)
 
                 Try
                     strCtaCnt = strArr(0).Trim()
@@ -295,6 +297,7 @@ Partial Public Class frmCnt_AltaCtaContab
                 End If
             End If
         Loop
+        Finally
         PBar1.Visible = False
 
         cnnBDCntCta.Close()
@@ -304,6 +307,7 @@ Partial Public Class frmCnt_AltaCtaContab
         cnnBDCnt3.Dispose()
 
         FileClose(1)
+        End Try
         strTipo = "A"
         strActividad = "Alta: Se importó catálogo  " + strTxt + "  con  " + intKont.ToString + " registros"
         Registra_seguridad()
@@ -396,7 +400,7 @@ Partial Public Class frmCnt_AltaCtaContab
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
         End Try
     End Sub
 
@@ -408,6 +412,18 @@ Partial Public Class frmCnt_AltaCtaContab
         PBar1.Value = 0
         PBar1.Step = 1
     End Sub
+
+    Private Function Dividir_LineaCsv(ByVal strTexto As String) As String()
+        Try
+            Using prsLinea As New Microsoft.VisualBasic.FileIO.TextFieldParser(New System.IO.StringReader(strTexto))
+                prsLinea.SetDelimiters(",")
+                prsLinea.HasFieldsEnclosedInQuotes = True
+                Return prsLinea.ReadFields()
+            End Using
+        Catch ex As Microsoft.VisualBasic.FileIO.MalformedLineException
+            Return Split(strTexto, ",")
+        End Try
+    End Function
 
 #End Region
 
@@ -453,6 +469,7 @@ Partial Public Class frmCnt_AltaCtaContab
                                                   "Confirmar...",
                                                   "Alta de cuentas contables...", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
 
+                    intAlt = 0
                     If Respuesta = MsgBoxResult.Yes Then
                         Alta_Catalogo()
                     End If
