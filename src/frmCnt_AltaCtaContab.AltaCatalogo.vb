@@ -18,6 +18,7 @@ Partial Public Class frmCnt_AltaCtaContab
         strStaUuidX = "N"
         'Abre Catalogo
         FileOpen(1, strTxt, OpenMode.Input)
+        Try
         intPriReg = 0
         intAlt = 0
         intMod = 0
@@ -42,7 +43,7 @@ Partial Public Class frmCnt_AltaCtaContab
                 intPriReg = 1
             Else
                 Dim arrDatos() As String
-                arrDatos = Split(strLinea, ",")
+                arrDatos = Dividir_LineaCsv(strLinea)
 
                 'Obtiene dato
                 Try
@@ -57,6 +58,10 @@ Partial Public Class frmCnt_AltaCtaContab
                     'Obtiene dato
                     Dim arrDatX() As String
                     arrDatX = Split(strCtaCnt, ".")
+                    ' A line with a segment longer than four digits is not a valid account and is skipped.
+                    For Each strSeg As String In arrDatX
+                        If Len(strSeg.Trim) > 4 Then Continue Do
+                    Next
                     strCtaContab = ""
                     Try
                         strCtaCntX = arrDatX(0).Trim
@@ -149,6 +154,7 @@ Partial Public Class frmCnt_AltaCtaContab
             End If
 
         Loop
+        Finally
         PBar1.Visible = False
         cnnBDCnt.Close()
         cnnBDCnt.Dispose()
@@ -156,6 +162,7 @@ Partial Public Class frmCnt_AltaCtaContab
         cnnBDCnt3.Dispose()
 
         FileClose(1)
+        End Try
         strTipo = "A"
         ' The audit entry reports only the number of added accounts, not the skipped ones.
         strActividad = "Alta: Se importó catálogo  " + strTxt + "  con  " + intAlt.ToString() + " registros"
@@ -168,7 +175,7 @@ Partial Public Class frmCnt_AltaCtaContab
 
     ''' <summary>
     ''' Sets bolExisteCnt for strCtaContab using the open cnnBDCnt; on error it shows the message
-    ''' and leaves bolExisteCnt False.
+    ''' and sets bolExisteCnt True so the account is not inserted again.
     ''' </summary>
     Private Sub Existe_CtaContab()
         Try
@@ -188,6 +195,7 @@ Partial Public Class frmCnt_AltaCtaContab
             End If
 
         Catch er As Exception
+            bolExisteCnt = True
             MessageBox.Show(er.Message.ToString)
         Finally
             'Libera recursos
@@ -195,7 +203,7 @@ Partial Public Class frmCnt_AltaCtaContab
             dapCuenta.Dispose()
             ' Closing the reader frees cnnBDCnt for the next row's lookup, because a connection
             ' without MARS allows only one open reader.
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
         End Try
     End Sub
 
