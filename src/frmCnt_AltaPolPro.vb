@@ -206,6 +206,7 @@ Public Class frmCnt_AltaPolPro
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             Inicializar_camposTxt()
             ActivarInactivar_campos(False)
+            txtPol.Enabled = True
             txtPol.Focus()
         End If
     End Sub
@@ -313,7 +314,7 @@ Public Class frmCnt_AltaPolPro
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If darPol IsNot Nothing Then darPol.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -325,6 +326,7 @@ Public Class frmCnt_AltaPolPro
     ''' </summary>
     Private Sub Leer_TipPol()
         bolExisteTipPol = False '---Se incializa la variable bandera
+        lblTipPol.Text = ""
         Try '---Leer el registro
             cnnBDCntTip.ConnectionString = modstrcnnBDCnt
             cnnBDCntTip.Open()
@@ -351,7 +353,7 @@ Public Class frmCnt_AltaPolPro
         Finally
             cmdTipPol.Dispose()
             dapTipPol.Dispose()
-            darTipPol.Close()
+            If darTipPol IsNot Nothing Then darTipPol.Close()
             cnnBDCntTip.Close()
             cnnBDCntTip.Dispose()
         End Try
@@ -450,14 +452,13 @@ Public Class frmCnt_AltaPolPro
                         & ", " & txtDesc.Text
                 Call Registra_seguridad()
 
+                ' Removes the CntPro rows for the same code, in its own Try after the template delete.
+                Call Borrar_reporteCdx()
             Catch exc As Exception
                 MessageBox.Show(exc.Message.ToString)
             Finally
                 dapPol.Dispose()
             End Try
-
-            ' Removes the CntPro rows for the same code, in its own Try after the template delete.
-            Call Borrar_reporteCdx()
         End If
 
         '---Inicializar todos los controles del formulario
@@ -484,7 +485,7 @@ Public Class frmCnt_AltaPolPro
 
     ''' <summary>
     ''' Runs whatever statement is in strDatos on cnnBDCnt, so callers must set strDatos first.
-    ''' Errors are shown here and not rethrown, so callers continue with their next step.
+    ''' Errors are rethrown, so callers show them and skip their next step.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -493,7 +494,7 @@ Public Class frmCnt_AltaPolPro
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
