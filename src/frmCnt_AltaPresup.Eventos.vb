@@ -93,6 +93,7 @@ Partial Public Class frmCnt_AltaPresup
                 Try
                     Call Proceso_grabar()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
 
             Case 10 'Cancelar
