@@ -57,6 +57,7 @@ Partial Public Class frmCnt_AltaPresup
             Beep()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            Exit Sub
         Finally
             dapCuenta.Dispose()
         End Try
@@ -172,9 +173,9 @@ Partial Public Class frmCnt_AltaPresup
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCdx.Dispose()
+            If cmdCdx IsNot Nothing Then cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If darCdx IsNot Nothing Then darCdx.Close()
             cnnBDCdx.Close()
             cnnBDCdx.Dispose()
         End Try
@@ -213,8 +214,7 @@ Partial Public Class frmCnt_AltaPresup
 
     ''' <summary>
     ''' This sets the connection string and opens cnnBDCnt itself, then closes and disposes it. Call
-    ''' it only while cnnBDCnt is closed. An error here is caught with no message, so the caller
-    ''' goes on to log and beep.
+    ''' it only while cnnBDCnt is closed. An error here is passed on to the caller.
     ''' </summary>
     Private Sub Actualiza_datos()
         Try
@@ -223,6 +223,7 @@ Partial Public Class frmCnt_AltaPresup
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
@@ -232,7 +233,7 @@ Partial Public Class frmCnt_AltaPresup
 
     ''' <summary>
     ''' This runs strDatos on cnnBDCnt as the caller left it, so the caller must open it first. An
-    ''' error shows a message and returns, so the caller's next step still runs.
+    ''' error shows a message and is then passed on to the caller.
     ''' </summary>
     Private Sub Actualiza_datos2()
         Try
@@ -240,6 +241,7 @@ Partial Public Class frmCnt_AltaPresup
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            Throw
         Finally
             cmdDatos.Dispose()
         End Try
@@ -258,8 +260,8 @@ Partial Public Class frmCnt_AltaPresup
 
     Private Sub Ejecuta_Proceso()
         'For available data view
-        strFilCta = "(" & "aCta" & " LIKE " & PreparaStr(Me.txtCta.Text & "*") & ")"
-        strFilNombre = "(" & "aNom" & " LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+        strFilCta = "(" & "aCta" & " LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(Me.txtCta.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
+        strFilNombre = "(" & "aNom" & " LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(Me.txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
         strFilBal = "(aRub = '1' OR aRub = '2' OR aRub = '3')"
         strFilRes = "(aRub = '4' OR aRub = '5')"
         strFiltro = ""
@@ -387,7 +389,7 @@ Partial Public Class frmCnt_AltaPresup
         Finally
             cmdCec.Dispose()
             dapCec.Dispose()
-            darCec.Close()
+            If darCec IsNot Nothing Then darCec.Close()
             cnnBDCec.Close()
             cnnBDCec.Dispose()
         End Try
@@ -413,7 +415,7 @@ Partial Public Class frmCnt_AltaPresup
         Finally
             cmdTrans.Dispose()
             dapTrans.Dispose()
-            darTrans.Close()
+            If darTrans IsNot Nothing Then darTrans.Close()
             cnnBDCntTrans.Close()
             cnnBDCntTrans.Dispose()
         End Try
