@@ -193,7 +193,7 @@ Partial Public Class frmCnt_AltaPresup
             Call Leer_CtaContable()
             If bolExisteCnt = True Then
                 Call Actualizar_Presupuestos()
-                intK = intK + 1
+                If bolExisteCnt = True Then intK = intK + 1
             Else
                 strPreAnual = Format(decPreAnu, "#,##0.00").ToString
 
@@ -232,15 +232,14 @@ Partial Public Class frmCnt_AltaPresup
     Private Sub Grabar_ErrLogMsg()
         ' Append mode, opened and closed per message, keeps earlier runs in the log.
         Dim objX2 As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(strTxt2, True)
-        ' WriteLine(String, Object) treats strMsgError as a composite format string, so a brace in
-        ' an account key or amount is read as a format item.
-        objX2.WriteLine(strMsgError, False)
+        ' strMsgError is written as plain text, so braces in an account key or amount are kept.
+        objX2.WriteLine(strMsgError)
         objX2.Close()
     End Sub
     Private Sub Actualizar_Presupuestos()
         'Va al SQL.
         Try
-            ' Exceptions are swallowed here, so Leer_Presupuesto still counts the line in intK.
+            ' A failure clears bolExisteCnt, so Leer_Presupuesto does not count the line in intK.
             ' Uses the connection opened by the caller.
             strCuenta = "UPDATE CntCat SET CntCat_PreAnu = " & PreparaStr(decPreAnu) & _
                         " WHERE CntCat_Clave = " & PreparaStr(strCtaContab)
@@ -249,6 +248,7 @@ Partial Public Class frmCnt_AltaPresup
             Call Actualiza_datos2()
 
         Catch expVec As Exception
+            bolExisteCnt = False
         Finally
             dapCuenta.Dispose()
         End Try
@@ -297,7 +297,11 @@ Partial Public Class frmCnt_AltaPresup
                                     ")"
                 dapCuenta.InsertCommand = New SqlCommand(strCta, cnnBDCnt)
                 strDatos = strCta
-                Call Actualiza_datos2()
+                Try
+                    Call Actualiza_datos2()
+                Catch expVec As Exception
+                    ' Actualiza_datos2 ya mostró el error; la conexión se cierra abajo.
+                End Try
 
             Case True
                 Try
@@ -359,7 +363,7 @@ Partial Public Class frmCnt_AltaPresup
             dapCta.Dispose()
             ' The reader is closed in Finally so the connection is free for the INSERT or UPDATE
             ' that follows, since a connection without MARS allows only one open reader.
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
         End Try
     End Sub
 
