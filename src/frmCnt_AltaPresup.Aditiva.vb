@@ -141,9 +141,9 @@ Partial Public Class frmCnt_AltaPresup
             'NULL
         Finally
             ' The reader is closed here so the connection can be closed by the caller.
-            cmdCtaAdi.Dispose()
+            If cmdCtaAdi IsNot Nothing Then cmdCtaAdi.Dispose()
             dapCtaAdi.Dispose()
-            darCtaAdi.Close()
+            If darCtaAdi IsNot Nothing Then darCtaAdi.Close()
         End Try
     End Sub
 
@@ -153,13 +153,16 @@ Partial Public Class frmCnt_AltaPresup
         cnnBDCntAdi.ConnectionString = modstrcnnBDCnt
         ' The connection must be open before Leer_CtaContabAdi runs its command.
         cnnBDCntAdi.Open()
+        Try
 
-        'LEE SI EXISTE ASIGNACION PARA EL C.C Y LA CTA CONTABLE
-        Leer_CtaContabAdi()
+            'LEE SI EXISTE ASIGNACION PARA EL C.C Y LA CTA CONTABLE
+            Leer_CtaContabAdi()
 
-        'SE CIERRA LA BASE DE DATOS
-        cnnBDCntAdi.Close()
-        cnnBDCntAdi.Dispose()
+        Finally
+            'SE CIERRA LA BASE DE DATOS
+            cnnBDCntAdi.Close()
+            cnnBDCntAdi.Dispose()
+        End Try
     End Sub
 
 End Class
