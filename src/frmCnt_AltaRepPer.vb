@@ -87,6 +87,7 @@ Public Class frmCnt_AltaRepPer
                     txtDesc.Focus()
 
                 Catch excT As Exception
+                    MessageBox.Show(excT.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 8
 
@@ -160,6 +161,7 @@ Public Class frmCnt_AltaRepPer
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             Inicializar_camposTxt()
             ActivarInactivar_campos(False)
+            txtRep.Enabled = True
             txtRep.Focus()
         End If
 
@@ -248,7 +250,7 @@ Public Class frmCnt_AltaRepPer
 
             cmdRepPer.Dispose()
             dapRepPer.Dispose()
-            darRepPer.Close()
+            If Not darRepPer Is Nothing Then darRepPer.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
 
@@ -275,6 +277,7 @@ Public Class frmCnt_AltaRepPer
                 dapRepPer.UpdateCommand = New SqlClient.SqlCommand(strRepPer, cnnBDCnt)
                 strDatos = strRepPer
                 Actualiza_datos()
+                If bolError = True Then Exit Try
 
                 'Registra seguridad
                 strTipo = "M"
@@ -298,6 +301,7 @@ Public Class frmCnt_AltaRepPer
                 dapRepPer.InsertCommand = New SqlClient.SqlCommand(strRepPer, cnnBDCnt)
                 strDatos = strRepPer
                 Actualiza_datos()
+                If bolError = True Then Exit Try
 
                 'Registra seguridad
                 strTipo = "A"
@@ -350,6 +354,7 @@ Public Class frmCnt_AltaRepPer
                 dapRepPer.DeleteCommand = New SqlClient.SqlCommand(strRepPer, cnnBDCnt)
                 strDatos = strRepPer
                 Actualiza_datos()
+                If bolError = True Then Exit Try
 
                 'Registra seguridad
                 strTipo = "B"
@@ -365,7 +370,7 @@ Public Class frmCnt_AltaRepPer
             End Try
 
             ' The detail rows in CntRep with the same code are removed after the title row.
-            Borrar_reporteCdx()
+            If bolError = False Then Borrar_reporteCdx()
 
         End If
 
@@ -402,6 +407,7 @@ Public Class frmCnt_AltaRepPer
 
         Try
 
+            bolError = False
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
 
@@ -409,6 +415,7 @@ Public Class frmCnt_AltaRepPer
             cmdDatos.ExecuteNonQuery()
 
         Catch excT As Exception
+            bolError = True
             MessageBox.Show(excT.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
