@@ -102,7 +102,7 @@ Public Class frmCnt_AltaSatCat
                         txtDesc.Focus()
                     End If
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
 
             Case 8  'Grabar
@@ -293,7 +293,7 @@ Public Class frmCnt_AltaSatCat
         Finally
             cmdCat.Dispose()
             dapCat.Dispose()
-            darCat.Close()
+            If Not darCat Is Nothing Then darCat.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -310,13 +310,13 @@ Public Class frmCnt_AltaSatCat
         End If
 
         'Actualiza status:
-        Select Case txtNiv.Text
+        Select Case txtNiv.Text.Trim
             Case "1" : strSta = "2"             'Total
             Case "2" : strSta = "3"             'Detalle
             Case ""
-                ' Len counts any padding spaces, so this is the length of the text as shown, not
-                ' of the trimmed code.
-                Select Case Len(txtCve.Text)
+                ' The padding spaces are trimmed, so this is the length of the code itself, not
+                ' of the text as shown.
+                Select Case Len(txtCve.Text.Trim)
                     Case 3 : strSta = "0"       'Grupo
                     Case 6 : strSta = "1"       'Afectable
                 End Select
@@ -336,8 +336,8 @@ Public Class frmCnt_AltaSatCat
                 'Actualiza seguridad
                 strTipo = "M"
                 ' strTipo and strActividad are set before Registra_seguridad runs. Actualiza_datos
-                ' catches its own errors, so this log entry is written even when the UPDATE
-                ' failed.
+                ' passes its errors on, so this log entry is written only when the UPDATE
+                ' succeeded.
                 strActividad = "Modificación: Catálogo Sat, " & txtCve.Text & ", " & _
                                 txtDesc.Text.Trim
                 Registra_seguridad()
@@ -428,7 +428,7 @@ Public Class frmCnt_AltaSatCat
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
@@ -469,7 +469,7 @@ Public Class frmCnt_AltaSatCat
         End If
 
         'Valida nivel
-        If txtNiv.Text > "2" Then
+        If txtNiv.Text.Trim <> "" And txtNiv.Text.Trim <> "1" And txtNiv.Text.Trim <> "2" Then
             Beep()
             ErrorProv.SetError(txtNiv, "Nivel inválido. Sólo se permite: espacio, 1 o 2")
             Return False
@@ -477,7 +477,7 @@ Public Class frmCnt_AltaSatCat
             ErrorProv.SetError(txtNiv, "")
         End If
         ' Only keys of 3 or 6 characters can be saved.
-        Select Case Len(txtCve.Text)
+        Select Case Len(txtCve.Text.Trim)
             Case 3, 6 : ErrorProv.SetError(txtCve, "")
             Case Else
                 Beep()
