@@ -82,7 +82,7 @@ Partial Public Class frmCnt_AltaSatMetPag
         '----------------------------------------------------------------------
         Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             ' The lookup form reports its choice through modClaveCat, and an empty value means
-            ' nothing was chosen. Exceptions in this branch are discarded with no message.
+            ' nothing was chosen. Exceptions in this branch are shown in a message.
             Case 2      'Consultas
                 Try
                     Dim res As New frmCnt_ConsultarMetPag      'Forma para consultas de métodos de pago
@@ -99,6 +99,7 @@ Partial Public Class frmCnt_AltaSatMetPag
                     Proceso_claveCat()                                  'Valida y procesa la clave
                     txtDesc.Focus()                                     'Establece el foco
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Case 8      'Almacena registro
                 Try
@@ -138,10 +139,14 @@ Partial Public Class frmCnt_AltaSatMetPag
                 ' The reload replaces the whole table with the fixed list in Alta_Catalogo. Codes
                 ' added or descriptions edited on this screen are lost.
                 If Respuesta = MsgBoxResult.Yes Then                            'Confirma actualización
-                    ' Borrar_Catalogo and the inserts report their errors in message boxes and
-                    ' return normally. The log entry and the completion message follow even if
-                    ' some rows were not written.
+                    ' Borrar_Catalogo and the inserts report their errors in message boxes. If the
+                    ' table was not emptied nothing more is done; otherwise the log entry and the
+                    ' completion message follow even if some rows were not written.
                     Borrar_Catalogo()                                           'Borra catalogo
+                    If bolError Then                                            'No se borró el catálogo
+                        txtCve.Focus()
+                        Exit Select
+                    End If
                     Alta_Catalogo()
                     ' Set just before Registra_seguridad so the log entry carries this type and
                     ' text.
@@ -308,7 +313,7 @@ Partial Public Class frmCnt_AltaSatMetPag
             '------------------------------------------------
             cmdCat.Dispose()
             dapCat.Dispose()
-            darCat.Close()
+            If darCat IsNot Nothing Then darCat.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -339,13 +344,14 @@ Partial Public Class frmCnt_AltaSatMetPag
                 parDatos = New SqlParameter() {New SqlParameter("@Des", ValorParam(txtDesc.Text)), _
                     New SqlParameter("@Cve", ValorParam(txtCve.Text))}
                 Actualiza_datos()                                       'Actualiza catalogos
+                If bolError Then Exit Try                               'No se actualizó el registro
                 strTipo = "M"                                           'Tipo: modificación, alta o baja
                 strActividad = "Modificación: Catálogo métodos de pago Sat, " & txtCve.Text & ", " & txtDesc.Text.Trim   'Describe brevemente la actividad
                 Registra_seguridad()                                    'Registra en tabla de bitácora
                 Beep()
             Else                                                        'Es registro nuevo se inserta
                 ' Actualiza_datos reports database errors in its own message box and returns
-                ' normally. The log entry and beep below run whether or not the row was written.
+                ' normally. The log entry and beep below run only if the row was written.
                 bolExisteCat = True                                     'Ya existe el registro
                 ' With no column list, the values must match the table's column order: key first,
                 ' then description.
@@ -355,6 +361,7 @@ Partial Public Class frmCnt_AltaSatMetPag
                 parDatos = New SqlParameter() {New SqlParameter("@Cve", ValorParam(txtCve.Text)), _
                     New SqlParameter("@Des", ValorParam(txtDesc.Text))}
                 Actualiza_datos()                                       'Ejecuta proceso
+                If bolError Then Exit Try                               'No se insertó el registro
                 strTipo = "A"                                           'Tipo: modificación, alta o baja
                 strActividad = "Alta: Catálogo métodos de pago Sat, " & txtCve.Text & ", " & txtDesc.Text.Trim  'Describe brevemente la actividad
                 Registra_seguridad()                                    'Registra en tabla de bitácora
@@ -487,6 +494,7 @@ Partial Public Class frmCnt_AltaSatMetPag
             strDatos = strCat           'Pasa variable a procedimiento
             parDatos = New SqlParameter() {New SqlParameter("@Cve", ValorParam(txtCve.Text))}
             Actualiza_datos()          'Actualiza catalogos
+            If bolError Then Exit Try                               'No se borró el registro
             strTipo = "B"                                           'Tipo: modificación, alta o baja
             strActividad = "Baja: método de pago Sat, " & txtCve.Text & ", " & txtDesc.Text.Trim  'Describe brevemente la actividad
             Registra_seguridad()                                    'Registra en tabla de bitácora
@@ -512,6 +520,7 @@ Partial Public Class frmCnt_AltaSatMetPag
         'Actualiza las tablas catálogo
         '----------------------------------------------------------
         Try
+            bolError = False                                    'Inicializa bandera de error
             cnnBDCnt.ConnectionString = modstrcnnBDCnt          'Contar con la conexión a la BD en su propiedad ConnectionString
             cnnBDCnt.Open()                                     'Abre la conexión
 
@@ -519,6 +528,7 @@ Partial Public Class frmCnt_AltaSatMetPag
             If Not parDatos Is Nothing Then cmdDatos.Parameters.AddRange(parDatos)
             cmdDatos.ExecuteNonQuery()                          'Actualiza catalogo
         Catch ex As Exception
+            bolError = True                                     'Indica error
             MessageBox.Show(ex.Message.ToString, "Error", _
                   MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
