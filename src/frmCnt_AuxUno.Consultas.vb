@@ -221,7 +221,9 @@ Partial Public Class frmCnt_AuxUno
         Finally
             cmdTipNat.Dispose()
             dapTipNat.Dispose()
-            darTipNat.Close()
+            If darTipNat IsNot Nothing Then
+                darTipNat.Close()
+            End If
             cnnBDCntTipNat.Close()
             cnnBDCntTipNat.Dispose()
         End Try
@@ -319,6 +321,9 @@ Partial Public Class frmCnt_AuxUno
                         decFin = Math.Abs(decIni) + decHab - decDeb
                         decI = Math.Abs(decIni)
                         decF = decFin
+                    Case Else
+                        decI = decIni
+                        decF = decFin
                 End Select
         End Select
 
@@ -382,28 +387,28 @@ Partial Public Class frmCnt_AuxUno
         strCtaContab = Mid(modCtaContab, 1, 4)
         strNomCta = "EXEC sp_NomMayor " & PreparaStr(strCtaContab)
         Leer_NomCta()
-        modNomCtaContab += strCtaM123.Trim
+        modNomCtaContab += Trim(strCtaM123)
         '
         If Len(modCtaContab) > 4 Then
             ' ** SubCta
             strCtaContab = Mid(modCtaContab, 1, 9)
             strNomCta = "EXEC sp_NomSub " & PreparaStr(strCtaContab)
             Leer_NomCta()
-            modNomCtaContab += ",  " & strCtaM123.Trim
+            modNomCtaContab += ",  " & Trim(strCtaM123)
             '
             If Len(modCtaContab) > 9 Then
                 ' ** SubSubCta
                 strCtaContab = Mid(modCtaContab, 1, 14)
                 strNomCta = "EXEC sp_NomSubSub " & PreparaStr(strCtaContab)
                 Leer_NomCta()
-                modNomCtaContab += ",  " & strCtaM123.Trim
+                modNomCtaContab += ",  " & Trim(strCtaM123)
                 '
                 If Len(modCtaContab) > 14 Then
                     ' ** SubSubSubCta
                     strCtaContab = Mid(modCtaContab, 1, 19)
                     strNomCta = "EXEC sp_NomSubSubSub " & PreparaStr(strCtaContab)
                     Leer_NomCta()
-                    modNomCtaContab += ",  " & strCtaM123.Trim
+                    modNomCtaContab += ",  " & Trim(strCtaM123)
                 End If
             End If
         End If
@@ -606,6 +611,7 @@ Partial Public Class frmCnt_AuxUno
         End Try
 
         Dim xmlArc As XmlTextWriter = New XmlTextWriter(mPathXml & modAno & "\Auxiliares\" & txtXml.Text.Trim & ".xml", System.Text.Encoding.UTF8)
+        Try
         xmlArc.Formatting = Formatting.Indented
         xmlArc.Indentation = 4
         xmlArc.WriteStartDocument()
@@ -760,12 +766,18 @@ Partial Public Class frmCnt_AuxUno
         ' ** Pasar a disco
         xmlArc.WriteEndDocument()
         xmlArc.Flush()
+        Catch ex As Exception
+            xmlArc.Close()
+            Kill(mPathXml & modAno & "\Auxiliares\" & txtXml.Text.Trim & ".xml")
+            Throw
+        Finally
         ' The file is complete on disk only after Close.
         xmlArc.Close()
 
         ' ** Cerramos cnnBDCntCdx
         cnnBDCntCdx.Close()
         cnnBDCntCdx.Dispose()
+        End Try
 
         ' ** Selecciona primer registro
         If grdPol.DataSource.Count > 0 Then
