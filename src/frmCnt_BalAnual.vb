@@ -60,6 +60,7 @@ Public Class frmCnt_BalAnual
     Private strCtaCnt1, strCtaCnt2, strCtaCnt3, strNumCta As String
     Private decSalIni, decDebe, decHaber, decSalFin As Decimal
     Private bLoad As Boolean = True
+    Private bolZipOk As Boolean = False
     Private ZipForge As New ComponentAce.Compression.ZipForge.ZipForge
     Private claRegSeg As New claseRegistraSeguridad()
 
@@ -153,6 +154,7 @@ Public Class frmCnt_BalAnual
                 End Try
                 grdCta.Focus()
             Case 6
+                If Bw1.IsBusy Then Exit Sub
                 intMax = davCta.Count
                 Parametros_ProgressBar()
                 btnCancelar.Visible = True
@@ -186,6 +188,7 @@ Public Class frmCnt_BalAnual
                     ' Compacta_Arch expects the .xml file that Crear_Xml has just written, in the
                     ' same folder and under the same name.
                     Compacta_Arch()
+                    If Not bolZipOk Then Exit Sub
                     Beep()
                     MessageBox.Show("Archivo: " & txtXml.Text.Trim() & ".zip,  creado en:" & vbCr & mPathXml & modAno & "\Balanzas", _
                                     "Fin de proceso...", _
@@ -368,15 +371,15 @@ Public Class frmCnt_BalAnual
         'Limite 1
         strCtaContab1 = txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text
         strCtaContab2 = txtCc1x.Text & " " & txtCc2x.Text & " " & txtCc3x.Text & " " & txtCc4x.Text
-        If Len(strCtaContab1) = 0 Then
+        If Len(strCtaContab1.Trim()) = 0 Then
             strCtaContab1 = "1"
         End If
-        If Len(strCtaContab2) = 0 Then
+        If Len(strCtaContab2.Trim()) = 0 Then
             strCtaContab2 = "9999 9999 9999 9999"
         End If
         ' txtNombre + "*" is never blank, so PreparaStr always quotes it and the name filter is a
         ' prefix match.
-        strFilNombre = "(aNom LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aNom LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
         strFilZro = "(aIni = " + PreparaStr(0) + " AND aDeb = " + PreparaStr(0) + " AND aHab = " + PreparaStr(0) + " AND aFin = " + PreparaStr(0) + ")"
         ' The range is compared as strings on the full key, so "1000 0001" falls after "1000" and
         ' before "1001".
@@ -467,6 +470,11 @@ Public Class frmCnt_BalAnual
             strValor = Replace(strValor, "'", "''")
             PreparaStr = "'" + strValor.Trim() + "'"
         End If
+    End Function
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
     End Function
 
     Private Sub Msg_Error()
@@ -1030,19 +1038,22 @@ Public Class frmCnt_BalAnual
         ' name, not the full path.
         strArchZip = mPathXml & modAno & "\Balanzas\"
         ChDir(strArchZip)
+        bolZipOk = False
         Try
-            ZipForge.FileName = txtXml.Text + ".zip"
+            ZipForge.FileName = txtXml.Text.Trim() + ".zip"
             ZipForge.OpenArchive(IO.FileMode.Create)
             ZipForge.BaseDir = strArchZip
-            ZipForge.AddFiles(txtXml.Text + ".xml")
+            ZipForge.AddFiles(txtXml.Text.Trim() + ".xml")
+            bolZipOk = True
         Catch ex As Exception
             MsgBox(ex.ToString())
         Finally
             ZipForge.CloseArchive()
         End Try
+        If Not bolZipOk Then Exit Sub
         Try
             ' After zipping, the loose .xml is deleted and only the .zip remains.
-            Kill(strArchZip + txtXml.Text + ".xml")
+            Kill(strArchZip + txtXml.Text.Trim() + ".xml")
         Catch ex As Exception
         End Try
     End Sub
