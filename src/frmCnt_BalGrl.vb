@@ -250,6 +250,7 @@ Public Class frmCnt_BalGrl
         ' and 4 is Graficar. Reordering the toolbar buttons changes which case runs.
         Select Case tbaPrincipal.Buttons.IndexOf(e.Button) 'DEBE SER COMO APARECEN EN LAS PROPIEDADES DEL TOOLBAR
             Case 2
+                If Bw1.IsBusy Then Exit Select
                 modRep = 14
                 modFecImp = dtpFecImp.Value.ToShortDateString
                 ' modFecSta is " " when printing with today's date and "f" for any other date.
@@ -278,6 +279,8 @@ Public Class frmCnt_BalGrl
 
                 ' RunWorkerAsync returns at once. The report form, the activity log and the
                 ' cleanup all happen in Bw1_RunWorkerCompleted.
+                cmbMes.Enabled = False
+                cmbAno.Enabled = False
                 Bw1.RunWorkerAsync()
 
             Case 4
@@ -304,6 +307,7 @@ Public Class frmCnt_BalGrl
                     Registra_seguridad()
 
                 Catch excN As Exception
+                    MessageBox.Show(excN.Message.ToString)
                 End Try
         End Select
 
@@ -594,7 +598,7 @@ Public Class frmCnt_BalGrl
                                 dr1("aNom1") = strNom
                         End Select
                     Case 1 'Suma horizontal.
-                        strFor1 = dr1("aFor1")
+                        strFor1 = Replace(dr1("aFor1"), " ", "")
                         ' The formula is four-character accounts joined by a single sign, so each
                         ' term takes 5 characters and the last takes 4. For "1101+1102-1103" (14
                         ' characters), intL = Fix((14-4)/5+1) = 3. The accounts start at positions
@@ -705,7 +709,7 @@ Public Class frmCnt_BalGrl
                         End Select
 
                     Case 1 'Suma horizontal.
-                        strFor2 = dr1("aFor2")
+                        strFor2 = Replace(dr1("aFor2"), " ", "")
                         intL = Fix((Len(strFor2.Trim) - 4) / 5 + 1)
                         decSum = 0
                         For intJ = 1 To intL
@@ -807,12 +811,14 @@ Public Class frmCnt_BalGrl
 
     ''' <summary>
     ''' Busca_Tot takes its inputs from strCtaX, intM and strMesOpe, and returns strCta, strNom and
-    ''' decTot. cnnBDCntTot must be open. If no row comes back, the error is shown and decTot and
-    ''' strNom keep their previous values.
+    ''' decTot. cnnBDCntTot must be open. If no row comes back, the error is shown and decTot is 0
+    ''' and strNom is empty.
     ''' </summary>
     Private Sub Busca_Tot()
 
         Try
+            decTot = 0
+            strNom = ""
             dasTot.Clear()
             ' The Integer intM is converted to "1" or "-1" when it is passed to PreparaStr.
             strTot = "EXEC sp_BalGrlRubCta " & PreparaStr(strCtaX) & "," & PreparaStr(strMesOpe) & "," & PreparaStr(intM)
@@ -1224,7 +1230,7 @@ Public Class frmCnt_BalGrl
                             dr1("aNom1") = strNom
                     End Select
                 Case 1 'Suma horizontal.
-                    strFor1 = dr1("aFor1")
+                    strFor1 = Replace(dr1("aFor1"), " ", "")
                     intL = Fix((Len(strFor1.Trim) - 4) / 5 + 1)
                     decSum = 0
                     For intJ = 1 To intL
@@ -1312,7 +1318,7 @@ Public Class frmCnt_BalGrl
                             dr1("aNom2") = strNom
                     End Select
                 Case 1 'Suma horizontal.
-                    strFor2 = dr1("aFor2")
+                    strFor2 = Replace(dr1("aFor2"), " ", "")
                     intL = Fix((Len(strFor2.Trim) - 4) / 5 + 1)
                     decSum = 0
                     For intJ = 1 To intL
@@ -1473,6 +1479,8 @@ Public Class frmCnt_BalGrl
         End If
 
         PBar1.Value = 0
+        cmbMes.Enabled = True
+        cmbAno.Enabled = True
     End Sub
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
