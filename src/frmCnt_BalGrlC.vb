@@ -206,6 +206,7 @@ Public Class frmCnt_BalGrlC
     End Sub
 
     Private Sub tbaPrincipal_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbaPrincipal.ButtonClick
+        If Bw1.IsBusy Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         ' The shared month, month name and year are switched to the combo selection for this click
         ' and restored at the end. The worker started in case 6 reads strMesOpe, not modMesOpe, so
@@ -263,6 +264,7 @@ Public Class frmCnt_BalGrlC
 
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
 
 
@@ -274,7 +276,7 @@ Public Class frmCnt_BalGrlC
                 Calcular_decRes()
                 davCdxBG = New DataView
                 davCdxBG = dasCdxBG.Tables("tblGrid").DefaultView
-                grdCdx.DataSource = davCdxBG
+                grdCdx.DataSource = Nothing
                 ' Calcular_decRes hid the progress bar, so it is set up again here with one step
                 ' per layout row.
                 intMax = davCdxBG.Count
@@ -282,6 +284,7 @@ Public Class frmCnt_BalGrlC
                 btnCancelar.Visible = True
                 Bw1.WorkerReportsProgress = True
                 Bw1.WorkerSupportsCancellation = True
+                cmbMes.Enabled = False
                 Bw1.RunWorkerAsync()
         End Select
         modMesOpe = strMesOpeA
@@ -439,7 +442,7 @@ Public Class frmCnt_BalGrlC
                                 dr1("aNom1") = strNom
                         End Select
                     Case 1 '|| Si es primera especifica SUBTOTAL
-                        strFor1 = dr1("aFor1")
+                        strFor1 = Replace(dr1("aFor1"), " ", "")
                         ' The formula layout is the same as in Calcular_resultados: four-character
                         ' codes, each joined to the next by one sign character.
                         intL = Fix((Len(strFor1.Trim) - 4) / 5 + 1)
@@ -523,7 +526,7 @@ Public Class frmCnt_BalGrlC
                                 dr1("aNom2") = strNom
                         End Select
                     Case 1 '|| Si es SUBTOTAL
-                        strFor2 = dr1("aFor2")
+                        strFor2 = Replace(dr1("aFor2"), " ", "")
                         intL = Fix((Len(strFor2.Trim) - 4) / 5 + 1)
                         decSum = 0
                         For intJ = 1 To intL
@@ -618,12 +621,14 @@ Public Class frmCnt_BalGrlC
     ''' <summary>
     ''' Reads strCtaX, strMesOpe and intM, and sets strCta, strNom and decTot from the first row of
     ''' sp_BalGrlRubCta. The caller must have cnnBDCntTot open. When no row comes back, a message is
-    ''' shown and strNom and decTot keep the values of the previous call.
+    ''' shown and strNom and decTot are left blank and 0.
     ''' </summary>
     Private Sub Busca_Tot()
 
         Try
             dasTot.Clear()
+            strNom = ""
+            decTot = 0
             strTot = "EXEC sp_BalGrlRubCta " & PreparaStr(strCtaX) & "," & PreparaStr(strMesOpe) & "," & PreparaStr(intM)
             dapTot.SelectCommand = New SqlCommand(strTot, cnnBDCntTot)
             dapTot.Fill(dasTot, "tblTot")
@@ -905,7 +910,7 @@ Public Class frmCnt_BalGrlC
                 Case 1 '|| Si es SUBTOTAL
                     ' This read has no fallback. A null aFor1 throws, and the outer handler then
                     ' skips column 2 of this row as well.
-                    strFor1 = dr1("aFor1")
+                    strFor1 = Replace(dr1("aFor1"), " ", "")
                     ' aFor1 holds four-character account codes joined by one sign character. For
                     ' "1101+1102-2101" the length is 14, and (14-4)/5+1 gives 3 terms. Term j
                     ' starts at 5*(j-1)+1, and its sign sits just before it at 5*(j-1).
@@ -1004,7 +1009,7 @@ Public Class frmCnt_BalGrlC
                     End Select
 
                 Case 1 '|| Si es SUBTOTAL
-                    strFor2 = dr1("aFor2")
+                    strFor2 = Replace(dr1("aFor2"), " ", "")
                     intL = Fix((Len(strFor2.Trim) - 4) / 5 + 1)
                     decSum = 0
                     For intJ = 1 To intL
@@ -1091,6 +1096,8 @@ Public Class frmCnt_BalGrlC
             End If
         End If
         PBar1.Value = 0
+        grdCdx.DataSource = davCdxBG
+        cmbMes.Enabled = True
 
     End Sub
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
