@@ -325,7 +325,7 @@ Public Class frmCnt_ConsultaPol
                             End Try
                         End If
                         strTipo = "R"
-                        strActividad = "Reporte: Póliza " & strClave & ", " & modFechaPol
+                        strActividad = "Reporte: Póliza " & modClavePol & ", " & modFechaPol
                         Registra_seguridad()
                     Catch ex As Exception
                     End Try
@@ -377,11 +377,11 @@ Public Class frmCnt_ConsultaPol
                         grdPol.CurrentRowIndex = 0
                     End If
                     modStaExhRep = modStaExhRepAnt
-                End If
 
-                strTipo = "R"
-                strActividad = "Reporte: Todas las pólizas del " & dtpFechaIni.Value.ToShortDateString & " al " & dtpFechaFin.Value.ToShortDateString & ".  " & txtNombre.Text.Trim
-                Registra_seguridad()
+                    strTipo = "R"
+                    strActividad = "Reporte: Todas las pólizas del " & dtpFechaIni.Value.ToShortDateString & " al " & dtpFechaFin.Value.ToShortDateString & ".  " & txtNombre.Text.Trim
+                    Registra_seguridad()
+                End If
                 Cursor.Current = Cursors.Default
         End Select
     End Sub
@@ -505,10 +505,10 @@ Public Class frmCnt_ConsultaPol
         Select Case chkDes.Checked
             Case Is = False
                 ' Búsqueda por VarValor
-                strFilNombre = "(" & "aPol" & " LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+                strFilNombre = "(" & "aPol" & " LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
             Case bol1
                 ' Búsqueda por Descripción
-                strFilNombre = "(" & "aDescPol" & " LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+                strFilNombre = "(" & "aDescPol" & " LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
         End Select
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
@@ -786,7 +786,7 @@ Public Class frmCnt_ConsultaPol
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If Not darPol Is Nothing Then darPol.Close()
             cnnBDCntPol.Close()
             cnnBDCntPol.Dispose()
         End Try
@@ -851,7 +851,7 @@ Public Class frmCnt_ConsultaPol
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If Not darCnt Is Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1059,6 +1059,15 @@ Public Class frmCnt_ConsultaPol
     Private Sub Leer_Emp()
         Try
             bolExisteEmp = False
+            strNom = ""
+            strPat = ""
+            strMat = ""
+            strCveCla = ""
+            strNomCla = ""
+            strCveDep = ""
+            strNomDep = ""
+            strCvePue = ""
+            strNomPue = ""
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = " & PreparaStr(strClave)
             cmdEmp = New SqlCommand(strEmp, cnnBDNomEmp)
             dapEmp.SelectCommand = New SqlCommand(strEmp, cnnBDNomEmp)
@@ -1151,7 +1160,7 @@ Public Class frmCnt_ConsultaPol
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
         End Try
     End Sub
     ''' <summary>
@@ -1181,7 +1190,7 @@ Public Class frmCnt_ConsultaPol
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
-            darDep.Close()
+            If Not darDep Is Nothing Then darDep.Close()
         End Try
     End Sub
     Private Sub Leer_Cla()
@@ -1207,7 +1216,7 @@ Public Class frmCnt_ConsultaPol
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
-            darCla.Close()
+            If Not darCla Is Nothing Then darCla.Close()
         End Try
     End Sub
     Private Sub Leer_Pue()
@@ -1238,7 +1247,7 @@ Public Class frmCnt_ConsultaPol
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
-            darPue.Close()
+            If Not darPue Is Nothing Then darPue.Close()
         End Try
     End Sub
     ''' <summary>
@@ -1274,7 +1283,7 @@ Public Class frmCnt_ConsultaPol
         Finally
             cmdTim.Dispose()
             dapTim.Dispose()
-            darTim.Close()
+            If Not darTim Is Nothing Then darTim.Close()
         End Try
     End Sub
     ''' <summary>
@@ -1316,7 +1325,7 @@ Public Class frmCnt_ConsultaPol
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If Not darPol Is Nothing Then darPol.Close()
             cnnBDNom.Close()
             cnnBDNom.Dispose()
         End Try
