@@ -123,7 +123,7 @@ Public Class frmCnt_ConsultaPolPro
 
     Private Sub Ejecuta_Proceso()
         'Ejecuta los filtros.
-        strFilNombre = "(" & "aTit" & " LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(" & "aTit" & " LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
 
         strFiltro = ""
 
@@ -208,6 +208,11 @@ Public Class frmCnt_ConsultaPolPro
         ' Quotes are doubled to keep the filter literal valid: d'a becomes 'd''a'.
         strValor = Replace(strValor, "'", "''")
         Return "'" & strValor.Trim & "'"
+    End Function
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
     End Function
 
 #End Region
