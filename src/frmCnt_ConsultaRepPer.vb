@@ -91,7 +91,7 @@ Public Class frmCnt_ConsultaRepPer
                     Registra_seguridad()
 
                 Catch ex As Exception
-
+                    MessageBox.Show("Error al imprimir: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 End Try
                 Cursor.Current = Cursors.Default
 
@@ -132,7 +132,7 @@ Public Class frmCnt_ConsultaRepPer
 
     Private Sub Ejecuta_Proceso()
         'Obtiene el valor del Filtro
-        strFilNombre = "(aTit LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aTit LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
 
         ' Empty text means no filter; otherwise a prefix match, e.g. "O'B" gives (aTit LIKE
         ' 'O''B*').
@@ -206,6 +206,11 @@ Public Class frmCnt_ConsultaRepPer
     Private Sub Inicializar_filtros()
         txtNombre.Text = ""
     End Sub
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
+    End Function
 
     Private Function PreparaStr(ByVal strValor As String) As String
         'Si el valor = "" regresa el texto "NULL"
