@@ -72,6 +72,7 @@ Partial Public Class frmCnt_ConsultaTipPol
                     strActividad = "Reporte: Tipos de póliza."
                     Registra_seguridad()
                 Catch ErrObj As Exception
+                    MessageBox.Show("Error al imprimir reporte: " & ErrObj.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
                 Cursor.Current = Cursors.Default
@@ -105,7 +106,7 @@ Partial Public Class frmCnt_ConsultaTipPol
     Private Sub Ejecuta_Proceso()
         ' Prefix match on the description. For example, "ab" becomes (aNom LIKE 'ab*') and a quote
         ' is doubled.
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
 
         strFiltro = ""
         ' Empty text clears the filter and shows every row.
