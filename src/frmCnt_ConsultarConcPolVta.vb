@@ -128,7 +128,7 @@ Partial Public Class frmCnt_ConsultarConcPolVta
     Private Sub Ejecuta_Proceso()
         ' A prefix match on the name. Typing Ven gives (aNom LIKE 'Ven*'), and PreparaStr doubles
         ' any apostrophe.
-        strFilNombre = "(aNom LIKE " & PreparaStr(Me.txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(Me.txtNombre.Text) & "*") & ")"
         strFiltro = ""
 
         If txtNombre.Text <> "" Then strFiltro = strFilNombre
@@ -249,6 +249,11 @@ Partial Public Class frmCnt_ConsultarConcPolVta
 
         'Regresa valor del campo
         Return "'" & strValor.Trim & "'"
+    End Function
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
     End Function
 
 End Class
