@@ -186,8 +186,8 @@ Public Class frmCnt_ConsultarCtasDiot
     Private Sub Ejecuta_Proceso()
         ' The "*" makes this a prefix match, so 105 becomes (aCta LIKE '105*'). It is only used
         ' when the box is not empty.
-        strFilCta = "(aCta LIKE " & PreparaStr(txtCta.Text & "*") & ")"
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilCta = "(aCta LIKE " & PreparaStr(EscapaLike(txtCta.Text) & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         ' aTip is compared as a quoted string, so index 1 gives (aTip = '1').
         strFilTip = "(aTip = " & PreparaStr(cmbMay.SelectedIndex.ToString) & ")"
 
@@ -301,6 +301,11 @@ Public Class frmCnt_ConsultarCtasDiot
             strValor = Replace(strValor, "'", "''")
             Return ("'" & strValor.Trim & "'")
         End If
+    End Function
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
     End Function
 End Class
 End Namespace
