@@ -181,7 +181,7 @@ Public Class frmCnt_ConsultarFolFis
                         txtFol.Focus()
                     Else
                         MessageBox.Show("No se localizó ningún documento XML asignado.", _
-                                        "Fin de proceso...", MessageBoxButtons.AbortRetryIgnore, MessageBoxIcon.Exclamation)
+                                                        "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
             Case 8
@@ -236,14 +236,18 @@ Public Class frmCnt_ConsultarFolFis
         End If
         cnnBDCnt2.Close()
         cnnBDCnt2.Dispose()
-        ' Reloads the list so moved files drop out of the grid.
+        ' Reloads the list so moved files drop out of the grid. The reload recounts intKont, so
+        ' the moved count is restored afterwards.
+        Dim intMov As Integer = intKont
         Iniciar_Forma()
         Inicializa_Filtros()
+        intKont = intMov
     End Sub
 
     Private Sub Inicia_Proceso()
         Iniciar_Forma()
         Inicializa_Filtros()
+        ListBox1.Items.Clear()
         Cargar_ListBox()
         Carga_Cdx()
         Cargar_vista()
@@ -275,7 +279,7 @@ Public Class frmCnt_ConsultarFolFis
             dapCdx2.Dispose()
             ' Closed on every call because the next command on the same connection cannot run
             ' while a reader is still open on it.
-            darCdx2.Close()
+            If darCdx2 IsNot Nothing Then darCdx2.Close()
         End Try
     End Sub
 
@@ -466,6 +470,7 @@ Public Class frmCnt_ConsultarFolFis
         End Try
         'verifica version del xml
         bolVer = False
+        strUuid = ""
         Try
             strVersion = Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("version").Value
             bolVer = True
@@ -482,8 +487,8 @@ Public Class frmCnt_ConsultarFolFis
                 bolVer = False
             End Try
         End If
-        ' A file that failed to load, or any version other than these, exits here and leaves every
-        ' str field as the previous document set it.
+        ' A file that failed to load, or any version other than these, keeps strUuid cleared, so
+        ' Registrar_EnGrid logs it. Every other str field keeps the previous values.
         If bolVer = False Then Exit Sub
         Select Case strVersion
             Case "3.2"
@@ -645,9 +650,9 @@ Public Class frmCnt_ConsultarFolFis
                 Nds = Doc.SelectNodes("/cfdi:Comprobante/cfdi:Impuestos/cfdi:Traslados/cfdi:Traslado", Mgr)
                 For Each NdT In Nds
                     ' Transfers with Impuesto "002" are added up. For example, two of 160.00 and
-                    ' 80.00 give decImp 240 and strIva "240.00". A Traslado without Impuesto or
-                    ' Importe throws out of this sub, since this loop has no Try.
-                    If NdT.Attributes.GetNamedItem("Impuesto").Value = "002" Then
+                    ' 80.00 give decImp 240 and strIva "240.00". An exempt one without Importe is
+                    ' skipped. A Traslado without Impuesto throws out of this sub, since this loop has no Try.
+                    If NdT.Attributes.GetNamedItem("Impuesto").Value = "002" AndAlso NdT.Attributes.GetNamedItem("Importe") IsNot Nothing Then
                         decImp += CDec(NdT.Attributes.GetNamedItem("Importe").Value)
                     End If
                 Next NdT
@@ -664,31 +669,32 @@ Public Class frmCnt_ConsultarFolFis
                     strTot = "0.00"
                 End Try
                 Try
-                    strNomImp = Doc.GetElementsByTagName("cfdi:Retencion")(0).Attributes.GetNamedItem("Impuesto").Value
+                    Nds = Doc.SelectNodes("/cfdi:Comprobante/cfdi:Impuestos/cfdi:Retenciones/cfdi:Retencion", Mgr)
+                    strNomImp = Nds(0).Attributes.GetNamedItem("Impuesto").Value
                 Catch ex As Exception
                     strNomImp = ""
                 End Try
-                ' When the first Retencion's Impuesto is not "IVA", it is read as ISR and the
-                ' second one as IVA.
-                If strNomImp = "IVA" Then
+                ' Only the document-level Retenciones are read. When the first one's Impuesto is
+                ' not "002" (IVA), it is read as ISR and the second one as IVA.
+                If strNomImp = "002" Then
                     Try
-                        strIvaRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(0).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(Nds(0).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try
                     Try
-                        strIsrRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(1).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(Nds(1).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                 Else
                     Try
-                        strIsrRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(0).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(Nds(0).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                     Try
-                        strIvaRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(1).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(Nds(1).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try
@@ -746,6 +752,10 @@ Public Class frmCnt_ConsultarFolFis
                 If Not (System.IO.Directory.Exists(strDir)) Then
                     System.IO.Directory.CreateDirectory(strDir)
                 End If
+                strDir = Mid(CurDir(), 1, 2) & "\SierraDocs\FE\Compras\CfdRe\" & modAno
+                If Not (System.IO.Directory.Exists(strDir)) Then
+                    System.IO.Directory.CreateDirectory(strDir)
+                End If
                 strDir = Mid(CurDir(), 1, 2) & "\SierraDocs\FE\Ventas\"
                 If Not (System.IO.Directory.Exists(strDir)) Then
                     System.IO.Directory.CreateDirectory(strDir)
@@ -792,6 +802,10 @@ Public Class frmCnt_ConsultarFolFis
                     System.IO.Directory.CreateDirectory(strDir)
                 End If
                 strDir = "\\" & modNomSvrSql & "\c\SierraDocs\FE\Compras\Cfd\" & modAno & "\Xml"
+                If Not (System.IO.Directory.Exists(strDir)) Then
+                    System.IO.Directory.CreateDirectory(strDir)
+                End If
+                strDir = "\\" & modNomSvrSql & "\c\SierraDocs\FE\Compras\CfdRe\" & modAno
                 If Not (System.IO.Directory.Exists(strDir)) Then
                     System.IO.Directory.CreateDirectory(strDir)
                 End If
@@ -977,18 +991,18 @@ Public Class frmCnt_ConsultarFolFis
         Dim bolUuid As Boolean = True
         ' Each box becomes a prefix LIKE, and DataView LIKE ignores case by default. For example,
         ' txtRfc "AAA" gives "(aRfc LIKE 'AAA*')".
-        strFilSer = "(aSer LIKE " & PreparaStr(txtSer.Text & "*") & ")"
+        strFilSer = "(aSer LIKE " & PreparaStr(EscapaLike(txtSer.Text) & "*") & ")"
         Select Case chkUuid.Checked
             ' Each Case expression is evaluated and then compared with Checked. With bolUuid True,
             ' "bolUuid = False" is False and "bolUuid = True" is True, so unchecked filters by
             ' folio and checked filters by UUID.
             Case bolUuid = False
-                strFilFol = "(aFol LIKE " & PreparaStr(txtFol.Text & "*") & ")"
+                strFilFol = "(aFol LIKE " & PreparaStr(EscapaLike(txtFol.Text) & "*") & ")"
             Case bolUuid = True
-                strFilFol = "(aUuid LIKE " & PreparaStr(txtFol.Text & "*") & ")"
+                strFilFol = "(aUuid LIKE " & PreparaStr(EscapaLike(txtFol.Text) & "*") & ")"
         End Select
-        strFilRfc = "(aRfc LIKE " & PreparaStr(txtRfc.Text & "*") & ")"
-        strFilNom = "(aNom LIKE " & PreparaStr(txtNom.Text & "*") & ")"
+        strFilRfc = "(aRfc LIKE " & PreparaStr(EscapaLike(txtRfc.Text) & "*") & ")"
+        strFilNom = "(aNom LIKE " & PreparaStr(EscapaLike(txtNom.Text) & "*") & ")"
         strFiltro = ""
         ' Only non-empty boxes join the filter, linked with AND. All boxes empty gives "", which
         ' shows every row.
@@ -1045,6 +1059,11 @@ Public Class frmCnt_ConsultarFolFis
         Return "'" & strValor.Trim & "'"
     End Function
 
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
+    End Function
+
     Private Sub Parametros_ProgressBar()
         PBar1.Visible = True
         PBar1.Minimum = 0
@@ -1092,17 +1111,17 @@ Public Class frmCnt_ConsultarFolFis
         ' unchanged.
         Dim strUuid, strRfcEmi, strRfcRec, strTotal, strUrl As String
         Dim acuseCancelacion As TeldeLio.ValidarXml.Acuse
-        Dim cliente As TeldeLio.ValidarXml.ConsultaCFDIServiceClient
+        Dim cliente As TeldeLio.ValidarXml.ConsultaCFDIServiceClient = Nothing
         Try
             cliente = New TeldeLio.ValidarXml.ConsultaCFDIServiceClient
             acuseCancelacion = New TeldeLio.ValidarXml.Acuse
             domDoc.Load(xmlFileName)
-            ' Reads the lower-case attribute names "rfc" and "total". A document without them
-            ' raises here, and the exception text is shown instead of a status.
-            strRfcEmi = domDoc.GetElementsByTagName("cfdi:Emisor")(0).Attributes.GetNamedItem("rfc").Value
-            strRfcRec = domDoc.GetElementsByTagName("cfdi:Receptor")(0).Attributes.GetNamedItem("rfc").Value
+            ' Reads "rfc" and "total", or the capitalized "Rfc" and "Total" of 3.3/4.0. A document
+            ' without them raises here, and the exception text is shown instead of a status.
+            strRfcEmi = If(domDoc.GetElementsByTagName("cfdi:Emisor")(0).Attributes.GetNamedItem("rfc"), domDoc.GetElementsByTagName("cfdi:Emisor")(0).Attributes.GetNamedItem("Rfc")).Value
+            strRfcRec = If(domDoc.GetElementsByTagName("cfdi:Receptor")(0).Attributes.GetNamedItem("rfc"), domDoc.GetElementsByTagName("cfdi:Receptor")(0).Attributes.GetNamedItem("Rfc")).Value
             strUuid = domDoc.GetElementsByTagName("tfd:TimbreFiscalDigital")(0).Attributes.GetNamedItem("UUID").Value
-            strTotal = domDoc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("total").Value
+            strTotal = If(domDoc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("total"), domDoc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("Total")).Value
             ' Gives, for example, "?re=AAA010101AAA&rr=XAXX010101000&tt=1160.00&id=" followed by
             ' the UUID. Values are placed as read, without encoding.
             strUrl = "?re=" & strRfcEmi & "&rr=" & strRfcRec & "&tt=" & strTotal & "&id=" & strUuid
@@ -1125,6 +1144,13 @@ Public Class frmCnt_ConsultarFolFis
             Beep()
             MessageBox.Show(strMensaje, "Resultado de Validación...", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
+            If cliente IsNot Nothing Then
+                Try
+                    cliente.Close()
+                Catch ex As Exception
+                    cliente.Abort()
+                End Try
+            End If
         End Try
     End Sub
 
