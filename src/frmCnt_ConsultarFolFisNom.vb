@@ -135,7 +135,7 @@ Public Class frmCnt_ConsultarFolFisNom
                         txtFol.Focus()
                     Else
                         MessageBox.Show("No se localizó ningún documento XML asignado.", "Fin de proceso...", _
-                                                     MessageBoxButtons.AbortRetryIgnore, MessageBoxIcon.Exclamation)
+                                                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
             Case 8
@@ -195,14 +195,17 @@ Public Class frmCnt_ConsultarFolFisNom
         cnnBDCnt2.Close()
         cnnBDCnt2.Dispose()
         ' Reloads the grid so the moved files drop out of the list.
+        Dim intMov As Integer = intKont
         Iniciar_Forma()
 
         Inicializa_Filtros()
+        intKont = intMov
     End Sub
 
     Private Sub Inicia_Proceso()
         Iniciar_Forma()
         Inicializa_Filtros()
+        ListBox1.Items.Clear()
         Cargar_ListBox()
         Carga_Cdx()
         Cargar_vista()
@@ -238,7 +241,7 @@ Public Class frmCnt_ConsultarFolFisNom
             dapCdx2.Dispose()
             ' The reader must be closed before the next row's command runs, because every row
             ' reuses the same open connection.
-            darCdx2.Close()
+            If darCdx2 IsNot Nothing Then darCdx2.Close()
         End Try
     End Sub
 
@@ -424,6 +427,7 @@ Public Class frmCnt_ConsultarFolFisNom
         Catch ex As Exception
         End Try
         bolVer = False
+        strUuid = ""
         Try
             strVersion = documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("version").Value
             bolVer = True
@@ -438,7 +442,8 @@ Public Class frmCnt_ConsultarFolFisNom
                 bolVer = False
             End Try
         End If
-        ' Returning here leaves every str field with the values of the previously read file.
+        ' Returning here leaves every other str field with the values of the previously read file;
+        ' the blank UUID sends the file to the error list.
         If Not bolVer Then
             Exit Sub
         End If
@@ -943,10 +948,10 @@ Public Class frmCnt_ConsultarFolFisNom
     Private Sub Ejecuta_Proceso()
         ' Each box becomes a prefix match in RowFilter syntax, so the RFC AB gives (aRfc LIKE
         ' 'AB*'). Empty boxes are left out and the rest are joined with AND.
-        strFilSer = "(aSer LIKE " & PreparaStr(txtSer.Text & "*") & ")"
-        strFilFol = "(aFol LIKE " & PreparaStr(txtFol.Text & "*") & ")"
-        strFilRfc = "(aRfc LIKE " & PreparaStr(txtRfc.Text & "*") & ")"
-        strFilNom = "(aNom LIKE " & PreparaStr(txtNom.Text & "*") & ")"
+        strFilSer = "(aSer LIKE " & PreparaStr(EscapaLike(txtSer.Text) & "*") & ")"
+        strFilFol = "(aFol LIKE " & PreparaStr(EscapaLike(txtFol.Text) & "*") & ")"
+        strFilRfc = "(aRfc LIKE " & PreparaStr(EscapaLike(txtRfc.Text) & "*") & ")"
+        strFilNom = "(aNom LIKE " & PreparaStr(EscapaLike(txtNom.Text) & "*") & ")"
         strFiltro = ""
         If txtSer.Text <> "" Then
             strFiltro = strFilSer
@@ -1015,6 +1020,11 @@ Public Class frmCnt_ConsultarFolFisNom
         txtNom.Text = ""
     End Sub
 
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
+    End Function
+
     Private Function PreparaStr(ByVal strValor As String) As String
         Dim strRetVal As String
         Dim strApostrofe As String
@@ -1076,12 +1086,12 @@ Public Class frmCnt_ConsultarFolFisNom
     End Sub
 
     ''' <summary>
-    ''' Asks the tax authority's query service for the status of the file. The attribute names are
-    ''' the lowercase 3.2 ones; when one is absent, reading .Value throws and the outer Catch shows
-    ''' the message.
+    ''' Asks the tax authority's query service for the status of the file. The lowercase 3.2
+    ''' attribute names are tried first, then the capitalized 3.3 ones; when both are absent,
+    ''' reading .Value throws and the outer Catch shows the message.
     ''' </summary>
     Sub RevisarCFDI(ByVal xmlFileName As String)
-        Dim micliente As ValidarXml.ConsultaCFDIServiceClient
+        Dim micliente As ValidarXml.ConsultaCFDIServiceClient = Nothing
         Dim MiAcuse As ValidarXml.Acuse
         Dim documentoXML As New XmlDocument
         Dim folioFiscal As String
@@ -1097,10 +1107,10 @@ Public Class frmCnt_ConsultarFolFisNom
             ''usa el timbre fiscal
             documentoXML.XmlResolver = Nothing
             documentoXML.Load(xmlFileName)
-            rfcEmisor = documentoXML.GetElementsByTagName("cfdi:Emisor").Item(0).Attributes("rfc").Value
-            rfcReceptor = documentoXML.GetElementsByTagName("cfdi:Receptor").Item(0).Attributes("rfc").Value
+            rfcEmisor = If(documentoXML.GetElementsByTagName("cfdi:Emisor").Item(0).Attributes("rfc"), documentoXML.GetElementsByTagName("cfdi:Emisor").Item(0).Attributes("Rfc")).Value
+            rfcReceptor = If(documentoXML.GetElementsByTagName("cfdi:Receptor").Item(0).Attributes("rfc"), documentoXML.GetElementsByTagName("cfdi:Receptor").Item(0).Attributes("Rfc")).Value
             folioFiscal = documentoXML.GetElementsByTagName("tfd:TimbreFiscalDigital").Item(0).Attributes("UUID").Value
-            total = documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("total").Value
+            total = If(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("total"), documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("Total")).Value
             ' For example ?re=AAA010101AAA&rr=XAXX010101000&tt=1160.00&id= followed by the UUID.
             ' The total is sent exactly as written in the XML.
             expresionImpresa = "?" & _
@@ -1134,6 +1144,13 @@ Public Class frmCnt_ConsultarFolFisNom
             MessageBox.Show(strMensaje, "Resultado de Validación...", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         Finally
+            If micliente IsNot Nothing Then
+                Try
+                    micliente.Close()
+                Catch ex As Exception
+                    micliente.Abort()
+                End Try
+            End If
         End Try
     End Sub
 

@@ -13,5 +13,12 @@ Namespace TeldeLio.ValidarXml
             acuRespuesta.Estado = "No disponible"
             Return acuRespuesta
         End Function
+
+        ' Close and Abort of the service client: there is no channel here to release.
+        Public Sub Close()
+        End Sub
+
+        Public Sub Abort()
+        End Sub
     End Class
 End Namespace
