@@ -134,6 +134,7 @@ Public Class frmCnt_ConsultarPols
                     Call Registra_seguridad()
                     'Fin de registro de actividad del usuario
                 Catch ex As Exception
+                    MessageBox.Show("Error al imprimir reporte: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -179,7 +180,7 @@ Public Class frmCnt_ConsultarPols
     Private Sub Ejecuta_Proceso()
         ' This is a prefix match on the entry number: "12" becomes aPol LIKE '12*'. The appended
         ' "*" means PreparaStr never returns NULL here.
-        strFilNombre = "(aPol LIKE " & Me.PreparaStr(Me.txtNombre.Text & "*") & ")"
+        strFilNombre = "(aPol LIKE " & Me.PreparaStr(EscapaLike(Me.txtNombre.Text) & "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         ' Both ends of the range are inclusive.
@@ -295,6 +296,10 @@ Public Class frmCnt_ConsultarPols
             strValor = Replace(strValor, "'", "''")
             Return "'" & strValor.Trim & "'"
         End If
+    End Function
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
     End Function
     Private Sub Calcular_UltDia()
         Select Case Val(modMesOpe)
