@@ -165,7 +165,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             Finally
                 cmdRfc.Dispose()
                 dapRfc.Dispose()
-                darRfc.Close()
+                If darRfc IsNot Nothing Then darRfc.Close()
             End Try
         Else
             mFolios = 0
