@@ -204,6 +204,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
 
                     Catch ex As Exception
+                        MessageBox.Show("Error al imprimir: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 
                     End Try
@@ -454,7 +455,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
     Private Sub Ejecuta_Proceso()
 
         ' LIKE with a trailing * matches entries whose type plus folio starts with the typed text.
-        strFilNombre = "(aPol LIKE " & PreparaStr(txtNombre.Text + "*") & ")"
+        strFilNombre = "(aPol LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") + "*") & ")"
         strFilMes = "(aMes = " & PreparaStr(modMesOpe) & ")"
         ' The picker date becomes yyyyMMdd, so 15 March 2024 gives "20240315".
         strFechaG = Strings.Format(CDate(dtpFecImp.Text), "yyyyMMdd").ToString
@@ -512,9 +513,9 @@ Partial Public Class frmCnt_ConsultarPolsRes
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
 
-            ' Grouping includes CntCdx_Des, so an entry whose movements carry different
-            ' descriptions comes back as several rows, each with the debit and credit sums for
-            ' that description only. The LEFT OUTER JOIN keeps entries without movements, and
+            ' Grouping is by entry, so each entry comes back as one row with the debit and credit
+            ' sums of all its movements, and aDes holds one of its movement descriptions.
+            ' The LEFT OUTER JOIN keeps entries without movements, and
             ' their aDeb and aHab sums come back NULL.
             strPol = "SELECT CntPol.CntPol_Clave AS aCve, " & _
                      "CntPol.CntPol_Tip + CntPol.CntPol_Fol AS aPol, " & _
@@ -538,9 +539,9 @@ Partial Public Class frmCnt_ConsultarPolsRes
                      "CntPol.CntPol_Tc AS aTc, " & _
                      "CntPol.CntPol_MetPag AS aMetPag, " & _
                      "CntPol.CntPol_NalExt AS aNalExt, " & _
-                     "CntCdx.CntCdx_Des AS aDes " & _
+                     "MAX(CntCdx.CntCdx_Des) AS aDes " & _
                      "FROM CntPol INNER JOIN CntTipPol ON CntPol.CntPol_Tip = CntTipPol.CntTipPol_Clave LEFT OUTER JOIN CntCdx ON CntPol.CntPol_Clave = CntCdx.CntCdx_Clave " & _
-                     "GROUP BY CntPol.CntPol_Tip, CntPol.CntPol_Mes, CntPol.CntPol_Fol, CntPol.CntPol_Clave, CntPol.CntPol_Tip + CntPol.CntPol_Fol, CntPol.CntPol_Fec, CntPol.CntPol_Erp, CntPol.CntPol_BanOri, CntPol.CntPol_CtaBanOri, CntPol.CntPol_BanDes, CntPol.CntPol_CtaBanDes, CntPol.CntPol_RfcBenef, CntPol.CntPol_NomBenef, CntPol.CntPol_Uuid, CntTipPol.CntTipPol_TipSat, CntTipPol.CntTipPol_TraSat, CntPol.CntPol_DescPol, CntPol.CntPol_Tc, CntPol.CntPol_MetPag, CntPol.CntPol_NalExt, CntCdx.CntCdx_Des " & _
+                     "GROUP BY CntPol.CntPol_Tip, CntPol.CntPol_Mes, CntPol.CntPol_Fol, CntPol.CntPol_Clave, CntPol.CntPol_Tip + CntPol.CntPol_Fol, CntPol.CntPol_Fec, CntPol.CntPol_Erp, CntPol.CntPol_BanOri, CntPol.CntPol_CtaBanOri, CntPol.CntPol_BanDes, CntPol.CntPol_CtaBanDes, CntPol.CntPol_RfcBenef, CntPol.CntPol_NomBenef, CntPol.CntPol_Uuid, CntTipPol.CntTipPol_TipSat, CntTipPol.CntTipPol_TraSat, CntPol.CntPol_DescPol, CntPol.CntPol_Tc, CntPol.CntPol_MetPag, CntPol.CntPol_NalExt " & _
                      "HAVING CntPol.CntPol_Mes = @Mes"
 
             dapPol.SelectCommand = New SqlCommand(strPol, cnnBDCnt)
