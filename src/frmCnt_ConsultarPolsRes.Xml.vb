@@ -66,6 +66,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         End Try
 
         Xnewxmlw = New System.Xml.XmlTextWriter(mPathXml & modAno & "\Polizas\" & txtXml.Text.Trim & ".xml", System.Text.Encoding.UTF8)
+        Try
         Xnewxmlw.Formatting = Formatting.Indented
         Xnewxmlw.Indentation = 4
 
@@ -119,7 +120,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         Parametros_ProgressBar()
 
-        ' Exhibe_grid gives a voucher one row per line description: only its first row writes it.
+        ' Each voucher (aCve) is written once, whatever the order of the grid.
         Dim hsPol As New HashSet(Of String)
         For intJ = 0 To davPol.Count - 1
             If Not hsPol.Add(davPol(intJ)("aCve")) Then Continue For
@@ -179,7 +180,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                 Xnewxmlw.WriteEndAttribute()
 
                 ' The payment type picks the child element: "0" Cheque, "1" Transferencia, "2"
-                ' OtrMetodoPago, "3" CompNal, 4 CompExt. Any other value, including "5", leaves
+                ' OtrMetodoPago, "3" CompNal, "4" CompExt. Any other value, including "5", leaves
                 ' the Transaccion with no payment child.
                 Select Case strTraSat
                     Case "0"
@@ -396,7 +397,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                         Xnewxmlw.WriteValue(strMon)
                         Xnewxmlw.WriteEndAttribute()
                         Xnewxmlw.WriteEndElement()
-                    Case 4
+                    Case "4"
                         Xnewxmlw.WriteStartElement("PLZ", "CompExt", "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/PolizasPeriodo")
 
                         Xnewxmlw.WriteStartAttribute("NumFacExt")
@@ -434,6 +435,10 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         cnnBDCntCdx.Close()
         cnnBDCntCdx.Dispose()
+        Finally
+            Xnewxmlw.Close()
+            cnnBDCntCdx.Close()
+        End Try
 
         ' After the export, the selection returns to the first row when the grid has a current
         ' row.
