@@ -283,8 +283,13 @@ Partial Public Class frmCnt_ConsultarPolsRes
         Cargar_Facturas()
         cnnBDCntDes.ConnectionString = modstrcnnBDCnt
         cnnBDCntDes.Open()
-        cnnBDOpe.ConnectionString = modstrcnnBDOpe
-        cnnBDOpe.Open()
+        Try
+            cnnBDOpe.ConnectionString = modstrcnnBDOpe
+            cnnBDOpe.Open()
+        Catch ex As Exception
+            cnnBDCntDes.Close()
+            Throw
+        End Try
         intMax = davCdx.Count
         Parametros_ProgressBar()
         ' One PerformStep per row with Maximum equal to the row count, so the bar is full after
@@ -324,6 +329,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                 cmdDes = New SqlCommand(strDes, cnnBDCntDes)
                 cmdDes.ExecuteNonQuery()
             Catch ex As Exception
+                MessageBox.Show("Error al actualizar datos:" + CStr(Err.Number) + " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 cmdDes.Dispose()
             End Try
