@@ -16,6 +16,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         Catch ex As Exception
         End Try
         FileOpen(1, strArch, OpenMode.Output)
+        Try
 
         ' The connection string is assigned on every run because the connection is disposed when
         ' each run ends.
@@ -41,6 +42,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             grdPol.CurrentRowIndex = intJ
             grdPol.UnSelect(Me.grdPol.CurrentRowIndex)
             Asignar_VariablesPol()
+            Dim intKontPol As Integer = intKont
             strLinea = ""
 
             If Len(strTipSat) = 0 Then
@@ -217,7 +219,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
             Next
 
-            If strLinea <> "" Then
+            If intKont > intKontPol Then
                 intPol += 1
             End If
 
@@ -231,10 +233,12 @@ Partial Public Class frmCnt_ConsultarPolsRes
         End If
         Me.PBar1.Visible = False
 
+        Finally
         FileClose(1)
 
         cnnBDCntCdx.Close()
         cnnBDCntCdx.Dispose()
+        End Try
 
     End Sub
 
@@ -393,8 +397,9 @@ Partial Public Class frmCnt_ConsultarPolsRes
         End Try
 
         FileOpen(1, strArch, OpenMode.Output)
+        Try
 
-        ' Exhibe_grid gives a voucher one row per line description: only its first row writes it.
+        ' Each voucher (aCve) is written once, whatever the order of the grid.
         Dim hsPol As New HashSet(Of String)
         For intJ = 0 To davPol.Count - 1
             If Not hsPol.Add(davPol(intJ)("aCve")) Then Continue For
@@ -586,6 +591,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         Next
 
+        Finally
         FileClose(1)
 
         'Inicio de Limpiar Conexión**************************************
@@ -594,6 +600,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         cnnBDCntCdx.Dispose()
 
         'Fin de Limpiar Conexión**************************************
+        End Try
 
         If Me.grdPol.DataSource.Count > 0 Then
             Me.grdPol.CurrentRowIndex = 0
