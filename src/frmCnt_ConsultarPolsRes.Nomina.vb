@@ -152,6 +152,10 @@ Partial Public Class frmCnt_ConsultarPolsRes
     Private Sub Leer_Emp()
         Try     'Lee datos generales
             bolExisteEmp = False
+            strNom = "" : strPat = "" : strMat = ""
+            strCveCla = "" : strNomCla = ""
+            strCveDep = "" : strNomDep = ""
+            strCvePue = "" : strNomPue = ""
             strEmp = "SELECT * FROM NomEmp WHERE NomEmp_Cve = " & PreparaStr(strClave)
             cmdEmp = New SqlCommand(strEmp, cnnBDNomEmp)
             dapEmp.SelectCommand = New SqlCommand(strEmp, cnnBDNomEmp)
@@ -252,7 +256,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         Finally
             cmdEmp.Dispose()
             dapEmp.Dispose()
-            darEmp.Close()
+            If Not darEmp Is Nothing Then darEmp.Close()
         End Try
     End Sub
 
@@ -282,7 +286,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         Finally
             cmdDep.Dispose()
             dapDep.Dispose()
-            darDep.Close()
+            If Not darDep Is Nothing Then darDep.Close()
         End Try
     End Sub
 
@@ -292,6 +296,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
     Private Sub Leer_Cla()
         Try     'Lee clasificación
             bolExisteCla = False
+            strNomCla = ""
             strCla = "SELECT * FROM NomCla WHERE NomCla_Cve = " & PreparaStr(strCveCla)
             cmdCla = New SqlCommand(strCla, cnnBDNomCla)
             dapCla.SelectCommand = New SqlCommand(strCla, cnnBDNomCla)
@@ -311,7 +316,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         Finally
             cmdCla.Dispose()
             dapCla.Dispose()
-            darCla.Close()
+            If Not darCla Is Nothing Then darCla.Close()
         End Try
     End Sub
 
@@ -321,6 +326,8 @@ Partial Public Class frmCnt_ConsultarPolsRes
     ''' </summary>
     Private Sub Leer_Pue()
         bolExistePue = False
+        strNomPue = ""
+        decSueDia = 0
         Try     'Lee Puesto
             strPue = "SELECT * FROM NomPue WHERE NomPue_Cve = " & PreparaStr(strCvePue)
             cmdPue = New SqlCommand(strPue, cnnBDNomPue)
@@ -346,7 +353,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         Finally
             cmdPue.Dispose()
             dapPue.Dispose()
-            darPue.Close()
+            If Not darPue Is Nothing Then darPue.Close()
         End Try
     End Sub
 
@@ -386,7 +393,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         Finally
             cmdTim.Dispose()
             dapTim.Dispose()
-            darTim.Close()
+            If Not darTim Is Nothing Then darTim.Close()
         End Try
     End Sub
 
@@ -431,7 +438,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If Not darPol Is Nothing Then darPol.Close()
             cnnBDNom.Close() : cnnBDNom.Dispose()
         End Try
     End Sub
