@@ -36,7 +36,8 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         End Try
         FileOpen(1, strArch, OpenMode.Output)
-        ' Exhibe_grid gives a voucher one row per line description: only its first row writes it.
+        Try
+        ' Each voucher (aCve) is written once, whatever the order of the grid.
         Dim hsPol As New HashSet(Of String)
         For Me.intJ = 0 To davPol.Count - 1
             If Not hsPol.Add(davPol(Me.intJ)("aCve")) Then Continue For
@@ -223,10 +224,12 @@ Partial Public Class frmCnt_ConsultarPolsRes
             Next
 
         Next
-        FileClose(1)
+        Finally
+            FileClose(1)
 
-        cnnBDCntCdx.Close()
-        cnnBDCntCdx.Dispose()
+            cnnBDCntCdx.Close()
+            cnnBDCntCdx.Dispose()
+        End Try
 
         ' When no vouchers are left, the empty file is deleted.
         If davPol.Count <= 0 Then
