@@ -24,6 +24,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             davPol(intI)("aDescPol") = davPol(intI)("aDes")
         Next
 
+        Try
         cnnBDCntCdx.ConnectionString = modstrcnnBDCnt
         cnnBDCntCdx.Open()
 
@@ -65,7 +66,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             FileOpen(1, strArch, OpenMode.Output)
         End If
 
-        ' Exhibe_grid gives a voucher one row per line description: only its first row writes it.
+        ' Each voucher (aCve) is written once, whatever the order of the grid.
         Dim hsPol As New HashSet(Of String)
         For intJ = 0 To davPol.Count - 1
             If Not hsPol.Add(davPol(intJ)("aCve")) Then Continue For
@@ -481,6 +482,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
 
         Next
 
+        Finally
         If davPol.Count > 0 Then
             FileClose(1)
         End If
@@ -495,6 +497,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             cnnBDrfc.Close()
             cnnBDrfc.Dispose()
         End If
+        End Try
 
         ' Moves the grid back to the first entry after the export.
         If Me.grdPol.CurrentRowIndex <> -1 Then
