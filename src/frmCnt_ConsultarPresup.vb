@@ -22,6 +22,7 @@ Public Class frmCnt_ConsultarPresup
     Dim cnnBDCnt As New SqlConnection
     Dim cnnBDCntCdx As New SqlConnection
     Dim cnnBDCntNomCta As New SqlConnection
+    Dim cnnBDCntAdi As New SqlConnection
     Dim dapCuenta As New SqlDataAdapter
     Dim dasCuenta As New DataSet
     Dim cmdCuenta As New SqlCommand
@@ -136,7 +137,7 @@ Public Class frmCnt_ConsultarPresup
                     strCtaM123 = ""
                     strCtaContab = txtCta.Text.Trim
                     ' The account length picks the lookup: 4, 9, 14 or 19 characters. Any other
-                    ' length keeps whatever strNomCta held before.
+                    ' length runs no lookup, so the header has no account name.
                     Select Case Len(strCtaContab)
                         Case 4
                             strNomCta = "EXEC sp_NomMayor @Cta"
@@ -146,6 +147,8 @@ Public Class frmCnt_ConsultarPresup
                             strNomCta = "EXEC sp_NomSubSub @Cta"
                         Case 19
                             strNomCta = "EXEC sp_NomSubSubSub @Cta"
+                        Case Else
+                            strNomCta = ""
                     End Select
                     Leer_NomCta()
                 End If
@@ -200,6 +203,7 @@ Public Class frmCnt_ConsultarPresup
 
             Case 6
 
+                If Bw1.IsBusy Then Exit Select
                 Cursor.Current = Cursors.WaitCursor
 
                 ' The current filters are saved and then cleared so the view covers every row for
@@ -250,7 +254,6 @@ Public Class frmCnt_ConsultarPresup
                 ErrorProv.SetError(txtCc, "No existe el centro de costo")
                 txtCc.Focus()
             End If
-            txtCta.Focus()
         End If
     End Sub
 
@@ -345,7 +348,7 @@ Public Class frmCnt_ConsultarPresup
     Private Sub Ejecuta_Proceso()
         ' A DataView LIKE with a trailing '*' is a prefix match, so "5101" becomes (aCta LIKE
         ' '5101*').
-        strFilCta = "(aCta LIKE " & PreparaStr(txtCta.Text & "*") & ")"
+        strFilCta = "(aCta LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtCta.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
 
         Try
             ' This is an implicit conversion, and empty or non-numeric text gives 0. The center
@@ -359,7 +362,7 @@ Public Class frmCnt_ConsultarPresup
         ' (1-based) is '1'. Center "005" tests SUBSTRING(aCec,5,1) = '1'.
         strFilCec = "(SUBSTRING(aCec," & intCc & ",1) = " & PreparaStr(CStr(1)) & ")"
 
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
 
         strFilBal = "(aRub = '1' OR aRub = '2' OR aRub = '3')"
         strFilRes = "(aRub = '4' OR aRub = '5')"
@@ -407,7 +410,7 @@ Public Class frmCnt_ConsultarPresup
     Private Sub Asigna_campos()
         ' CurrentRowIndex indexes the view, so the row read is the one shown after filtering and
         ' sorting.
-        modClaveCnt = davCuenta.Item(grdCuenta.CurrentRowIndex)("aCve").ToString.Trim
+        modClaveCnt = davCuenta.Item(grdCuenta.CurrentRowIndex)("aCta").ToString.Trim
         modNomCta = davCuenta.Item(grdCuenta.CurrentRowIndex)("aNom").ToString.Trim
     End Sub
 
@@ -782,7 +785,7 @@ Public Class frmCnt_ConsultarPresup
             cnnBDCntNomCta.Open()
             cmdNomCta = New SqlCommand(strNomCta, cnnBDCntNomCta)
             cmdNomCta.Parameters.AddWithValue("@Cta", strCtaContab)
-            strCtaM123 = cmdNomCta.ExecuteScalar
+            strCtaM123 = Convert.ToString(cmdNomCta.ExecuteScalar)
         Catch ex As Exception
         Finally
             cmdNomCta.Dispose()
@@ -821,7 +824,7 @@ Public Class frmCnt_ConsultarPresup
         Finally
             cmdCec.Dispose()
             dapCec.Dispose()
-            darCec.Close()
+            If darCec IsNot Nothing Then darCec.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -867,15 +870,19 @@ Public Class frmCnt_ConsultarPresup
 
                 ' Results are written into the bound row, so the grid and the printed view show
                 ' them without a new query.
-                dr1("aAdi") = decAdiMes
-                dr1("aEje") = decSalMes
-                dr1("aPor") = decPor
-                dr1("aPej") = decDif
+                Me.Invoke(New MethodInvoker(AddressOf Escribe_Resultados))
 
             End If
 
         Next
 
+    End Sub
+
+    Private Sub Escribe_Resultados()
+        dr1("aAdi") = decAdiMes
+        dr1("aEje") = decSalMes
+        dr1("aPor") = decPor
+        dr1("aPej") = decDif
     End Sub
 
     ''' <summary>
@@ -887,12 +894,12 @@ Public Class frmCnt_ConsultarPresup
         decAdiMes = 0
         Try
             bolExisteCta = False
-            cnnBDCnt.ConnectionString = modstrcnnBDCnt
-            cnnBDCnt.Open()
+            cnnBDCntAdi.ConnectionString = modstrcnnBDCnt
+            cnnBDCntAdi.Open()
             strCta = "SELECT * FROM CntCatAdi WHERE CntCatAdi_Cta = @Cta"
-            cmdCta = New SqlCommand(strCta, cnnBDCnt)
+            cmdCta = New SqlCommand(strCta, cnnBDCntAdi)
             cmdCta.Parameters.AddWithValue("@Cta", strCtaContab.Trim)
-            dapCta.SelectCommand = New SqlCommand(strCta, cnnBDCnt)
+            dapCta.SelectCommand = New SqlCommand(strCta, cnnBDCntAdi)
             darCta = cmdCta.ExecuteReader
             If darCta.HasRows Then
                 If darCta.Read Then
@@ -903,12 +910,13 @@ Public Class frmCnt_ConsultarPresup
             End If
 
         Catch ex As Exception
+            Throw
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
-            cnnBDCnt.Close()
-            cnnBDCnt.Dispose()
+            If darCta IsNot Nothing Then darCta.Close()
+            cnnBDCntAdi.Close()
+            cnnBDCntAdi.Dispose()
         End Try
     End Sub
 
@@ -1008,8 +1016,13 @@ Public Class frmCnt_ConsultarPresup
 
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
 
-        ' A cancelled run leaves the filters cleared and Imprimir as it was.
+        ' A cancelled run restores the filters and leaves Imprimir as it was.
         If e.Cancelled Then
+            modBalRes = intCmbAnt
+            txtCta.Text = strCtaAnt
+            txtNombre.Text = strNomAnt
+            txtCc.Text = strCecAnt
+            Procesa_grid()
             btnCancelar.Visible = False
             PBar1.Visible = False
             cnnBDCntCdx.Close()
@@ -1017,6 +1030,11 @@ Public Class frmCnt_ConsultarPresup
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
+            Cursor.Current = Cursors.Default
+            btnCancelar.Visible = False
+            PBar1.Visible = False
+            cnnBDCntCdx.Close()
+            cnnBDCntCdx.Dispose()
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
