@@ -15,6 +15,7 @@ Public Class frmCnt_ConsultarPresupAnual
     Dim cnnBDCnt As New SqlClient.SqlConnection
     Dim cnnBDCntCdx As New SqlClient.SqlConnection
     Dim cnnBDCntNomCta As New SqlClient.SqlConnection
+    Dim cnnBDCntAdi As New SqlClient.SqlConnection
 
     Dim dapCuenta As New SqlClient.SqlDataAdapter
     Dim dasCuenta As New DataSet
@@ -144,6 +145,8 @@ Public Class frmCnt_ConsultarPresupAnual
                             strNomCta = "EXEC sp_NomSubSub " & PreparaStr(strCtaContab)
                         Case 19
                             strNomCta = "EXEC sp_NomSubSubSub " & PreparaStr(strCtaContab)
+                        Case Else
+                            strNomCta = ""
                     End Select
                     Leer_NomCta()
                 End If
@@ -185,6 +188,7 @@ Public Class frmCnt_ConsultarPresupAnual
                 Cursor.Current = Cursors.Default
 
             Case 6 '   Calcular
+                If Bw1.IsBusy Then Exit Select
                 Cursor.Current = Cursors.WaitCursor
                 ' Filters are saved and cleared, and modBalRes is set to 0, so the view covers
                 ' every loaded row, which the worker's positional reads need. Clearing each text
@@ -226,7 +230,6 @@ Public Class frmCnt_ConsultarPresupAnual
                     ErrorProv.SetError(txtCc, "No existe el centro de costo")
                     txtCc.Focus()
                 End If
-                txtCta.Focus()
             End If
         End If
     End Sub
@@ -295,7 +298,7 @@ Public Class frmCnt_ConsultarPresupAnual
     ''' prefix matches through the trailing "*". The result is also published in modStrFiltro.
     ''' </summary>
     Private Sub Ejecuta_Proceso()
-        strFilCta = "(aCta LIKE " & PreparaStr(txtCta.Text & "*") & ")"
+        strFilCta = "(aCta LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtCta.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
         Try
             ' A non-numeric or empty code fails the implicit conversion and falls back to 0.
             intCc = txtCc.Text
@@ -306,7 +309,7 @@ Public Class frmCnt_ConsultarPresupAnual
         ' is '1'. For cost centre "005" the filter reads character 5 of aCec, because DataColumn
         ' SUBSTRING counts from 1.
         strFilCec = "(SUBSTRING(aCec," & intCc & ",1) = " & PreparaStr(1) & ")"
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
         ' cmbMay index 1 keeps accounts starting 1, 2 or 3, and index 2 keeps those starting 4 or
         ' 5. Index 0 applies neither.
         strFilBal = "(aRub = '1' OR aRub = '2' OR aRub = '3')"
@@ -540,7 +543,7 @@ Public Class frmCnt_ConsultarPresupAnual
             cnnBDCntNomCta.Open()
 
             cmdNomCta = New SqlClient.SqlCommand(strNomCta, cnnBDCntNomCta)
-            strCtaM123 = cmdNomCta.ExecuteScalar
+            strCtaM123 = Convert.ToString(cmdNomCta.ExecuteScalar)
 
         Catch ex As Exception
         Finally
@@ -579,7 +582,7 @@ Public Class frmCnt_ConsultarPresupAnual
         Finally
             cmdCec.Dispose()
             dapCec.Dispose()
-            darCec.Close()
+            If darCec IsNot Nothing Then darCec.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -619,23 +622,27 @@ Public Class frmCnt_ConsultarPresupAnual
             Calcular_SaldoAnu()
 
             ' Results go into the placeholder columns created by the load query.
-            dr1.Item("aAdi") = decAdiAnu
-            dr1.Item("aEje") = decSalAnu
-            dr1.Item("aPor") = decPor
-            dr1.Item("aPej") = decDif
+            Me.Invoke(New MethodInvoker(AddressOf Escribe_Resultados))
         Next
 
     End Sub
+    Private Sub Escribe_Resultados()
+        dr1.Item("aAdi") = decAdiAnu
+        dr1.Item("aEje") = decSalAnu
+        dr1.Item("aPor") = decPor
+        dr1.Item("aPej") = decDif
+    End Sub
     Private Sub Leer_AdiMes()
         decAdiMes = 0
+        decAdiAnu = 0
         Try
             bolExisteCta = False
-            cnnBDCnt.ConnectionString = modstrcnnBDCnt
-            cnnBDCnt.Open()
+            cnnBDCntAdi.ConnectionString = modstrcnnBDCnt
+            cnnBDCntAdi.Open()
             strCta = "SELECT * FROM CntCatAdi WHERE CntCatAdi_Cta = " & PreparaStr(strCtaContab)
 
-            cmdCta = New SqlClient.SqlCommand(strCta, cnnBDCnt)
-            dapCta.SelectCommand = New SqlClient.SqlCommand(strCta, cnnBDCnt)
+            cmdCta = New SqlClient.SqlCommand(strCta, cnnBDCntAdi)
+            dapCta.SelectCommand = New SqlClient.SqlCommand(strCta, cnnBDCntAdi)
             darCta = cmdCta.ExecuteReader
             If darCta.HasRows = True Then
                 If darCta.Read = True Then
@@ -645,13 +652,13 @@ Public Class frmCnt_ConsultarPresupAnual
             End If
 
         Catch ex As System.Exception
-
+            Throw
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
-            cnnBDCnt.Close()
-            cnnBDCnt.Dispose()
+            If darCta IsNot Nothing Then darCta.Close()
+            cnnBDCntAdi.Close()
+            cnnBDCntAdi.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -744,6 +751,11 @@ Public Class frmCnt_ConsultarPresupAnual
     End Sub
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
         If e.Cancelled Then
+            modBalRes = intCmbAnt
+            txtCta.Text = strCtaAnt
+            txtNombre.Text = strNomAnt
+            txtCc.Text = strCecAnt
+            Procesa_grid()
             btnCancelar.Visible = False
             PBar1.Visible = False
             cnnBDCntCdx.Close()
@@ -751,6 +763,10 @@ Public Class frmCnt_ConsultarPresupAnual
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf Not e.Error Is Nothing Then
+            btnCancelar.Visible = False
+            PBar1.Visible = False
+            cnnBDCntCdx.Close()
+            cnnBDCntCdx.Dispose()
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
