@@ -214,6 +214,7 @@ Public Class frmCnt_CrearBalGrlC
                     cmbOrd.Focus()
                 End If
             Case 10              '  Grabar
+                If Bw1.IsBusy Then Exit Sub
                 Beep()
                 intAnt = cmbOrd.SelectedIndex
                 bolRegGrd = False
@@ -255,10 +256,12 @@ Public Class frmCnt_CrearBalGrlC
                 ' When both columns are Cuenta rows with no account, nothing is written. The form
                 ' is still reset below.
                 If cmbReg1.SelectedIndex = 0 And cmbReg2.SelectedIndex = 0 And txtCc1.Text = "" And txtCc2.Text = "" Then
-                Else
+                ElseIf bolRegGrd Then
                     Registra_EnGrid()
                     Grabar_BalGrl()
                     Exhibe_Grid()
+                Else
+                    Exit Sub
                 End If
                 Proceso_inicializar()
                 If davCdx.Count > 0 Then
@@ -269,7 +272,7 @@ Public Class frmCnt_CrearBalGrlC
                     grdCdx.CurrentRowIndex = davCdx.Count - 1
                     grdCdx.Select(davCdx.Count - 1)
                 End If
-                cmbOrd.SelectedIndex = intAnt + 1
+                cmbOrd.SelectedIndex = Math.Min(intAnt + 1, cmbOrd.Items.Count - 1)
                 cmbOrd.Focus()
 
             Case 12
@@ -278,6 +281,7 @@ Public Class frmCnt_CrearBalGrlC
                 ' the saved formulas straight from davCdx (modRep 63) without computing.
                 Select Case chkRep.Checked
                     Case False
+                        If Bw1.IsBusy Then Exit Sub
                         Cursor.Current = Cursors.WaitCursor
                         Try
                             modRep = 14
@@ -470,7 +474,7 @@ Public Class frmCnt_CrearBalGrlC
         End If
     End Sub
 
-    Private Sub txtCc1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCc1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc1.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtCc1.Text) = 4 Then
                 txtDes1.Focus()
@@ -480,7 +484,7 @@ Public Class frmCnt_CrearBalGrlC
         End If
     End Sub
 
-    Private Sub txtCc1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtCc1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCc1.KeyPress
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(9) Or e.KeyChar = Chr(27) Then
             e.Handled = True
         Else
@@ -531,6 +535,7 @@ Public Class frmCnt_CrearBalGrlC
 #End Region
 
     Private Sub grdCdx_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdCdx.DoubleClick, grdCdx.Click
+        If Bw1.IsBusy Then Exit Sub
         intCRI = grdCdx.CurrentRowIndex
         grdCdx.CurrentRowIndex = intCRI
         If Val(davCdx.Count) > 0 Then   '  Mostramos los datos en los controles correspondientes
@@ -1111,7 +1116,7 @@ Public Class frmCnt_CrearBalGrlC
                             dr1("aNom1") = strNom
                     End Select
                 Case 1
-                    strFor1 = dr1("aFor1")
+                    strFor1 = Replace(dr1("aFor1"), " ", "")
                     ' Subtotal formulas are read by fixed position: each term is a 4-character
                     ' account, and a one-character sign sits between terms. The term count is
                     ' Fix((length - 4) / 5 + 1). Example: "1101+2101-3101" has length 14, giving
@@ -1210,7 +1215,7 @@ Public Class frmCnt_CrearBalGrlC
                             dr1("aNom2") = strNom
                     End Select
                 Case 1
-                    strFor2 = dr1("aFor2")
+                    strFor2 = Replace(dr1("aFor2"), " ", "")
                     intL = Fix((Len(strFor2.Trim) - 4) / 5 + 1)
                     decSum = 0
                     For intJ = 1 To intL
@@ -1282,7 +1287,9 @@ Public Class frmCnt_CrearBalGrlC
             dapTot.SelectCommand.Parameters.AddWithValue("@aSig", PreparaStr(intM))
             dapTot.Fill(dasTot, "tblTot")
             ' Rows(0) throws when the procedure returns no row. The error is shown, and decTot and
-            ' strNom keep the values from the previous call.
+            ' strNom stay at 0 and empty.
+            decTot = 0
+            strNom = ""
             dr2 = dasTot.Tables("tblTot").Rows(0)
             strCta = dr2("aCta")
             strNom = dr2("aNom")
