@@ -176,7 +176,7 @@ Public Class frmCnt_CrearEdoResC
                 bolRegGrd = False
                 Select Case cmbReg1.SelectedIndex
                     Case 0      'Cuenta
-                        If Len(txtCc1.Text) = 4 Then
+                        If Len(txtCc1.Text) = 4 Or (txtCc1.Text & txtCc2.Text & txtCc3.Text & txtCc4.Text) = "" Then
                             bolRegGrd = True
                         End If
                     Case 1, 2   'Subtotal y Total
@@ -188,7 +188,7 @@ Public Class frmCnt_CrearEdoResC
                         txtCc1.Text = "" : txtCc2.Text = "" : txtCc3.Text = "" : txtCc4.Text = ""
                         bolRegGrd = True
                 End Select
-                If ValidaFormula() = True Then
+                If bolRegGrd AndAlso ValidaFormula() = True Then
                     strCtaContab = ""
                     ' Builds the key in the catalog layout: parts joined by single spaces, for
                     ' example "4101 0001".
@@ -214,11 +214,12 @@ Public Class frmCnt_CrearEdoResC
                         grdCdx.Select(davCdx.Count - 1)
                     End If
                 End If
-                cmbOrd.SelectedIndex = intAnt + 1
+                cmbOrd.SelectedIndex = Math.Min(intAnt + 1, cmbOrd.Items.Count - 1)
                 cmbOrd.Focus()
             Case 12     'Imprimir reporte
                 Select Case chkRep.Checked
                     Case False
+                        If Bw1.IsBusy Then Exit Select
                         Cursor.Current = Cursors.WaitCursor
                         modRep = 18
                         modFecImp = Today.Date.ToShortDateString
@@ -248,6 +249,7 @@ Public Class frmCnt_CrearEdoResC
                 End Select
 
             Case 14     'Graficar Estados Financieros()
+                If Bw1.IsBusy Then Exit Select
                 Cursor.Current = Cursors.WaitCursor
                 modRep = 22
                 Crear_Resultados()
@@ -268,6 +270,7 @@ Public Class frmCnt_CrearEdoResC
                     strActividad = "Reporte: Gráfica de Estado de Resultados. "
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
                 Cursor.Current = Cursors.Default
         End Select
@@ -1454,7 +1457,7 @@ Public Class frmCnt_CrearEdoResC
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1611,12 +1614,17 @@ Public Class frmCnt_CrearEdoResC
         If e.Cancelled Then
             btnCancelar.Visible = False
             PBar1.Visible = False
-            tbaPrincipal.Buttons(2).Enabled = False : tbaPrincipal.Buttons(6).Enabled = True
+            tbaPrincipal.Buttons(2).Enabled = True : tbaPrincipal.Buttons(6).Enabled = True
             cnnBDCntTot.Close() : cnnBDCntTot.Dispose()
             cnnBDCntNatCta.Close() : cnnBDCntNatCta.Dispose()
             cnnBDCntSum2.Close() : cnnBDCntSum2.Dispose()
             Beep() : MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
+            btnCancelar.Visible = False
+            PBar1.Visible = False
+            cnnBDCntTot.Close() : cnnBDCntTot.Dispose()
+            cnnBDCntNatCta.Close() : cnnBDCntNatCta.Dispose()
+            cnnBDCntSum2.Close() : cnnBDCntSum2.Dispose()
             Beep() : MessageBox.Show("Ocurrió un error...", "Status...")
         Else
             ' The report is built from davCdxRes with aTot1 and aTot2 filled in by both passes.
