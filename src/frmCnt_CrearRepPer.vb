@@ -204,9 +204,11 @@ Public Class frmCnt_CrearRepPer
         ' used in this form.
         Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             Case 2  '***** Alta de Reporte
-                Dim frmX As New frmCnt_AltaRepPer
-                frmX.ShowDialog()
-                frmX.Dispose()
+                If cmnAltaRepPer.Enabled Then
+                    Dim frmX As New frmCnt_AltaRepPer
+                    frmX.ShowDialog()
+                    frmX.Dispose()
+                End If
                 txtRep.Focus()
             Case 6      '***** Nueva linea
                 Proceso_inicializar()
@@ -273,8 +275,8 @@ Public Class frmCnt_CrearRepPer
                     If txtCc3.Text <> "" Then strCtaContab = strCtaContab & " " & txtCc3.Text
                     If txtCc4.Text <> "" Then strCtaContab = strCtaContab & " " & txtCc4.Text
 
-                    ' An account line with no account code is not added to the grid or saved.
-                    If cmbReg1.SelectedIndex = 0 And strCtaContab = "" Then
+                    ' An account line without a four-digit major account is not added to the grid or saved.
+                    If cmbReg1.SelectedIndex = 0 And bolRegGrd = False Then
                     Else
                         Registra_EnGrid()       '***** Agregra al grid
                         Grabar_RepPerCdx()      '***** Guardar en tabla      
@@ -302,7 +304,7 @@ Public Class frmCnt_CrearRepPer
                 tbaPrincipal.Buttons(10).Enabled = True
                 tbaPrincipal.Buttons(14).Enabled = True
                 ' Moves the order combo one step ahead, ready for the next line.
-                cmbOrd.SelectedIndex = intAnt + 1
+                cmbOrd.SelectedIndex = Math.Min(intAnt + 1, cmbOrd.Items.Count - 1)
                 cmbOrd.Focus()
             Case 14  '***** Imprimir
                 Select Case chkRep.Checked
@@ -314,6 +316,9 @@ Public Class frmCnt_CrearRepPer
                         intMax = davCdxRes.Count
                         Parametros_ProgressBar()
                         btnCancelar.Visible = True
+                        tbaPrincipal.Enabled = False
+                        Activar_Reporte(False)
+                        grdCdx.Enabled = False
                         Bw1.WorkerReportsProgress = True
                         Bw1.WorkerSupportsCancellation = True
                         Bw1.RunWorkerAsync()
@@ -739,7 +744,7 @@ Public Class frmCnt_CrearRepPer
         Finally
             cmdRep.Dispose()
             dapRep.Dispose()
-            darRep.Close()
+            If darRep IsNot Nothing Then darRep.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1324,7 +1329,8 @@ Public Class frmCnt_CrearRepPer
     ''' <summary>
     ''' Runs two passes over the same rows. Pass 1 (intPer = 1) fills aTot1 with the month's
     ''' balance, and pass 2 fills aTot2 with the year-to-date balance. Both connections stay open
-    ''' for every scalar query and are closed when the passes end or are cancelled.
+    ''' for every scalar query and are closed when the passes end or are cancelled, and by
+    ''' RunWorkerCompleted after an error.
     ''' </summary>
     Private Sub Bw1_DoWork(ByVal sender As Object, _
       ByVal e As System.ComponentModel.DoWorkEventArgs) _
@@ -1545,6 +1551,9 @@ Public Class frmCnt_CrearRepPer
                     Catch ex As Exception
                     End Try
             End Select
+        Catch ex As SqlException
+            ' Un saldo que no se pudo consultar detiene el cálculo; no se imprime en cero.
+            Throw
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         End Try
@@ -1555,6 +1564,7 @@ Public Class frmCnt_CrearRepPer
     ''' three groups, with four digits each and single spaces between them.
     ''' </summary>
     Private Sub Calcular_SaldosCuenta()
+        decTot = 0
         Select Case Len(strCtaX)
             Case 4, 9, 14, 19    '***** Mayor, S-S-S-C
                 Select Case intPer
@@ -1587,7 +1597,7 @@ Public Class frmCnt_CrearRepPer
         Try
             ' SUM over no rows returns DBNull. CDec then throws, and the catch turns that into 0.
             decSum2 = CDec(cmdSum2.ExecuteScalar)
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0.0
         End Try
         decDeb = decSum2
@@ -1596,7 +1606,7 @@ Public Class frmCnt_CrearRepPer
         cmdSum2 = New SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = CDec(cmdSum2.ExecuteScalar)
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0.0
         End Try
         decHab = decSum2
@@ -1612,7 +1622,7 @@ Public Class frmCnt_CrearRepPer
         cmdSum2 = New SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = CDec(cmdSum2.ExecuteScalar)
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0.0
         End Try
         decDeb = decSum2
@@ -1621,7 +1631,7 @@ Public Class frmCnt_CrearRepPer
         cmdSum2 = New SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = CDec(cmdSum2.ExecuteScalar)
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0.0
         End Try
         decHab = decSum2
@@ -1652,6 +1662,10 @@ Handles Bw1.ProgressChanged
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf Not (e.Error Is Nothing) Then
+            cnnBDCntCdx5.Close()
+            cnnBDCntCdx5.Dispose()
+            cnnBDCntSum2.Close()
+            cnnBDCntSum2.Dispose()
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
@@ -1663,12 +1677,15 @@ Handles Bw1.ProgressChanged
             modDataView = Me.davCdxRes
             frmImpCatalogo.ShowDialog()
             strTipo = "R"
-            strActividad = "Reporte: Personalizado " & modRepPer & " " & modNomRepPer
+            strActividad = "Reporte: Personalizado " & txtRep.Text & " " & lblNomRep.Text
             Registra_seguridad()
             Beep()
         End If
 
         PBar1.Value = 0
+        tbaPrincipal.Enabled = True
+        Activar_Reporte(True)
+        grdCdx.Enabled = True
     End Sub
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
