@@ -70,6 +70,7 @@ Public Class frmCnt_DefPluVta
                         Me.txtDesc.Focus()
                     End If
                 Catch excError As Exception
+                    MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Case 8     'GRABAR.
                 Try
@@ -161,6 +162,7 @@ Public Class frmCnt_DefPluVta
         If e.KeyCode = 38 Or e.KeyCode = 27 Then   'SI PRESIONÓ (38) ARRIBA, ESCAPE.
             Inicializar_camposTxt()
             ActivarInactivar_campos(False)
+            txtNum.Enabled = True
             txtNum.Focus()
         End If
     End Sub
@@ -266,7 +268,9 @@ Public Class frmCnt_DefPluVta
         Finally
             cmdConIntVta.Dispose()
             dapConIntVta.Dispose()
-            darConIntVta.Close()
+            If darConIntVta IsNot Nothing Then
+                darConIntVta.Close()
+            End If
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -303,9 +307,12 @@ Public Class frmCnt_DefPluVta
                       " WHERE CntVta_Num = @Num"
             dapConIntVta.UpdateCommand = New SqlCommand(strConIntVta, cnnBDCnt)
             strDatos = strConIntVta
-            ' Actualiza_datos shows and swallows its own errors, so the audit entry and Beep below
-            ' still run when the update fails.
+            ' Actualiza_datos shows its own errors and sets bolError, so the audit entry and Beep
+            ' below are skipped when the update fails.
             Actualiza_datos()
+            If bolError Then
+                Exit Sub
+            End If
 
             strTipo = "M"
             ' Audit text example: "Modificación: Concepto de interfase de venta, 40, 12345,
@@ -320,7 +327,7 @@ Public Class frmCnt_DefPluVta
             dapConIntVta.Dispose()
         End Try
 
-        ' The form returns to number entry whether or not the save succeeded.
+        ' The form returns to number entry unless the update failed.
         Inicializar_camposTxt()
         ActivarInactivar_campos(False)
         txtNum.Enabled = True
@@ -337,6 +344,8 @@ Public Class frmCnt_DefPluVta
     Private Sub Actualiza_datos()
         Dim excError As Exception
 
+        bolError = False
+
         Try
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
@@ -346,6 +355,7 @@ Public Class frmCnt_DefPluVta
             cmdDatos.Parameters.AddWithValue("@Num", ValorParam(txtNum.Text))
             cmdDatos.ExecuteNonQuery()
         Catch excError
+            bolError = True
             MessageBox.Show(excError.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
