@@ -93,9 +93,11 @@ Public Class frmCnt_DiarioGrl
                     strTipo = "R"
                     strActividad = "Reporte: Diario General. "
                     ' The print is logged only after the report dialog closes. Any exception here
-                    ' is swallowed, so that print is not logged.
+                    ' is shown to the user, and that print is not logged.
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show("Error al imprimir: " & ex.Message, "Error", _
+                                       MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 System.Windows.Forms.Cursor.Current = Cursors.Default
         End Select
@@ -160,12 +162,12 @@ Public Class frmCnt_DiarioGrl
     End Sub
 
     Private Sub Ejecuta_Proceso()
-        strFilNombre = "(aPol LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aPol LIKE " & PreparaStr(EscapaLike(txtNombre.Text) & "*") & ")"
         ' Months are compared as two-digit text, so "09" < "10" holds only because the combo items
         ' are zero-padded.
         strFilMes = "(aMes >= " & PreparaStr(cmbMes1.Text) & " AND aMes <= " & PreparaStr(cmbMes2.Text) & ")"
         strFilPa = "(aTip <> " & PreparaStr("PA") & ")"
-        strFilCta = "(aCta LIKE " & PreparaStr(txtCta.Text & "*") & ")"
+        strFilCta = "(aCta LIKE " & PreparaStr(EscapaLike(txtCta.Text) & "*") & ")"
         strFiltro = strFilMes
         If txtNombre.Text <> "" Then
             strFiltro = strFiltro & " AND " & strFilNombre
@@ -264,6 +266,11 @@ Public Class frmCnt_DiarioGrl
         ' Doubles single quotes for the RowFilter literal, e.g. O'Neil becomes 'O''Neil'.
         strValor = Replace(strValor, "'", "''")
         Return "'" & strValor.Trim & "'"
+    End Function
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
     End Function
 End Class
 End Namespace
