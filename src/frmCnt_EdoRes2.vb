@@ -183,7 +183,7 @@ Partial Public Class frmCnt_EdoRes2
         ' running.
         strMesOpeA = modMesOpe : strNomMesA = modNomMes : strAnoA = modAno
         modMesOpe = (cmbMes.SelectedIndex + 1).ToString
-        strMesOpe = modMesOpe
+        strMesOpe = StrDup(2 - Len(modMesOpe), "0") & modMesOpe
         modNomMes = CStr(cmbMes.SelectedItem)
         strAnoA = modAno
         ' The index counts separators, so 2 is Imprimir, 4 is the chart and 6 is Calcular.
@@ -232,13 +232,16 @@ Partial Public Class frmCnt_EdoRes2
                     strActividad = "Reporte: Gráfica de Estado de Resultados. "
                     Registra_seguridad()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
                 Cursor.Current = Cursors.Default
             Case 6 '   Botón para Calcular.
-                tbaPrincipal.Buttons(2).Enabled = True
-                tbaPrincipal.Buttons(4).Enabled = True
+                tbaPrincipal.Buttons(2).Enabled = False
+                tbaPrincipal.Buttons(4).Enabled = False
                 tbaPrincipal.Buttons(6).Enabled = False
                 Exhibe_Grid()
+                grdCdx.DataSource = Nothing
+                cmbMes.Enabled = False
                 ' The progress bar range equals the grid row count, which the worker reports as an
                 ' index.
                 intMax = davCdx.Count
@@ -285,6 +288,7 @@ Partial Public Class frmCnt_EdoRes2
     End Sub
     Private Sub Calcular_SaldosCuenta()
         ' Only account keys of 4, 9, 14 or 19 characters are summed here.
+        decTot = 0
         Select Case Len(strCtaX)
             Case 4, 9, 14, 19
                 Select Case intPer
@@ -738,6 +742,13 @@ Partial Public Class frmCnt_EdoRes2
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf Not (e.Error Is Nothing) Then
+            btnCancelar.Visible = False
+            PBar1.Visible = False
+            tbaPrincipal.Buttons(6).Enabled = True
+            cnnBDCntTot.Close() : cnnBDCntTot.Dispose()
+            cnnBDCntNatCta.Close() : cnnBDCntNatCta.Dispose()
+            cnnBDCntCdx5.Close() : cnnBDCntCdx5.Dispose()
+            cnnBDCntSum2.Close() : cnnBDCntSum2.Dispose()
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
@@ -746,6 +757,7 @@ Partial Public Class frmCnt_EdoRes2
             cnnBDCntCdx5.Close() : cnnBDCntCdx5.Dispose()
             cnnBDCntSum2.Close() : cnnBDCntSum2.Dispose()
             tbaPrincipal.Buttons(2).Enabled = True
+            tbaPrincipal.Buttons(4).Enabled = True
             tbaPrincipal.Buttons(6).Enabled = False
 
             btnCancelar.Visible = False
@@ -753,6 +765,8 @@ Partial Public Class frmCnt_EdoRes2
             Beep()
         End If
         Me.PBar1.Value = 0
+        grdCdx.DataSource = davCdx
+        cmbMes.Enabled = True
     End Sub
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
         Me.Bw1.CancelAsync()
