@@ -200,11 +200,7 @@ Public Class frmCnt_EdoResAnu2
                 'Convertir a dólares
                 If chkDll.Checked Then
                     'Convertir a dólares
-                    davCdx = New DataView
-                    davCdx = davCdx2
-                    Calcular_Dolares()
-                    davCdx2 = New DataView
-                    davCdx2 = davCdx
+                    ' The copied rows already hold the dollar figures shown in the grid.
                 End If
                 'fin de conversión a dólares
                 Try
@@ -235,6 +231,7 @@ Public Class frmCnt_EdoResAnu2
                     Registra_seguridad()
                     grdCdx.Select(intS)
                 Catch excepcion As Exception
+                    MessageBox.Show(excepcion.Message.ToString)
 
                 End Try
                 Cursor.Current = Cursors.Default
@@ -274,6 +271,7 @@ Public Class frmCnt_EdoResAnu2
                     strActividad = "Reporte: Gráfica de Pastel de Estados de Resultados. " + strMon
                     Registra_seguridad()
                 Catch excepcion As Exception
+                    MessageBox.Show(excepcion.Message.ToString)
 
                 End Try
                 Cursor.Current = Cursors.Default
@@ -295,6 +293,9 @@ Public Class frmCnt_EdoResAnu2
                 Bw1.WorkerReportsProgress = True
                 Bw1.WorkerSupportsCancellation = True
 
+                grdCdx.DataSource = Nothing
+                tbaPrincipal.Enabled = False
+                chkDll.Enabled = False
                 'Dispara el proceso
                 Bw1.RunWorkerAsync()
         End Select
@@ -331,6 +332,9 @@ Public Class frmCnt_EdoResAnu2
             Bw1.WorkerReportsProgress = True
             Bw1.WorkerSupportsCancellation = True
 
+            grdCdx.DataSource = Nothing
+            tbaPrincipal.Enabled = False
+            chkDll.Enabled = False
             'Dispara el proceso
             Bw1.RunWorkerAsync()
         End If
@@ -371,7 +375,8 @@ Public Class frmCnt_EdoResAnu2
         ' After a For loop that runs to the end, intMes is one past intMaxMes, so this annual pass
         ' asks for every month below that value. Example: Septiembre gives intMaxMes 9, intMes 10
         ' and modMesOpe "10", and aMes < '10' takes months 01 to 09. A cancel leaves the loop
-        ' early, but this pass still runs, starting from the month where the loop stopped.
+        ' early and skips this pass.
+        If e.Cancel Then Exit Sub
         modMesOpe = StrDup(2 - Len(intMes.ToString.Trim), "0") + intMes.ToString.Trim
 
         Calcular_Saldos()
@@ -384,7 +389,11 @@ Public Class frmCnt_EdoResAnu2
     End Sub
 
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
+        grdCdx.DataSource = davCdx
+        tbaPrincipal.Enabled = True
+        chkDll.Enabled = True
         If e.Cancelled Then
+            modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") + strMesOpeAnt.Trim
             btnCancelar.Visible = False
             PBar1.Visible = False
             cnnBDCntTot.Close()
@@ -398,6 +407,15 @@ Public Class frmCnt_EdoResAnu2
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
+            modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") + strMesOpeAnt.Trim
+            btnCancelar.Visible = False
+            PBar1.Visible = False
+            cnnBDCntTot.Close()
+            cnnBDCntTot.Dispose()
+            cnnBDCntCdx5.Close()
+            cnnBDCntCdx5.Dispose()
+            cnnBDCntSum2.Close()
+            cnnBDCntSum2.Dispose()
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
@@ -407,10 +425,12 @@ Public Class frmCnt_EdoResAnu2
             cnnBDCntCdx5.Dispose()
             cnnBDCntSum2.Close()
             cnnBDCntSum2.Dispose()
-            ' The month loop overwrote the shared modMesOpe, and only this branch puts back the
-            ' value saved in Bw1_DoWork. After a cancel or an error it holds the last month
-            ' processed.
+            ' The month loop overwrote the shared modMesOpe, and each branch puts back the
+            ' value saved in Bw1_DoWork.
             modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") + strMesOpeAnt.Trim
+            If chkDll.Checked Then
+                Calcular_Dolares()
+            End If
             If davCdx.Count > 0 Then
                 grdCdx.Select(0)
                 Asigna_Campos()
@@ -929,6 +949,7 @@ Public Class frmCnt_EdoResAnu2
         decUti = 0
         cnnBDCntRub.ConnectionString = modstrcnnBDCnt
         cnnBDCntRub.Open()
+        Try
         For intMes = 1 To cmbMes.SelectedIndex + 1
             modMesOpe = StrDup(2 - Len(intMes.ToString.Trim), "0") + intMes.ToString.Trim
             modMesOpe = StrDup(2 - Len(modMesOpe.Trim), "0") + modMesOpe.Trim
@@ -942,8 +963,12 @@ Public Class frmCnt_EdoResAnu2
             decEgr = decEgr + decRub(2)
             decUti = decUti + decRes
         Next
-        cnnBDCntRub.Close()
-        cnnBDCntRub.Dispose()
+        Catch excepcion As Exception
+            MessageBox.Show(excepcion.Message.ToString)
+        Finally
+            cnnBDCntRub.Close()
+            cnnBDCntRub.Dispose()
+        End Try
 
         modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") + strMesOpeAnt.Trim
         For intI = 0 To davCdxTot.Count - 1
@@ -978,7 +1003,7 @@ Public Class frmCnt_EdoResAnu2
                         ' 21 give 100 + 100 = 200. Values are overwritten in place, so a second
                         ' call without reloading divides again. A zero rate or a null month
                         ' throws, and the inner Catch leaves the row as far as it got.
-                        Case 0, 1, 2
+                        Case 0, 1, 2, 4
                             dr1("Ene") = dr1("Ene") / decTc(1)
                             dr1("Feb") = dr1("Feb") / decTc(2)
                             dr1("Mar") = dr1("Mar") / decTc(3)
@@ -1088,7 +1113,7 @@ Public Class frmCnt_EdoResAnu2
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
