@@ -165,6 +165,7 @@ Public Class frmCnt_ImpRepPer2
                 '-----------------------------------------------------------------------------
             Case 4 'Imprimir
 
+                If Bw1.IsBusy OrElse grdRepPer.CurrentRowIndex < 0 OrElse grdRepPer.CurrentRowIndex >= davRepPer.Count Then Exit Select
                 Cursor.Current = Cursors.WaitCursor
                 strMesOpeA = modMesOpe
                 strNomMesA = modNomMes
@@ -246,7 +247,7 @@ Public Class frmCnt_ImpRepPer2
     Private Sub Ejecuta_Proceso()
         ' The text plus "*" is never blank, so PreparaStr always quotes it. The trailing "*" makes
         ' this a prefix match. The filter is applied only when the box is not empty.
-        strFilNombre = "(aTit LIKE " + PreparaStr(txtNombre.Text + "*") + ")"
+        strFilNombre = "(aTit LIKE " + PreparaStr(EscapaLike(txtNombre.Text) + "*") + ")"
         strFiltro = ""
         If Me.txtNombre.Text = "" Then
         Else : strFiltro = strFilNombre
@@ -343,6 +344,11 @@ Public Class frmCnt_ImpRepPer2
 
     End Sub
 
+
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
+    End Function
 
     Private Sub Inicializar_filtros()
         txtNombre.Text = ""
@@ -594,6 +600,9 @@ Public Class frmCnt_ImpRepPer2
 
             End Select
 
+        Catch exc As SqlClient.SqlException
+            ' Un saldo que no se pudo consultar detiene el cálculo; no se imprime en cero.
+            Throw
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         End Try
@@ -603,6 +612,7 @@ Public Class frmCnt_ImpRepPer2
     Private Sub Calcular_SaldosCuenta()
         ' A balance is queried only for account keys of length 4, 9, 14 or 19. Other lengths run
         ' no query.
+        decTot = 0
         Select Case Len(strCtaX)
             Case 4, 9, 14, 19
                 Select Case intPer
@@ -637,7 +647,7 @@ Public Class frmCnt_ImpRepPer2
             ' SUM over no matching rows returns NULL, and ExecuteScalar then gives DBNull. That
             ' cannot convert to Decimal, so the catch turns an account with no movement into 0.
             decSum2 = cmdSum2.ExecuteScalar
-        Catch exc As Exception
+        Catch exc As InvalidCastException
             decSum2 = 0
         End Try
 
@@ -647,7 +657,7 @@ Public Class frmCnt_ImpRepPer2
         cmdSum2 = New SqlClient.SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch exc As Exception
+        Catch exc As InvalidCastException
             decSum2 = 0
         End Try
 
@@ -667,7 +677,7 @@ Public Class frmCnt_ImpRepPer2
         cmdSum2 = New SqlClient.SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch exc As Exception
+        Catch exc As InvalidCastException
             decSum2 = 0
         End Try
 
@@ -677,7 +687,7 @@ Public Class frmCnt_ImpRepPer2
         cmdSum2 = New SqlClient.SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch exc As Exception
+        Catch exc As InvalidCastException
             decSum2 = 0
         End Try
 
@@ -701,7 +711,7 @@ Public Class frmCnt_ImpRepPer2
             PBar1.Visible = False
 
 
-            ' Both worker connections are closed here and in the success branch, because DoWork
+            ' Both worker connections are closed here and in the other branches, because DoWork
             ' opens them but never closes them.
             cnnBDCntCdx5.Close()
             cnnBDCntCdx5.Dispose()
@@ -712,6 +722,10 @@ Public Class frmCnt_ImpRepPer2
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
+            cnnBDCntCdx5.Close()
+            cnnBDCntCdx5.Dispose()
+            cnnBDCntSum2.Close()
+            cnnBDCntSum2.Dispose()
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
