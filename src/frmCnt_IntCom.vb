@@ -289,7 +289,7 @@ Partial Public Class frmCnt_IntCom
         Finally
             cmdAlm.Dispose()
             dapAlm.Dispose()
-            darAlm.Close()
+            If Not darAlm Is Nothing Then darAlm.Close()
         End Try
 
     End Sub
@@ -435,6 +435,7 @@ Partial Public Class frmCnt_IntCom
                     modDecTotal = modDecTotal + decSub
                     modDecIva = modDecIva + dr1("aIva")
                 Catch exc As Exception
+                    MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Catch objError As Exception
                 MessageBox.Show(objError.Message.ToString)
@@ -454,7 +455,7 @@ Partial Public Class frmCnt_IntCom
             davCdxIns = New DataView
             davCdxIns = dasCdxIns.Tables("tabCdxIns").DefaultView
         Catch objException As Exception
-            MessageBox.Show(objException.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             dapCdxIns.Dispose()
             dasCdxIns.Dispose()
