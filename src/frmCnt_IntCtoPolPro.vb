@@ -199,7 +199,7 @@ Public Class frmCnt_IntCtoPolPro
         Finally
             cmdAlm.Dispose()
             dapAlm.Dispose()
-            darAlm.Close()
+            If Not darAlm Is Nothing Then darAlm.Close()
             cnnBDOpeAlm.Close()
             cnnBDOpeAlm.Dispose()
         End Try
