@@ -202,6 +202,7 @@ Partial Public Class frmCnt_IntVta
         Call Obtener_nombres_supercategorias()
 
         Call Parametros_ProgressBar()
+        intLinea = 0
 
         Try
             ' File number 1 must not be open elsewhere while this loop runs.
@@ -262,10 +263,9 @@ Partial Public Class frmCnt_IntVta
                                     ' The digit in column 31 picks a character of modVecSup, and
                                     ' that character plus one is the decTip slot. For example, a
                                     ' "3" in column 31 and a "2" as the third character of
-                                    ' modVecSup adds to decTip(3). A blank or "0" in column 31
-                                    ' makes Mid start at 0 and throw, after decTotal has already
-                                    ' taken the amount.
-                                    intSup = Val(Mid(modVecSup, Val(Mid(strLinea, 31, 1)), 1)) + 1
+                                    ' modVecSup adds to decTip(3). A blank, letter or "0" in
+                                    ' column 31 adds to decTip(1).
+                                    intSup = Val(Mid(" " & modVecSup, Val(Mid(strLinea, 31, 1)) + 1, 1)) + 1
                                     decTip(intSup) += decSubtotal
                                     intLoc = Mid(strLinea, 111, 1)
                                     intHor = Mid(strLinea, 5, 2)
@@ -468,9 +468,12 @@ Partial Public Class frmCnt_IntVta
                 bolErrTransf = True
             End If
         Catch ex As Exception
-            MessageBox.Show("Operación cancelada...", "Status...")
-            ' On an exception only bolError is set, and any partial file is deleted below.
+            If TypeOf ex Is OperationCanceledException Then
+                MessageBox.Show("Operación cancelada...", "Status...")
+            End If
+            ' On an exception bolError and bolErrTransf are set, and any partial file is deleted below.
             bolError = True
+            bolErrTransf = True
         End Try
         If bolError Then
             Try
