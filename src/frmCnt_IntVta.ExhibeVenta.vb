@@ -380,6 +380,7 @@ Partial Public Class frmCnt_IntVta
     Private Sub Carga_Titulos()
         'Carga PLU
         intP = 0
+        bolError = False
         ' Leer_Registro reads the shared intI and strI set here. strI is two digits, for example 7
         ' becomes "07".
         For intI = 1 To intMaxCon
@@ -419,11 +420,16 @@ Partial Public Class frmCnt_IntVta
                 End If
             End If
         Catch ex As Exception
+            ' Only the first failure of the loop is shown.
+            If Not bolError Then
+                bolError = True
+                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         Finally
             ' The connection is opened and disposed on each record read.
-            cmdCnt.Dispose()
+            If cmdCnt IsNot Nothing Then cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
