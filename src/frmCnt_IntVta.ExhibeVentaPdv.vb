@@ -7,6 +7,7 @@ Partial Public Class frmCnt_IntVta
         Obtener_nombres_supercategoriasPdv()
         cnnBDSum.ConnectionString = modstrcnnBDPdv2
         cnnBDSum.Open()
+        Try
 
         ' ExecuteScalar takes only the first column of the first group. With no qualifying row it
         ' returns Nothing, which CType turns into 0, so the no-sales branch below runs.
@@ -200,7 +201,7 @@ Partial Public Class frmCnt_IntVta
                     intI = intI + 1
                 Loop
             End If
-            decCambio = davPlu2(0).Item("aCam")
+            If davPlu2.Count > 0 Then decCambio = davPlu2(0).Item("aCam") Else decCambio = 0
 
             'Propina
             If Not decPropina = 0 Then
@@ -278,7 +279,7 @@ Partial Public Class frmCnt_IntVta
                 End Try
             Else
                 Try
-                    decTem = (decEfeNet + decTarCre) * (modDecIva / 100)
+                    decTem = (decEfeNet + decTarCre) * (1 - (modDecIva / 100))
                 Catch exc As Exception
                     decTem = 0
                 End Try
@@ -298,7 +299,7 @@ Partial Public Class frmCnt_IntVta
                 End Try
             Else
                 Try
-                    decTem = decCre * (modDecIva / 100)
+                    decTem = decCre * (1 - (modDecIva / 100))
                 Catch exc As Exception
                     decTem = 0
                 End Try
@@ -311,13 +312,15 @@ Partial Public Class frmCnt_IntVta
 
         End If
 
-        cnnBDSum.Close()
-        cnnBDSum.Dispose()
+        Finally
+            cnnBDSum.Close()
+            cnnBDSum.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
-    ''' On failure the error is shown and davPlu2 keeps whatever view it held before, so a caller
-    ''' reading davPlu2(0) then sees the previous query's rows. The rows stay readable after the
+    ''' On failure the error is shown and davPlu2 is left as an empty view, so a caller reading
+    ''' davPlu2(0) gets an exception rather than the previous query's rows. The rows stay readable after the
     ''' connection closes because Fill has copied them into the DataTable.
     ''' </summary>
     Private Sub Leer_Dav()
@@ -333,6 +336,7 @@ Partial Public Class frmCnt_IntVta
                 davPlu2 = dasPlu2.Tables("tabPlu2").DefaultView
             End If
         Catch ex As Exception
+            davPlu2 = New DataView(New DataTable)
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapPlu2.Dispose()
@@ -343,8 +347,8 @@ Partial Public Class frmCnt_IntVta
     End Sub
 
     ''' <summary>
-    ''' Names are stored by row position, from strSupT(1) onward, not by key. Reading stops at the
-    ''' first key above 8, and a non-numeric key counts as 0 and is still stored.
+    ''' Names are stored by key, so key 1 goes to strSupT(1). Rows are read in key order, reading stops at the
+    ''' first key above 8, and a non-numeric key counts as 0 and is stored in strSupT(0).
     ''' </summary>
     Private Sub Obtener_nombres_supercategoriasPdv()
         Cargar_Sup()
@@ -362,7 +366,7 @@ Partial Public Class frmCnt_IntVta
                 strDes = ""
             End Try
             If intSup > 8 Then Exit For
-            strSupT(intI + 1) = strDes
+            strSupT(intSup) = strDes
         Next
     End Sub
 
@@ -371,7 +375,7 @@ Partial Public Class frmCnt_IntVta
             cnnBDPlu.ConnectionString = modstrcnnBDPdv2
             cnnBDPlu.Open()
             ' Only one-character PLU keys are read, giving the top-level categories.
-            strPlu = "SELECT PdvPlu_Cve AS aCve, PdvPlu_NomL AS aDes FROM   PdvPlu WHERE Len(PdvPlu_Cve) = " + PreparaStr(CStr(1))
+            strPlu = "SELECT PdvPlu_Cve AS aCve, PdvPlu_NomL AS aDes FROM   PdvPlu WHERE Len(PdvPlu_Cve) = " + PreparaStr(CStr(1)) + " ORDER BY PdvPlu_Cve"
             dapPlu.SelectCommand = New SqlClient.SqlCommand(strPlu, cnnBDPlu)
             dasPlu = New DataSet
             dapPlu.Fill(dasPlu, "tabPlu")
@@ -413,9 +417,9 @@ Partial Public Class frmCnt_IntVta
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPlu.Dispose()
+            If Not cmdPlu Is Nothing Then cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try
