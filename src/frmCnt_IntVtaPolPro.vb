@@ -300,6 +300,7 @@ Public Class frmCnt_IntVtaPolPro
         Me.Calcula_registros()
         Me.Obtener_nombres_supercategorias()
         Me.Parametros_ProgressBar()
+        Me.intLinea = 0
 
         Try
 
@@ -362,9 +363,9 @@ Public Class frmCnt_IntVtaPolPro
                                     Me.decTotal += Me.decSubtotal
                                     ' The digit at column 31 picks a character of modVecSup, and
                                     ' that character plus 1 is the decTip index. It must therefore
-                                    ' map to 0-4 to stay within decTip. A digit of 0 makes Mid
-                                    ' raise, and the Catch drops the line.
-                                    intSup = CInt(Val(Mid(modVecSup, CInt(Val(Mid(Me.strLinea, 31, 1))), 1)) + 1)
+                                    ' map to 0-4 to stay within decTip. A blank, letter or 0
+                                    ' adds to decTip(1).
+                                    intSup = CInt(Val(Mid(" " & modVecSup, CInt(Val(Mid(Me.strLinea, 31, 1))) + 1, 1)) + 1)
                                     Me.decTip(intSup) += Me.decSubtotal
                                     ' An out-of-range location falls into slot 1. An hour outside
                                     ' 1-23, including 00, falls into slot 24.
@@ -1033,6 +1034,7 @@ Public Class frmCnt_IntVtaPolPro
     Private Sub Carga_Titulos()
 
         intP = 0
+        bolError = False
         For intI = 1 To intMax
             ' CntVta_Num is matched as a two-digit string, such as "01" or "55".
             strI = Format(Me.intI, "00")
@@ -1069,7 +1071,11 @@ Public Class frmCnt_IntVtaPolPro
             End If
 
         Catch ex As Exception
-
+            If Not bolError Then
+                bolError = True
+                MessageBox.Show("Error al cargar títulos: " & ex.Message, "Error", MessageBoxButtons.OK, _
+                                MessageBoxIcon.Error)
+            End If
         Finally
 
             cmdCnt.Dispose()
