@@ -340,6 +340,13 @@ Public Class frmCnt_IntVtaPolProPdv
         End Select
 
         Leer_Dav()
+        For intK = 0 To davPlu2.Count - 1
+            For intI = 36 To 55
+                If PluC(intI) <> "" AndAlso davPlu2.Item(intK).Item("aPlu").ToString.Trim = PluC(intI) Then
+                    PluI(intI) += davPlu2.Item(intK).Item("aImp")
+                End If
+            Next
+        Next
         ' Slots 36 to 55 come from PluI. Slot 54 is split: its net stays in 54 and its tax goes to
         ' 55. Example: 116 at 0.16 gives 100 and 16. Slot 55 is not zeroed when PluI(55) is 0,
         ' because it may have just received that tax.
@@ -461,6 +468,7 @@ Public Class frmCnt_IntVtaPolProPdv
             Else
                 mbolErrTransf = False
             End If
+            If mbolErrTransf Then Exit Sub
 
             'VINCULAR LA BASE DE DATOS AL SQLSERVER 2000 PARA TRABAJAR CON ELLA
             strPathPdv = mstrPathCnt & "\BdPdv"
@@ -1084,8 +1092,8 @@ Public Class frmCnt_IntVtaPolProPdv
         'OBTIENE EL SUBTOTAL (TOTAL DE LA VENTA)
         Dim trow As Object 'definimos el objeto q nos sirve para buscar el valor del campo
         Dim trow2 As Object 'definimos el objeto q nos sirve para buscar el valor del campo
-        ' Any exception inside this block ends the method through the empty outer catch. Slots not
-        ' yet written keep the values left by Inicializar_variables.
+        ' Any exception inside this block ends the method through the outer catch, which zeroes
+        ' mdecTotal so that Traer_ventaPdv stops there.
         Try
             cnnBDSum.ConnectionString = modstrcnnBDPdv2
             cnnBDSum.Open()
@@ -1295,11 +1303,11 @@ Public Class frmCnt_IntVtaPolProPdv
             Loop
 
             'para colocar supercategorias
-            For intI = 0 To 4
+            For intI = 1 To 5
                 If decTip(intI) <> 0 Then
-                    modImpIntVta(intI + 10) = decTip(intI) / (1 + decIvaPor)
+                    modImpIntVta(intI + 9) = decTip(intI) / (1 + decIvaPor)
                 Else
-                    modImpIntVta(intI + 10) = 0
+                    modImpIntVta(intI + 9) = 0
                 End If
             Next
 
@@ -1510,7 +1518,7 @@ Public Class frmCnt_IntVtaPolProPdv
                 End Try
             Else
                 Try
-                    decTem = (decEfeNet + dectarCre) * (modDecIva / 100)
+                    decTem = (decEfeNet + dectarCre) * (1 - (modDecIva / 100))
                 Catch G As Exception
                     decTem = 0
                 End Try
@@ -1530,7 +1538,7 @@ Public Class frmCnt_IntVtaPolProPdv
                 End Try
             Else
                 Try
-                    decTem = decCre * (modDecIva / 100)
+                    decTem = decCre * (1 - (modDecIva / 100))
                 Catch F As Exception
                     decTem = 0
                 End Try
@@ -1545,14 +1553,21 @@ Public Class frmCnt_IntVtaPolProPdv
             cnnBDSum.Dispose()
 
         Catch E0 As Exception
+            mdecTotal = 0
+            cnnBDSum.Close()
+            cnnBDSum.Dispose()
+            If mMet = 0 Then
+                MessageBox.Show(E0.Message.ToString, "Error", _
+                    MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
 
         End Try
     End Sub
 
     ''' <summary>
     ''' Runs strPlu2 against the per-day database into davPlu2, so callers set strPlu2 first. If the
-    ''' query fails, an error box is shown and davPlu2 still holds the previous result. Disposing
-    ''' the DataSet does not clear its tables, so the view stays readable.
+    ''' query fails, an error box is shown and davPlu2 is left empty, not with the previous result.
+    ''' Disposing the DataSet does not clear its tables, so the view stays readable.
     ''' </summary>
     Private Sub Leer_Dav()
 
@@ -1568,6 +1583,7 @@ Public Class frmCnt_IntVtaPolProPdv
                 davPlu2 = dasPlu2.Tables("tabPlu2").DefaultView
             End If
         Catch E As Exception
+            davPlu2 = New DataView(New DataTable)
             MessageBox.Show(E.Message.ToString, "Error", _
                 MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
@@ -1633,6 +1649,7 @@ Public Class frmCnt_IntVtaPolProPdv
     ''' </summary>
     Private Sub Carga_Titulos()
         intP = 0
+        bolError = False
         For intI = 1 To intMax
             strI = Format(intI, "00")
             Leer_Registro()
@@ -1662,10 +1679,17 @@ Public Class frmCnt_IntVtaPolProPdv
                 End If
             End If
         Catch E1
+            If Not bolError And mMet = 0 Then
+                MessageBox.Show("Error al cargar títulos: " & E1.Message, "Error", MessageBoxButtons.OK, _
+                                MessageBoxIcon.Error)
+            End If
+            bolError = True
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then
+                darCnt.Close()
+            End If
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1898,7 +1922,7 @@ Public Class frmCnt_IntVtaPolProPdv
         Finally
             cmdPlu.Dispose()
             dapPlu.Dispose()
-            darPlu.Close()
+            If Not darPlu Is Nothing Then darPlu.Close()
             cnnBDPlu.Close()
             cnnBDPlu.Dispose()
         End Try
