@@ -351,12 +351,14 @@ Partial Public Class frmCnt_IntVta
                     Case Else
                         mbolErrTransf = False
                 End Select
-                strPathPdv = mstrPathCnt & "\BdPdv" '60
-                strBDPdv = "BDPdv" & strFechaBk
-                strConecBD = "EXEC sp_attach_db '" & strBDPdv & "', '" & _
-                strPathPdv & "\" & strBDPdv & "_Data.mdf', '" & _
-                strPathPdv & "\" & strBDPdv & "_Log.ldf'"
-                Adjuntar_BD()
+                If Not mbolErrTransf Then
+                    strPathPdv = mstrPathCnt & "\BdPdv" '60
+                    strBDPdv = "BDPdv" & strFechaBk
+                    strConecBD = "EXEC sp_attach_db '" & strBDPdv & "', '" & _
+                    strPathPdv & "\" & strBDPdv & "_Data.mdf', '" & _
+                    strPathPdv & "\" & strBDPdv & "_Log.ldf'"
+                    Adjuntar_BD()
+                End If
         End Select
     End Sub
     Private Sub Borrar_archivosPdv()
