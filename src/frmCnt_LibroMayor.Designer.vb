@@ -642,7 +642,7 @@ Partial Public Class frmCnt_LibroMayor
         Me.grdCdx3.Name = "grdCdx3"
         Me.grdCdx3.Size = New System.Drawing.Size(15, 11)
         Me.grdCdx3.TabIndex = 76
-        Me.grdCdx3.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle2})
+        Me.grdCdx3.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {New System.Windows.Forms.DataGridTableStyle()})
         Me.grdCdx3.Visible = False
         '
         'GroupBox5
