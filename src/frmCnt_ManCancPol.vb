@@ -92,6 +92,7 @@ Public Class frmCnt_ManCancPol
                 ' not "1". Otherwise any entry may be cancelled here.
                 If modStaMod = 1 AndAlso Mid(modVecCnt, 9, 1) <> "1" Then
                     Call Leer_ModErp()
+                    If bolError Then modClavePol = "" : Exit Sub
                     Select Case modErp
                         Case "COM"
                             MessageBox.Show("Esta poliza fué creada desde Compras." & Chr(13) _
@@ -155,7 +156,7 @@ Public Class frmCnt_ManCancPol
                         'guarda seguridad
                         strTipo = "R" : strActividad = "Reporte: Póliza " & Me.strClave & ", " & modFechaPol : Call Registra_seguridad()
                     Catch ex As Exception
-
+                        MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 Else
                     MessageBox.Show("Debe seleccionar la póliza para imprimir ", "Status", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -203,7 +204,7 @@ Public Class frmCnt_ManCancPol
     Private Sub Ejecuta_Proceso()
         ' In a DataView filter, LIKE with a trailing * matches a prefix, so typing "CH" gives
         ' (aPol LIKE 'CH*'). The name part is added only when the box is not empty.
-        strFilNombre = "(aPol LIKE " & PreparaStr(txtNombre.Text + "*") & ")"
+        strFilNombre = "(aPol LIKE " & PreparaStr(EscapaLike(txtNombre.Text) + "*") & ")"
         strFecha1 = Format(dtpFechaIni.Value.Date, "yyyyMMdd")
         strFecha2 = Format(dtpFechaFin.Value.Date, "yyyyMMdd")
         strFilFecha = "(aFec >= " & PreparaStr(dtpFechaIni.Value.ToShortDateString) & " AND aFec <= " & PreparaStr(dtpFechaFin.Value.ToShortDateString) & ")"
@@ -242,17 +243,20 @@ Public Class frmCnt_ManCancPol
                 ' What runs is strDatos, through Actualiza_datos. Errors are shown there and do
                 ' not reach the Catch below.
                 Call Actualiza_datos()
+                If bolError Then Exit Sub
                 dapPol.Dispose()
                 strPol = "UPDATE CntCdx SET CntCdx_Uuid = " & PreparaStr("") & " WHERE CntCdx_Clave = " & PreparaStr(strClave)
                 dapPol.DeleteCommand = New SqlClient.SqlCommand(strPol, cnnBDCnt)
                 strDatos = strPol
                 Call Actualiza_datos()
+                If bolError Then Exit Sub
                 dapPol.Dispose()
                 'guarda seguridad
                 strTipo = "B" : strActividad = "Cancelación: Póliza " & Me.strClave & ", " & modFechaPol : Call Registra_seguridad()
                 Beep()
                 'controla polizas con movimientos de cheques
                 Call Borrar_Cdx()
+                If bolError Then Exit Sub
                 ' Only entries whose number starts with "CH" touch ChpChe, matched on the same
                 ' key.
                 If Mid(strPoliza, 1, 2) = "CH" Then
@@ -303,15 +307,17 @@ Public Class frmCnt_ManCancPol
     ''' connection in its Finally.
     ''' </summary>
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
         Catch Exc As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdDatos.Dispose()
+            If cmdDatos IsNot Nothing Then cmdDatos.Dispose()
             cnnBDCnt.Close() : cnnBDCnt.Dispose()
         End Try
     End Sub
@@ -431,8 +437,14 @@ Public Class frmCnt_ManCancPol
         End If
     End Function
 
+    Private Function EscapaLike(ByVal strValor As String) As String
+        ' Corchetes, y comodines que no estén al inicio o al final, se toman como texto: en medio harían inválido el filtro.
+        Return System.Text.RegularExpressions.Regex.Replace(strValor, "[\[\]]|(?<!^)[*%](?!$)", "[$0]")
+    End Function
+
     Private Sub Leer_ModErp()
         modErp = ""
+        bolError = False
         Try
             cnnBDCntPol.ConnectionString = modstrcnnBDCnt
             cnnBDCntPol.Open()
@@ -456,11 +468,12 @@ Public Class frmCnt_ManCancPol
                 End If
             End If
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPol.Dispose()
+            If cmdPol IsNot Nothing Then cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If Not darPol Is Nothing Then darPol.Close()
             cnnBDCntPol.Close()
             cnnBDCntPol.Dispose()
         End Try
@@ -490,9 +503,9 @@ Public Class frmCnt_ManCancPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdCnt.Dispose()
+            If cmdCnt IsNot Nothing Then cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
