@@ -41,6 +41,9 @@ Partial Public Class frmCnt_ManCarVta
             Case 2 ' grabar
                 Try
                     If ValidaCampos() Then
+                        If rad0.Checked Then strSelCarp = "0" Else strSelCarp = "1"
+                        Grabar_parametros()
+                        If bolError Then Exit Sub
                         ' The code "0" or "1" is what Grabar_parametros writes to
                         ' CntPrm_SelCarVen, and Leer_Parametros reads it back to set the radio
                         ' buttons.
@@ -55,7 +58,6 @@ Partial Public Class frmCnt_ManCarVta
                             strCarp = "Respaldo"
                             strSelCarp = "1"
                         End If
-                        Grabar_parametros()
                         modPathUrl = txtDirUrl.Text.Trim()
                         ' Registra_seguridad reads strTipo and strActividad, so both must be set
                         ' before the call.
@@ -68,7 +70,7 @@ Partial Public Class frmCnt_ManCarVta
                     End If
 
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
             Case 4
@@ -129,6 +131,7 @@ Partial Public Class frmCnt_ManCarVta
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -137,15 +140,17 @@ Partial Public Class frmCnt_ManCarVta
         End Try
     End Sub
     Private Sub Grabar_parametros()
+        bolError = False
         Try
             Me.strPrm = "UPDATE CntPrm SET CntPrm_SelCarVen = " & PreparaStr(strSelCarp) & " ,CntPrm_DirUrl = " & PreparaStr(txtDirUrl.Text.Trim) & " WHERE CntPrm_Cve = " & PreparaStr(strClave)
             dapCnt.UpdateCommand = New SqlCommand(strPrm, cnnBDCnt)
             strDatos = strPrm
-            ' Actualiza_datos shows its own error message and does not rethrow, so the caller
-            ' continues either way.
+            ' Actualiza_datos shows its own error message and does not rethrow; it sets bolError
+            ' so the caller can stop.
             Call Actualiza_datos()
             Beep()
         Catch ex As Exception
+            bolError = True
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCnt.Dispose()
