@@ -44,6 +44,7 @@ Public Class frmCnt_ManCtaDep
     Dim strClave As String = "0001"
 
     Dim bolExisteRegistro As Boolean
+    Dim bolErrorGrabar As Boolean
     Dim MsgErr(10) As String
     Dim strClaveParametros As String
     Dim intMensaje As Integer
@@ -134,10 +135,15 @@ Public Class frmCnt_ManCtaDep
                     ' two empty boxes save as "1201 0003".
                     modCtaCntDep = (txtCc1.Text + " " + txtCc2.Text + " " + txtCc3.Text + " " + txtCc4.Text).Trim
                     modNomCtaCntDep = lblDesc.Text
+                    bolErrorGrabar = False
                     Grabar_parametros()
+                    If bolErrorGrabar = True Then
+                        txtCc1.Focus()
+                        Exit Sub
+                    End If
                     strTipo = "M"
                     strActividad = "Modificación: Cuenta de Iva. " + modCtaCntDep
-                    ' The activity is logged whether or not the save went through;
+                    ' The activity is logged unless the update failed;
                     ' bolExisteRegistro only decides whether the form closes.
                     Call Registra_seguridad()
                     If bolExisteRegistro = True Then
@@ -284,6 +290,7 @@ Public Class frmCnt_ManCtaDep
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            bolErrorGrabar = True
             MessageBox.Show("Error al actualizar datos:" + Err.Number.ToString + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         Finally
             cmdDatos.Dispose()
@@ -638,6 +645,7 @@ Public Class frmCnt_ManCtaDep
             strCtaM123 = cmdNomCta.ExecuteScalar
 
         Catch ex As Exception
+            strCtaM123 = Nothing
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdNomCta.Dispose()
@@ -869,7 +877,7 @@ Public Class frmCnt_ManCtaDep
     ''' </summary>
     Private Function ValidaCtaContab() As Boolean
 
-        strCtaContab = (txtCc1.Text + " " + txtCc2.Text + " " + txtCc3.Text).Trim
+        strCtaContab = (txtCc1.Text + " " + txtCc2.Text + " " + txtCc3.Text + " " + txtCc4.Text).Trim
 
         ' Each lookup overwrites strCtaM123 and lblDesc, so afterwards they hold the deepest level
         ' looked up.
