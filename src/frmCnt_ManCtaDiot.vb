@@ -144,7 +144,12 @@ Public Class frmCnt_ManCtaDiot
         respuesta = MessageBox.Show("Desea borrar el registro?", "Aviso!", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
         If respuesta = vbYes Then
             Try
-                ' Uses modCtaDot as set by the last lookup or save; the boxes are not read here.
+                ' Uses the account currently typed in the boxes and the name shown in lblDesc.
+                modCtaDot = (txtCc1.Text & " " & _
+                             txtCc2.Text & " " & _
+                             txtCc3.Text & " " & _
+                             txtCc4.Text).Trim
+                modNomCtaDot = lblDesc.Text
                 strCnt = "DELETE CntDot WHERE CntDot_Cta = " & PreparaStr(modCtaDot)
                 dapCnt.DeleteCommand = New SqlCommand(strCnt, cnnBDCnt)
                 strDatos = strCnt
@@ -213,7 +218,7 @@ Public Class frmCnt_ManCtaDiot
             Leer_CtaDiot()
 
         Catch exc As Exception
-
+            MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -271,7 +276,7 @@ Public Class frmCnt_ManCtaDiot
             Leer_CtaDiot()
 
         Catch exc As Exception
-
+            MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -346,7 +351,7 @@ Public Class frmCnt_ManCtaDiot
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -354,7 +359,7 @@ Public Class frmCnt_ManCtaDiot
 
     ''' <summary>
     ''' Executes the statement left in strDatos, so callers must set it first. Errors are shown here
-    ''' and are not passed back to the caller.
+    ''' and then passed back to the caller.
     ''' </summary>
     Private Sub Actualiza_datosCnt()
         ' Actualiza los datos de la BD contabilidad
@@ -368,6 +373,7 @@ Public Class frmCnt_ManCtaDiot
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
@@ -404,7 +410,11 @@ Public Class frmCnt_ManCtaDiot
                      txtCc3.Text & " " & _
                      txtCc4.Text).Trim
         modNomCtaDot = strNomCtaAnt
-        ' bolExisteCta comes from the last Leer_CtaDiot call.
+        ' bolExisteCta comes from the Leer_CtaDiot call below for the typed account; the chosen
+        ' type is kept because Leer_CtaDiot reloads cmbDiot.
+        Dim intTipSel As Integer = cmbDiot.SelectedIndex
+        Leer_CtaDiot()
+        cmbDiot.SelectedIndex = intTipSel
         If bolExisteCta Then
             Try
                 ' The type is stored as the index text, "0" for Compras and "1" for Pagos, which
@@ -736,6 +746,7 @@ Public Class frmCnt_ManCtaDiot
     ''' </summary>
     Private Sub Leer_NomCta()
         ' Lee la cuenta
+        strCtaM123 = Nothing
         Try
             ' Abre la conexión con la BD de Contabilidad.
             cnnBDCntNomCta.ConnectionString = modstrcnnBDCnt
@@ -784,7 +795,7 @@ Public Class frmCnt_ManCtaDiot
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -922,7 +933,7 @@ Public Class frmCnt_ManCtaDiot
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -988,7 +999,8 @@ Public Class frmCnt_ManCtaDiot
     Private Function ValidaCtaContab() As Boolean
         strCtaContab = (txtCc1.Text & " " & _
                              txtCc2.Text & " " & _
-                             txtCc3.Text).Trim
+                             txtCc3.Text & " " & _
+                             txtCc4.Text).Trim
 
         ' Busca la cuenta en la BD de Contabilidad
         Select Case Len(strCtaContab)
