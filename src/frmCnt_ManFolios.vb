@@ -17,6 +17,7 @@ Public Class frmCnt_ManFolios
     Dim strPrm, strDatos As String
     Dim strClave As String = "0001"
     Dim bolExisteRegistro As Boolean
+    Dim bolGrabado As Boolean
 
     Dim strFolDg, strFolMa As String
     Dim intFolDg, intFolMa As Integer
@@ -35,13 +36,15 @@ Public Class frmCnt_ManFolios
         Select Case tbaPrincipal.Buttons.IndexOf(e.Button)
             Case 2
                 Try
+                    bolGrabado = False
                     Grabar_parametros()
+                    If Not bolGrabado Then Exit Sub
                     strTipo = "M"
-                    strActividad = "Modificación: Folios. Dg:" + intFolDg.ToString + ", May:" + intFolMa.ToString
+                    strActividad = "Modificación: Folios. Dg:" + CStr(Val(txtFdg.Text)) + ", May:" + CStr(Val(txtFma.Text))
                     Registra_seguridad()
                     Me.Close()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString(), "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
         End Select
     End Sub
@@ -95,6 +98,7 @@ Public Class frmCnt_ManFolios
             cnnBDCnt.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
+            bolGrabado = True
         Catch ex As Exception
             MessageBox.Show("Error al actualizar datos:" + CStr(Err.Number) + " " + Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
