@@ -36,6 +36,7 @@ Partial Public Class frmCnt_ManModPol
         If modMesOpe <> Format(dtpFecha.Value.Month, "00").ToString Then
             MessageBox.Show("Mes fuera del período de captura" & Chr(13) & "El mes actual de captura es " & modMesOpe & Chr(13) & "Modifique el período.", "Alta de pólizas no autorizado ", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Close()
+            Exit Sub
         End If
 
         Carga_ParametrosImagenes()
@@ -166,6 +167,7 @@ Partial Public Class frmCnt_ManModPol
                         txtCc1.Focus()
                     End If
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 Cursor.Current = Cursors.Default
 
