@@ -105,9 +105,9 @@ Partial Public Class frmCnt_ManModPol
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdCdx2.Dispose()
+            If cmdCdx2 IsNot Nothing Then cmdCdx2.Dispose()
             dapCdx2.Dispose()
-            darCdx2.Close()
+            If darCdx2 IsNot Nothing Then darCdx2.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -437,9 +437,9 @@ Partial Public Class frmCnt_ManModPol
         cnnBDCnt.Open()
         For intI = 0 To davCdx.Count - 1
             Try
-                ' The row read is the grid's current row, not row intI. The loop moves the current
-                ' row forward on each pass and sets it back to 0 afterwards.
-                strCtaContab = davCdx.Item(grdCdx.CurrentRowIndex).Item("aCta")
+                ' The row read is row intI. The loop also moves the grid's current row forward on
+                ' each pass and sets it back to 0 afterwards.
+                strCtaContab = davCdx.Item(intI).Item("aCta")
                 ' Four characters or fewer means only the first segment, i.e. a major account.
                 If Len(strCtaContab) <= 4 Then
                     MessageBox.Show("Sólo se permiten movimientos a nivel subcuenta " & strCtaContab.Trim, "Error en datos...", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -649,7 +649,7 @@ Partial Public Class frmCnt_ManModPol
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
         End Try
     End Sub
 
