@@ -108,6 +108,7 @@ Partial Public Class frmCnt_ManModPol
             modDataView = davCdx
             frmImpReporte.ShowDialog()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
         End Try
     End Sub
     Private Sub Inicializa_forma()
@@ -309,9 +310,9 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdConPol.Dispose()
+            If cmdConPol IsNot Nothing Then cmdConPol.Dispose()
             dapConPol.Dispose()
-            darConPol.Close()
+            If darConPol IsNot Nothing Then darConPol.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -332,9 +333,9 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdNivInf.Dispose()
+            If cmdNivInf IsNot Nothing Then cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -360,9 +361,9 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCuenta.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -406,9 +407,9 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdTipPol.Dispose()
+            If cmdTipPol IsNot Nothing Then cmdTipPol.Dispose()
             dapTipPol.Dispose()
-            darTipPol.Close()
+            If darTipPol IsNot Nothing Then darTipPol.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
