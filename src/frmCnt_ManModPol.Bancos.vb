@@ -183,9 +183,14 @@ Partial Public Class frmCnt_ManModPol
         ' lower-right corner is the one dropped.
         ReDim Preserve pnts(2)
         g.DrawImage(bImagenOriginal, pnts)
+        g.Dispose()
+        bImagenOriginal.Dispose()
 
         'dibujamos el bitmap en pantalla
+        Dim imgAnt As Image = PicLogo.Image
         PicLogo.Image = bm
+        ' PicLogoF keeps the original logo, the source of every turn; it is not disposed.
+        If imgAnt IsNot Nothing AndAlso imgAnt IsNot PicLogoF.Image Then imgAnt.Dispose()
         ' A full turn is 360 one-degree steps. After that the timer stops and the angle restarts
         ' at 1 for the next spin.
         If intIr > 360 Then
@@ -244,9 +249,9 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdCnt.Dispose()
+            If cmdCnt IsNot Nothing Then cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -366,18 +371,19 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdBanSat.Dispose()
+            If cmdBanSat IsNot Nothing Then cmdBanSat.Dispose()
             dapBanSat.Dispose()
-            darBanSat.Close()
+            If darBanSat IsNot Nothing Then darBanSat.Close()
             cnnBDCntSat.Close()
             cnnBDCntSat.Dispose()
         End Try
     End Sub
 
     Private Sub cmsBancosSat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsBancosSat.Click
-        ' Any exception is discarded, and the steps after it are skipped.
+        ' Any exception is reported, and the steps after it are skipped.
+        Dim frmBus As frmCnt_ConsultarBcoSat = Nothing
         Try
-            Dim frmBus As New frmCnt_ConsultarBcoSat
+            frmBus = New frmCnt_ConsultarBcoSat
             ' mTipRep is set before the dialog opens. Afterwards mCveSat holds the chosen key, and
             ' an empty value means nothing was picked.
             mTipRep = 1
@@ -390,6 +396,9 @@ Partial Public Class frmCnt_ManModPol
             txtBanOriSat.Text = mCveSat
             txtCtaOri.Focus()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If frmBus IsNot Nothing Then frmBus.Dispose()
         End Try
     End Sub
     Private Sub cmsBancosSatDes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmsBancosSatDes.Click
@@ -405,6 +414,7 @@ Partial Public Class frmCnt_ManModPol
             txtBanDesSat.Text = mCveSat
             txtCtaDes.Focus()
         Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -451,7 +461,7 @@ Partial Public Class frmCnt_ManModPol
     End Sub
     Private Sub txtNomBenef_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNomBenef.KeyDown
         If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
-            If Len(txtUuid.Text) = 0 Then
+            If Len(txtUuid.Text) <> 36 Then
                 Beep()
                 ErrorProv.SetError(txtUuid, "El folio fiscal debe ser de 36 caracteres")
                 txtUuid.Focus()
@@ -471,12 +481,14 @@ Partial Public Class frmCnt_ManModPol
                         Exit Sub
                     End If
 
-                    ' When the 15th character of modVecCnt is "1", neither the validation nor the
-                    ' registration runs on this path.
+                    ' When the 15th character of modVecCnt is "1", the validation is skipped and the
+                    ' movement is registered directly.
                     If Mid(modVecCnt, 15, 1) <> "1" Then
                         If Not Validar_InfoUuid() Then
                             Exit Sub
                         End If
+                        Registrar_Movimiento()
+                    Else
                         Registrar_Movimiento()
                     End If
 
@@ -495,8 +507,8 @@ Partial Public Class frmCnt_ManModPol
                 Exit Sub
             End If
             strUuid = txtUuid.Text
-            mUuid = strUuid
             strUuidAnt = mUuid
+            mUuid = strUuid
             If strUuid <> StrDup(36, "0") Then
                 If strUuidAnt <> "" Then
                     If strUuidAnt <> strUuid Then
@@ -651,9 +663,9 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdBan.Dispose()
+            If cmdBan IsNot Nothing Then cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
