@@ -238,8 +238,8 @@ Partial Public Class frmCnt_ManRevisar
         ' name.
         If File.Exists(strSqlServer) Then
             FileOpen(1, strSqlServer, OpenMode.Input, OpenAccess.Default, OpenShare.Default)
-            strLinea = LineInput(1)
             Try
+                strLinea = LineInput(1)
                 mSvr = strLinea.Trim
             Catch ex As Exception
                 mSvr = ""
@@ -444,6 +444,7 @@ Partial Public Class frmCnt_ManRevisar
     Private Sub Auditar_Resultados()
 
         ' Seven steps are performed against a maximum of 4; the bar value stops at Maximum.
+        bolError = False
         intMax = 4
         Parametros_ProgressBar()
 
@@ -491,7 +492,9 @@ Partial Public Class frmCnt_ManRevisar
 
         ' A positive memorandum difference is shown as such; otherwise both sides are shown
         ' whenever either has movement, including a negative difference.
-        If decOrd > 0 Then
+        If bolError Then
+            MessageBox.Show("Error al calcular el Estado de Resultados.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        ElseIf decOrd > 0 Then
             MessageBox.Show("Ingresos " & Format(decIng, "#,##0.00") &
             vbCr & "Egresos " & Format(decEgr, "#,##0.00") &
             vbCr & "Resultado " & Format(decRes, "#,##0.00") &
@@ -519,13 +522,19 @@ Partial Public Class frmCnt_ManRevisar
 
     Private Sub Calcular_DecSum()
 
-        ' Needs cnnBDCnt open. SUM over no rows returns DBNull, which fails the conversion and
-        ' gives 0; any other query error also gives 0.
+        ' Needs cnnBDCnt open. SUM over no rows returns DBNull, which gives 0; any other query
+        ' error gives 0 and sets bolError.
         cmdSum = New SqlCommand(strSum, cnnBDCnt)
         Try
-            decSum = CType(cmdSum.ExecuteScalar, Decimal)
+            Dim objSum As Object = cmdSum.ExecuteScalar
+            If objSum Is Nothing OrElse IsDBNull(objSum) Then
+                decSum = 0
+            Else
+                decSum = CType(objSum, Decimal)
+            End If
         Catch ex As Exception
             decSum = 0
+            bolError = True
         End Try
 
     End Sub
@@ -742,7 +751,7 @@ Partial Public Class frmCnt_ManRevisar
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
         End Try
 
     End Sub
@@ -794,9 +803,9 @@ Partial Public Class frmCnt_ManRevisar
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPol.Dispose()
+            If cmdPol IsNot Nothing Then cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If darPol IsNot Nothing Then darPol.Close()
         End Try
 
     End Sub
@@ -881,9 +890,9 @@ Partial Public Class frmCnt_ManRevisar
         Catch ex As Exception
             MessageBox.Show("Error al actualizar datos:" & Err().Number & " " & Err().Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdDatos.Dispose()
+            If cmdDatos IsNot Nothing Then cmdDatos.Dispose()
             cnnBDSEG.Close()
-            cmdDatos.Dispose()
+            If cmdDatos IsNot Nothing Then cmdDatos.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -922,9 +931,9 @@ Partial Public Class frmCnt_ManRevisar
         Catch ex As Exception
             MessageBox.Show("Error al actualizar datos:" & Err().Number & " " & Err().Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdDatos.Dispose()
+            If cmdDatos IsNot Nothing Then cmdDatos.Dispose()
             cnnBDCnt.Close()
-            cmdDatos.Dispose()
+            If cmdDatos IsNot Nothing Then cmdDatos.Dispose()
         End Try
     End Sub
 
