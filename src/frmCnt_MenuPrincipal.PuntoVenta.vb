@@ -23,13 +23,12 @@ Partial Public Class frmCnt_MenuPrincipal
             cnnBDCaj.ConnectionString = modstrcnnBDPdv2
             cnnBDCaj.Open()
 
-            ' AND binds tighter than OR in SQL, so the Fwd and StaAbi filters restrict only the
-            ' PdvCta_93 test; rows passing the 91 + 92 test are returned whatever their Fwd or
-            ' StaAbi value.
+            ' The two sales tests are grouped, so the Fwd and StaAbi filters apply to every row
+            ' that passes either the 91 + 92 test or the PdvCta_93 test.
             strCaj = "SELECT PdvCta_Caj AS aCaj " & _
                      "FROM   PdvCta " & _
-                     "WHERE (PdvCta_91 + PdvCta_92) > '0' OR " & _
-                     "PDVcTA_93 > '0' " & _
+                     "WHERE ((PdvCta_91 + PdvCta_92) > '0' OR " & _
+                     "PDVcTA_93 > '0') " & _
                      "AND (NOT (PdvCta_Fwd = 'f')) " & _
                      "AND (PdvCta_StaAbi = '1') " & _
                      "GROUP BY PdvCta_Caj  "
@@ -159,11 +158,14 @@ Partial Public Class frmCnt_MenuPrincipal
             End If
 
         Catch Excep As Exception
+            If mMet = 0 Then
+                MessageBox.Show(Excep.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
 
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 
@@ -225,6 +227,7 @@ Partial Public Class frmCnt_MenuPrincipal
                         Try
                             mUuid = davRfc(intJ).Item("aUuid").Trim()
                         Catch ex As Exception
+                            mUuid = ""
                         End Try
 
                         mUuids = mUuid
@@ -244,7 +247,11 @@ Partial Public Class frmCnt_MenuPrincipal
 
 
             Catch Excep As Exception
-                ' Errors are dropped without a message, but Finally still closes the connection.
+                ' Errors go to the log and the lists are cleared; Finally still closes the connection.
+                mFolios = ""
+                mUuids = ""
+                strMsgLog = Excep.Message.ToString
+                Grabar_ErrLog()
                 Return
             Finally
                 cmdRfc.Dispose()
@@ -253,7 +260,8 @@ Partial Public Class frmCnt_MenuPrincipal
                 cnnBDRfc.Dispose()
             End Try
         Else
-            mFolios = 0
+            mFolios = ""
+            mUuids = ""
         End If
     End Sub
 
@@ -315,7 +323,7 @@ Partial Public Class frmCnt_MenuPrincipal
         Finally
             cmdPdv.Dispose()
             dapPdv.Dispose()
-            darPdv.Close()
+            If darPdv IsNot Nothing Then darPdv.Close()
             cnnBDPdv.Close()
             cnnBDPdv.Dispose()
 
