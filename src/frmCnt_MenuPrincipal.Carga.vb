@@ -42,8 +42,8 @@ Partial Public Class frmCnt_MenuPrincipal
         strSqlServer = Mid(CurDir(), 1, 2) & "\SierraDocs\SqlServer.txt"
         If File.Exists(strSqlServer) Then
             FileOpen(1, strSqlServer, OpenMode.Input)
-            strLinea = LineInput(1)
             Try
+                strLinea = LineInput(1)
                 mSvr = strLinea.Trim
             Catch ex As Exception
                 mSvr = ""
