@@ -100,7 +100,7 @@ Partial Public Class frmCnt_MenuPrincipal
         Finally
 
             cmdDatos.Dispose()
-            darTemp.Close()
+            If darTemp IsNot Nothing Then darTemp.Close()
             cnnBDSEG.Close()
             cnnBDSEG.Dispose()
 
@@ -222,7 +222,7 @@ Partial Public Class frmCnt_MenuPrincipal
         Finally
 
             cmdDatos.Dispose()
-            darTemp.Close()
+            If darTemp IsNot Nothing Then darTemp.Close()
             cnnBDSEG.Close()
             cnnBDSEG.Dispose()
 
@@ -327,7 +327,7 @@ Partial Public Class frmCnt_MenuPrincipal
             cmdCnt.Dispose()
             dapCnt.Dispose()
 
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
 
@@ -546,7 +546,7 @@ Partial Public Class frmCnt_MenuPrincipal
             cmdCnt.Dispose()
             dapCnt.Dispose()
 
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
 
@@ -636,9 +636,12 @@ Partial Public Class frmCnt_MenuPrincipal
         ' used to find the bounds.
         ReDim Preserve zzzdestPoints(2)
         newGraphics.DrawImage(ZZZsrcBmp, zzzdestPoints)
+        newGraphics.Dispose()
+        ZZZsrcBmp.Dispose()
 
-
+        Dim oldImg As Image = PicLogo.Image
         PicLogo.Image = newBmp
+        If oldImg IsNot Nothing AndAlso oldImg IsNot PicLogoF.Image Then oldImg.Dispose()
 
         ' One activation makes one full turn. On the tick after the 360-degree frame, the timer
         ' stops and the angle restarts at 1, ready for the next activation.
