@@ -348,7 +348,7 @@ Partial Public Class frmCnt_MenuPrincipal
             cnnBDCnt.Open()
 
             strParametros = "EXEC sp_password @old, @new, @loginame"
-            cmdParametros = New SqlCommand(strParametros, cnnBDSEG)
+            cmdParametros = New SqlCommand(strParametros, cnnBDCnt)
             cmdParametros.Parameters.AddWithValue("@old", If(modPswSql, ""))
             cmdParametros.Parameters.AddWithValue("@new", If(modPswSqlNew, ""))
             cmdParametros.Parameters.AddWithValue("@loginame", If(modSa, ""))
