@@ -386,7 +386,7 @@ Partial Public Class frmCnt_MenuPrincipal
         ' Appends to a log on the drive of the current directory (its first two characters, e.g.
         ' "C:").
         objStreamWriter = My.Computer.FileSystem.OpenTextFileWriter(Mid(CurDir, 1, 2) & "\SierraDocs\Bitacoras\Bitacora_Cnt.log", True)
-        objStreamWriter.WriteLine(Format$(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog, False)
+        objStreamWriter.WriteLine(Format$(Now, "dd-MMM-yyyy  HH:mm:ss  ").ToUpper & strMsgLog)
         objStreamWriter.Close()
 
     End Sub
@@ -477,14 +477,14 @@ Partial Public Class frmCnt_MenuPrincipal
                 mbolErrTransf = True
             Else
                 mbolErrTransf = False
-            End If
 
-            strPathPdv = mstrPathCnt & "\BdPdv"
-            strBDPdv = "BDPdv" & strFechaBk
-            ' Attaches the unzipped <name>_Data.mdf and <name>_Log.ldf from BdPdv under the dated
-            ' database name.
-            strConecBD = "EXEC sp_attach_db '" & strBDPdv & "', '" & strPathPdv & "\" & strBDPdv & "_Data.mdf', '" & strPathPdv & "\" & strBDPdv & "_Log.ldf'"
-            Adjuntar_BD()
+                strPathPdv = mstrPathCnt & "\BdPdv"
+                strBDPdv = "BDPdv" & strFechaBk
+                ' Attaches the unzipped <name>_Data.mdf and <name>_Log.ldf from BdPdv under the dated
+                ' database name.
+                strConecBD = "EXEC sp_attach_db '" & strBDPdv & "', '" & strPathPdv & "\" & strBDPdv & "_Data.mdf', '" & strPathPdv & "\" & strBDPdv & "_Log.ldf'"
+                Adjuntar_BD()
+            End If
 
         End If
 
