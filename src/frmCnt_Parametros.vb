@@ -85,9 +85,9 @@ Public Class frmCnt_Parametros
         Asigna_color()
 
         Cargar_CmbTip()
-        ' Requires vwTipos to have returned at least one row; on an empty list index 0 is out of
+        ' Left unselected when vwTipos returned no rows, since index 0 would then be out of
         ' range.
-        cmbTipo.SelectedIndex = 0
+        If cmbTipo.Items.Count > 0 Then cmbTipo.SelectedIndex = 0
 
 
         Leer_Parametros()
@@ -108,11 +108,14 @@ Public Class frmCnt_Parametros
                     strActividad = "Modificación parámetros: " & modIva & ", " & modDecIva & ", " & strVecSup
                     Registra_seguridad()
 
+                Catch ex As InvalidCastException
+                    MessageBox.Show(ex.Message, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 Catch ex As Exception
 
                 End Try
-                ' Runs whether or not saving succeeded. Actualiza_datos shows its own errors and
-                ' returns normally, so the audit entry is still written after a failed update.
+                ' Runs after saving or after a failed update. Actualiza_datos shows its own errors
+                ' and rethrows them, so no audit entry is written after a failed update.
                 Close()
         End Select
     End Sub
@@ -185,8 +188,8 @@ Public Class frmCnt_Parametros
             ctrlLblS(intColor).Text = CStr(cmbTipo.SelectedItem)
             ' Replaces the character at position intColor. For example, "00000000" with button 3
             ' and index 2 gives "00200000". Only one character is written, so index 10 would store
-            ' "1". An error here, such as strVecSup being shorter than intColor, is ignored. The
-            ' label may then show the new type while the vector keeps the old digit.
+            ' "1". A missing or short vector is first padded with "0" to eight characters.
+            strVecSup = If(strVecSup, "").PadRight(8, "0"c)
             Mid(strVecSup, intColor, 1) = cmbTipo.SelectedIndex.ToString
 
         Catch ex As Exception
@@ -326,7 +329,7 @@ Public Class frmCnt_Parametros
     End Sub
 
     ''' <summary>
-    ''' Runs the SQL in strDatos, which must be set before the call. Errors are shown here and not
+    ''' Runs the SQL in strDatos, which must be set before the call. Errors are shown here and then
     ''' rethrown.
     ''' </summary>
     Private Sub Actualiza_datos(ByVal ParamArray parDatos() As SqlParameter)
@@ -339,6 +342,7 @@ Public Class frmCnt_Parametros
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             'Cerrar elobjeto 
             cmdDatos.Dispose()
@@ -381,6 +385,7 @@ Public Class frmCnt_Parametros
 
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             dapCnt.Dispose()
         End Try
@@ -435,6 +440,7 @@ Public Class frmCnt_Parametros
             End If
 
         Catch exc As Exception
+            MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             'Cerrar el objeto DataAdapter
             dapTip.Dispose()
