@@ -322,7 +322,7 @@ Partial Public Class frmCnt_Poliza
                     ' Under Option Strict Off the year string plus 1 is added as a number, so this
                     ' branch is the year after acquisition.
                     If datFecAdq.Year.ToString + 1 = modAno Then
-                        intMeses = (12 - datFecAdq.Month) + 1
+                        intMeses = 12
                         decDepAnt = 0
                         decDepCnt = (decPreCom * decPdepInm) / 100
                         If intMeses = 0 Then decDepMes = 0 Else decDepMes = decDepCnt / intMeses
@@ -469,6 +469,10 @@ Partial Public Class frmCnt_Poliza
                             Calcular_UltDia()
                             datFecDep = modAno & ", " & intMes & ", " & modDia
                             intMesesDif = DateDiff(DateInterval.Month, datFecAdq, datFecDep)
+                            If intMesesDif <= 0 Then
+                                intMesesDif = 0
+                                decDepCnt = 0
+                            End If
                             intMesesPorDep = intMesesAdepTot - intMesesDif
                             decDepAcum = intMesesDif * decDepMes
                             decDepAnt = decDepAcum - decDepCnt
@@ -491,9 +495,9 @@ Partial Public Class frmCnt_Poliza
                         Case modAno
                             intMesesAdepTot = 12
                             decDepMes = ((decPreCom * decPdepInm) / 100) / intMesesAdepTot
-                            ' The current charge is rounded to a whole amount, halves to even,
+                            ' The current charge is rounded to cents, halves to even,
                             ' while the accumulated amount uses the unrounded monthly value.
-                            decDepCnt = CInt(decDepMes)
+                            decDepCnt = Math.Round(decDepMes, 2)
                             intMes = modMesOpe
                             Calcular_UltDia()
                             datFecDep = modAno & ", " & intMes & ", " & modDia
