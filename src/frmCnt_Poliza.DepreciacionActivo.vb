@@ -168,7 +168,7 @@ Partial Public Class frmCnt_Poliza
             decDepCnt = decPreCom * (decPdep / 100)
         End If
         decDepMes = decDepCnt / 12
-        intMes = decDepMes
+        intMes = CInt(modMesOpe)
         Calcular_UltDia()
         datFecDep = modAno + ", " + CStr(intMes) + ", " + modDia
         'calulando la depreciación en meses, para saber los meses con depreciación del mismo año en que se adquirió.
@@ -350,9 +350,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdDes.Dispose()
+            If cmdDes IsNot Nothing Then cmdDes.Dispose()
             dapDes.Dispose()
-            darDes.Close()
+            If darDes IsNot Nothing Then darDes.Close()
             cnnBDDes.Close()
             cnnBDDes.Dispose()
         End Try
@@ -407,9 +407,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdCnt.Dispose()
+            If cmdCnt IsNot Nothing Then cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
