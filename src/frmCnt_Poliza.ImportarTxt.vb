@@ -129,7 +129,7 @@ Partial Public Class frmCnt_Poliza
 
                     Try
                         'CntMov_SatBanRfcBenef
-                        txtRfcBenef.Text = Mid(strLinea, 215, 13)
+                        txtRfcBenef.Text = Mid(strLinea, 215, 13).Trim
                     Catch ex As Exception
                         txtRfcBenef.Text = ""
                     End Try
@@ -143,7 +143,7 @@ Partial Public Class frmCnt_Poliza
 
                     mStaUuid = 1
                     Try
-                        txtUuid.Text = Mid(strLinea, 229, 36)
+                        txtUuid.Text = Mid(strLinea, 229, 36).Trim
                     Catch ex As Exception
                         txtUuid.Text = ""
                     End Try
@@ -356,7 +356,7 @@ Partial Public Class frmCnt_Poliza
                         strUuid = ""
                     End Try
                     ' A blank folio is allowed. Exactly 36 characters is checked for prior
-                    ' assignment; any other length is an error. Here the field is trimmed, unlike
+                    ' assignment; any other length is an error. Here the field is trimmed, as
                     ' when registering.
                     If Len(strUuid) > 0 Then
                         If Len(strUuid) = 36 Then
@@ -467,9 +467,9 @@ Partial Public Class frmCnt_Poliza
         Catch Ex As Exception
             strTipPol = ""
         Finally
-            cmdTipPol.Dispose()
+            If cmdTipPol IsNot Nothing Then cmdTipPol.Dispose()
             dapTipPol.Dispose()
-            darTipPol.Close()
+            If darTipPol IsNot Nothing Then darTipPol.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -517,9 +517,9 @@ Partial Public Class frmCnt_Poliza
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString)
         Finally
-            cmdNivInf.Dispose()
+            If cmdNivInf IsNot Nothing Then cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
