@@ -37,13 +37,13 @@ Partial Public Class frmCnt_Poliza
         ' the check below.
         modMesOpe = StrDup(2 - Len(modMesOpe.Trim), "0") + modMesOpe.Trim
         ' The empty Case means the date's month matches the open month. Any other month shows the
-        ' error and closes the form. Close does not leave this handler, so the statements below
-        ' still run.
+        ' error, closes the form and leaves this handler, so the statements below do not run.
         Select Case modMesOpe
             Case Format(dtpFecha.Value.Month, "00").ToString
             Case Else
                 MessageBox.Show("Mes fuera del período de captura" + Chr(13) + "El mes actual de captura es " + modMesOpe + Chr(13) + "Modifique el período.", "Alta de pólizas no autorizado ", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.Close()
+                Exit Sub
         End Select
 
         Carga_ParametrosImagenes()
