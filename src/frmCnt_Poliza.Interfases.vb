@@ -323,10 +323,10 @@ Partial Public Class frmCnt_Poliza
                             intIndex = intPol
                         Else
                             ' Every other row gets its own depreciation, rounded to two places,
-                            ' while decTotTot adds up the unrounded subtotals.
+                            ' while decTotTot adds up the same rounded subtotals.
                             CalcularDepreciacion_decTem()
                             decTem = decSubTot
-                            decTotTot = decTotTot + decSubTot
+                            decTotTot = decTotTot + Round(decSubTot, 2)
                         End If
                         decTem = Round(decTem, 2)
                         strCA = dr3("aCA")
