@@ -126,7 +126,10 @@ Partial Public Class frmCnt_Poliza
       ' TextChanged fires on every keystroke. The type is checked only once it reaches full
       ' length, and shorter text is ignored.
       If Len(txtTip.Text) = txtTip.MaxLength Then 'La longitud del tipo de póliza es igual a la longitud máxima permitida.
-         txtTip.Text = txtTip.Text.ToUpper 'Poner en mayúsculas.
+         If Not txtTip.Text.Equals(txtTip.Text.ToUpper) Then
+            txtTip.Text = txtTip.Text.ToUpper 'Poner en mayúsculas.
+            Exit Sub
+         End If
          ' The month is compared as the two-character string "01", so "1" would not match.
          If modMesOpe <> "01" Then 'no está en el mes correcto
             If txtTip.Text = "PA" Then 'La póliza de apertura sólo se permite en Enero.
