@@ -187,6 +187,8 @@ Partial Public Class frmCnt_Poliza
                 ErrorProv.SetError(txtUuid, "El folio fiscal debe ser de 36 caracteres")
                 txtUuid.Focus()
                 Exit Sub
+            Else
+                ErrorProv.SetError(txtUuid, "")
             End If
         End If
     End Sub
@@ -322,9 +324,9 @@ Partial Public Class frmCnt_Poliza
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdCdx2.Dispose()
+            If cmdCdx2 IsNot Nothing Then cmdCdx2.Dispose()
             dapCdx2.Dispose()
-            darCdx2.Close()
+            If darCdx2 IsNot Nothing Then darCdx2.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -360,9 +362,9 @@ Partial Public Class frmCnt_Poliza
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
         Finally
-            cmdCdx2.Dispose()
+            If cmdCdx2 IsNot Nothing Then cmdCdx2.Dispose()
             dapCdx2.Dispose()
-            darCdx2.Close()
+            If darCdx2 IsNot Nothing Then darCdx2.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -376,6 +378,7 @@ Partial Public Class frmCnt_Poliza
         ' Totals are recomputed right after the delete so the labels match the grid.
         davCdx.Delete(grdCdx.CurrentRowIndex)
         Calcula_total()
+        bolModUuid = False
 
         btnBorrar.Visible = False
         btnModificar.Visible = False
@@ -422,8 +425,14 @@ Partial Public Class frmCnt_Poliza
     End Sub
 
     Private Sub Proceso_BorraModifica()
-        txtDebe.Text = Format(CDec(txtDebe.Text), "#,##0.00")
-        txtHaber.Text = Format(CDec(txtHaber.Text), "#,##0.00")
+        Try
+            txtDebe.Text = Format(CDec(txtDebe.Text), "#,##0.00")
+            txtHaber.Text = Format(CDec(txtHaber.Text), "#,##0.00")
+        Catch ex As Exception
+            MessageBox.Show("Importe inválido. ", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            txtDebe.Focus()
+            Exit Sub
+        End Try
 
         Registra_EnGrid()
         btnBorrar.Visible = False
@@ -451,8 +460,8 @@ Partial Public Class frmCnt_Poliza
         If Val(lblReg.Text) <= 0 Then Exit Sub
 
         modClaveCnt = davCdx.Item(grdCdx.CurrentRowIndex)("aCta").ToString.Trim
-        ' bolModUuid is still True when this handler ends; btnModificar_Click clears it. Until
-        ' then, typing a folio does not register a line.
+        ' bolModUuid is still True when this handler ends; btnModificar_Click or btnBorrar_Click
+        ' clears it. Until then, typing a folio does not register a line.
         bolModUuid = True
         Asigna_txtCC()
         lblDesc.Text = davCdx.Item(grdCdx.CurrentRowIndex)("aNom").ToString.Trim
@@ -607,13 +616,14 @@ Partial Public Class frmCnt_Poliza
             End If
         Catch ex As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         Finally
             dapPolPro.Dispose()
             dasPolPro.Dispose()
             cnnBDCntPolPro.Close()
             cnnBDCntPolPro.Dispose()
         End Try
-        ' Runs after Finally even when loading failed.
+        ' Runs after Finally only when loading succeeded.
         Registra_PolPro()
     End Sub
 
@@ -661,6 +671,7 @@ Partial Public Class frmCnt_Poliza
             End If
         Catch ex As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         Finally
             dapPolCdx.Dispose()
             dasPolCdx.Dispose()
@@ -668,7 +679,7 @@ Partial Public Class frmCnt_Poliza
             cnnBDCntPolCdx.Dispose()
         End Try
 
-        ' Runs after Finally even when loading failed.
+        ' Runs after Finally only when loading succeeded.
         Registra_PolCdx()
     End Sub
 
