@@ -64,6 +64,7 @@ Partial Public Class frmCnt_Poliza
                     arow("aTcCdx") = decTc
                     arow.EndEdit()
                 Catch ex As Exception
+                    If arow IsNot Nothing Then arow.CancelEdit()
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             ElseIf strOpc = "1" Then
@@ -91,6 +92,8 @@ Partial Public Class frmCnt_Poliza
                 Try
                     ' Edit mode writes to the grid's current row, so that row must still be the
                     ' one loaded for modification.
+                    arow = davCdx.Item(grdCdx.CurrentRowIndex())
+                    arow.BeginEdit()
                     davCdx.Item(grdCdx.CurrentRowIndex()).Item("aCta") = strCtaContab.Trim
                     davCdx.Item(grdCdx.CurrentRowIndex()).Item("aNom") = lblDesc.Text.Trim
                     davCdx.Item(grdCdx.CurrentRowIndex()).Item("aDes") = strDes
@@ -100,7 +103,9 @@ Partial Public Class frmCnt_Poliza
                     davCdx.Item(grdCdx.CurrentRowIndex()).Item("aUuidCdx") = strUuid
                     davCdx.Item(grdCdx.CurrentRowIndex()).Item("aRfcCdx") = strRfc
                     davCdx.Item(grdCdx.CurrentRowIndex()).Item("aTcCdx") = decTc
+                    arow.EndEdit()
                 Catch ex As Exception
+                    If arow IsNot Nothing Then arow.CancelEdit()
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             ElseIf strOpc = "1" Then
@@ -341,9 +346,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdConPol.Dispose()
+            If cmdConPol IsNot Nothing Then cmdConPol.Dispose()
             dapConPol.Dispose()
-            darConPol.Close()
+            If darConPol IsNot Nothing Then darConPol.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -367,9 +372,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdNivInf.Dispose()
+            If cmdNivInf IsNot Nothing Then cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -428,9 +433,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCuenta.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -481,9 +486,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCuenta.Dispose()
+            If cmdCuenta IsNot Nothing Then cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -531,9 +536,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdTipPol.Dispose()
+            If cmdTipPol IsNot Nothing Then cmdTipPol.Dispose()
             dapTipPol.Dispose()
-            darTipPol.Close()
+            If darTipPol IsNot Nothing Then darTipPol.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
