@@ -171,7 +171,8 @@ Public Class ReglasInterfases2
         Assert.Contains("No se permite modificar este registro", Mensajes)
     End Sub
 
-    ' Sin respaldo del día en la carpeta de ventas ni servidor, la consulta dice que la venta no existe.
+    ' Sin respaldo del día en la carpeta de ventas ni servidor, la descarga falla y la consulta lo dice (el servidor
+    ' no está disponible o la venta no existe).
     <Fact> Public Sub Venta_sin_respaldo()
         Dim strImp = "x"
         Con_Interfase(Of frmCnt_IntVta)("mnuConIntVta_Click",
@@ -179,7 +180,7 @@ Public Class ReglasInterfases2
                 f.dtpFecha.Value = New Date(2026, 2, 3) : Boton(f, 2)
                 strImp = CType(Campo(f, "lblImp"), Label())(9).Text
             End Sub)
-        Assert.Contains("La información solicitada, no existe...", Mensajes)
+        Assert.Contains("El servidor no está disponible, o" & vbCr & "no hay conexión por internet, o" & vbCr & "la venta no existe.", Mensajes)
         Assert.Equal("", strImp)
     End Sub
 
