@@ -199,4 +199,29 @@ Public Class Reportes3Reglas
                 Assert.Equal("No existe el centro de costo", f.ErrorProv.GetError(f.txtCc))
             End Sub)
     End Sub
+
+    ' J34: el doble clic en un renglón devuelve su cuenta.
+    <Fact> Public Sub Presupuesto_doble_clic_devuelve_la_cuenta()
+        Con_Forma(Of frmCnt_ConsultarPresup)("mnuRepPresup_Click",
+            Sub(f)
+                f.txtCta.Text = "5101" : f.grdCuenta.CurrentRowIndex = 0
+                Llamar(f, "grdCuenta_DoubleClick")
+            End Sub)
+        Assert.Equal("5101 0001", modClaveCnt)
+    End Sub
+
+    ' J35: la aditiva anual de una cuenta no pasa a la siguiente que no tiene aditiva.
+    <Fact> Public Sub Presupuesto_anual_sin_aditiva_no_toma_la_anterior()
+        Ejecutar(modstrBDCnt, "UPDATE CntCatAdi SET CntCatAdi_PreMesAnu = 1000 WHERE CntCatAdi_Cta = '4101 0001'")
+        Ejecutar(modstrBDCnt, "DELETE FROM CntCatAdi WHERE CntCatAdi_Cta = '5101 0001'")
+        Dim rpt = Reporte()
+        Con_Forma(Of frmCnt_ConsultarPresupAnual)("mnuRepPresupAnual_Click",
+            Sub(f)
+                Calcular(f, 6, "Bw1")
+                Boton(f, 4)
+            End Sub)
+        Assert.Equal({"4101 0001", "5101 0001"}, Columna(rpt(), "aCta"))
+        Assert.Equal({1000D, 0D}, Numeros(rpt(), "aAdi"))
+        Assert.Equal({23540D, 2750D}, Numeros(rpt(), "aPej"))
+    End Sub
 End Class
