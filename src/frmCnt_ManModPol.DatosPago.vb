@@ -426,9 +426,9 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCat.Dispose()
+            If cmdCat IsNot Nothing Then cmdCat.Dispose()
             dapCat.Dispose()
-            darCat.Close()
+            If darCat IsNot Nothing Then darCat.Close()
             cnnBDCntCat.Close()
             cnnBDCntCat.Dispose()
         End Try

@@ -104,8 +104,8 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdPol.Dispose()
-            darPol.Close()
+            If cmdPol IsNot Nothing Then cmdPol.Dispose()
+            If darPol IsNot Nothing Then darPol.Close()
             cnnBDCntPol.Close()
             cnnBDCntPol.Dispose()
         End Try
@@ -197,8 +197,8 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdPol.Dispose()
-            cmdCdx.Dispose()
+            If cmdPol IsNot Nothing Then cmdPol.Dispose()
+            If cmdCdx IsNot Nothing Then cmdCdx.Dispose()
             cnnBDCntPol.Close()
             cnnBDCntPol.Dispose()
         End Try
@@ -235,7 +235,7 @@ Partial Public Class frmCnt_ManModPol
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdNomCta.Dispose()
+            If cmdNomCta IsNot Nothing Then cmdNomCta.Dispose()
             cnnBDCntNomCta.Close()
             cnnBDCntNomCta.Dispose()
         End Try

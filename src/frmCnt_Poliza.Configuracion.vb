@@ -19,7 +19,7 @@ Partial Public Class frmCnt_Poliza
             MessageBox.Show(ex.Message.ToString)
 
         Finally
-            cmdNatCta.Dispose()
+            If cmdNatCta IsNot Nothing Then cmdNatCta.Dispose()
             cnnBDCntNatCta.Close()
             cnnBDCntNatCta.Dispose()
         End Try
@@ -359,7 +359,12 @@ Partial Public Class frmCnt_Poliza
         ' box, so the corner order built above must not change.
         ReDim Preserve src_points(2)
         gr_dest.DrawImage(bm_mask, src_points)
+        gr_dest.Dispose()
+        bm_mask.Dispose()
+        ' PicLogoF keeps the original logo, the source of every turn; it is not disposed.
+        Dim imgAnt As Image = PicLogo.Image
         PicLogo.Image = bm
+        If imgAnt IsNot Nothing AndAlso imgAnt IsNot PicLogoF.Image Then imgAnt.Dispose()
 
 
         ' After a full turn the animation stops, and it starts again at 1 degree when Timer2
@@ -588,9 +593,9 @@ Partial Public Class frmCnt_Poliza
                 Catch ex As Exception
                     MessageBox.Show(ex.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
-                    cmdCntDot.Dispose()
+                    If cmdCntDot IsNot Nothing Then cmdCntDot.Dispose()
                     dapCntDot.Dispose()
-                    darCntDot.Close()
+                    If darCntDot IsNot Nothing Then darCntDot.Close()
                 End Try
 
             Next intI

@@ -459,9 +459,9 @@ Partial Public Class frmCnt_Poliza
         Finally
             ' cnnBDCnt is disposed after every lookup, and the next call sets its ConnectionString
             ' again before opening it.
-            cmdBan.Dispose()
+            If cmdBan IsNot Nothing Then cmdBan.Dispose()
             dapBan.Dispose()
-            darBan.Close()
+            If darBan IsNot Nothing Then darBan.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -614,9 +614,9 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdBanSat.Dispose()
+            If cmdBanSat IsNot Nothing Then cmdBanSat.Dispose()
             dapBanSat.Dispose()
-            darBanSat.Close()
+            If darBanSat IsNot Nothing Then darBanSat.Close()
             cnnBDCntSat.Close()
             cnnBDCntSat.Dispose()
         End Try

@@ -64,7 +64,7 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdFolio.Dispose()
+            If cmdFolio IsNot Nothing Then cmdFolio.Dispose()
             cnnBDCntfolio.Close()
             cnnBDCntfolio.Dispose()
         End Try
@@ -128,8 +128,8 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            cmdPol.Dispose()
-            cmdCdx.Dispose()
+            If cmdPol IsNot Nothing Then cmdPol.Dispose()
+            If cmdCdx IsNot Nothing Then cmdCdx.Dispose()
             cnnBDCntPol.Close()
             cnnBDCntPol.Dispose()
         End Try
@@ -366,8 +366,8 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdCat.Dispose()
-            darCat.Close()
+            If cmdCat IsNot Nothing Then cmdCat.Dispose()
+            If darCat IsNot Nothing Then darCat.Close()
             cnnBDCntCat.Close()
             cnnBDCntCat.Dispose()
         End Try
@@ -391,7 +391,7 @@ Partial Public Class frmCnt_Poliza
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
-            cmdNomCta.Dispose()
+            If cmdNomCta IsNot Nothing Then cmdNomCta.Dispose()
             cnnBDCntNomCta.Close()
             cnnBDCntNomCta.Dispose()
         End Try

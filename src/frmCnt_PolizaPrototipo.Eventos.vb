@@ -449,7 +449,12 @@ Partial Public Class frmCnt_PolizaPrototipo
         ' DrawImage takes the upper-left, upper-right and lower-left corners only.
         ReDim Preserve src_points(2)
         gr_dest.DrawImage(bm_mask, src_points)
+        gr_dest.Dispose()
+        bm_mask.Dispose()
+        ' PicLogoF keeps the original logo, the source of every turn; it is not disposed.
+        Dim imgAnt As Image = PicLogo.Image
         PicLogo.Image = bm
+        If imgAnt IsNot Nothing AndAlso imgAnt IsNot PicLogoF.Image Then imgAnt.Dispose()
         If intIr > 360 Then
             Timer1.Enabled = False
             intIr = 1
