@@ -539,8 +539,8 @@ Partial Public Class frmCnt_AuxUno
 
     End Sub
     Private Sub Ejecuta_Proceso2()
-        strFilCta = "(aCta LIKE " & PreparaStr(txtCta.Text & "*") & ")"
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilCta = "(aCta LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtCta.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
         strFiltro = ""
 
         If strFilCta <> "" Then strFiltro = strFilCta

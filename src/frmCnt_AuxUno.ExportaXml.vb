@@ -23,6 +23,7 @@ Namespace TeldeLio
         End Try
 
         xtwXml = New XmlTextWriter(mPathXml & modAno & "\Auxiliares\" & txtXml.Text.Trim & ".xml", System.Text.Encoding.UTF8)
+        Try
         xtwXml.Formatting = Formatting.Indented
         xtwXml.Indentation = 4
         xtwXml.WriteStartDocument()
@@ -146,9 +147,15 @@ Namespace TeldeLio
         xtwXml.WriteEndElement()
         xtwXml.WriteEndDocument()
         xtwXml.Flush()
+        Catch ex As Exception
+            xtwXml.Close()
+            Kill(mPathXml & modAno & "\Auxiliares\" & txtXml.Text.Trim & ".xml")
+            Throw
+        Finally
         xtwXml.Close()
         cnnBDCntCdx.Close()
         cnnBDCntCdx.Dispose()  'Libera la memoria usada por el objeto cnnBdCnt
+        End Try
         ' The loop leaves the last voucher current, so the selection goes back to the first row.
         ' -1 means the grid has no rows.
         If grdPol.DataSource.Count > 0 Then

@@ -80,8 +80,8 @@ Partial Public Class frmCnt_CatMaySub2
 
     Private Sub Procesa_grid()
         ' Prefix matches, as in the other catalogues: "11" keeps the keys that start with 11.
-        strFiltro = "(aCve LIKE " & PreparaStr(txtCve.Text & "*") & ")"
-        If txtNombre.Text <> "" Then strFiltro = strFiltro & " AND (aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFiltro = "(aCve LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtCve.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
+        If txtNombre.Text <> "" Then strFiltro = strFiltro & " AND (aNom LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
         Select Case cmbBalRes.SelectedIndex
             Case 1
                 strFiltro = strFiltro & " AND (aRub = '1' OR aRub = '2' OR aRub = '3')"

@@ -59,8 +59,8 @@ Partial Public Class frmCnt_ConsultaAlmacen
 
     Private Sub Procesa_grid()
         ' Prefix matches, as in the other catalogues: "11" keeps the keys that start with 11.
-        strFiltro = "(aCve LIKE " & PreparaStr(txtCve.Text & "*") & ")"
-        If txtNombre.Text <> "" Then strFiltro = strFiltro & " AND (aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFiltro = "(aCve LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtCve.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
+        If txtNombre.Text <> "" Then strFiltro = strFiltro & " AND (aNom LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
         davAlm.RowFilter = strFiltro
         lblReg.Text = davAlm.Count.ToString
         If davAlm.Count > 0 Then

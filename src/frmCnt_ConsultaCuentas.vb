@@ -263,8 +263,8 @@ Public Class frmCnt_ConsultaCuentas
     Private Sub Ejecuta_Proceso()
         ' The DataView LIKE with a trailing * is a prefix match. For example, "110" matches every
         ' key starting with 110. The text is never blank here, so PreparaStr never returns NULL.
-        strFilCta = "(aCve LIKE " & PreparaStr(txtCta.Text + "*") & ")"
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text + "*") & ")"
+        strFilCta = "(aCve LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtCta.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") + "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") + "*") & ")"
         ' aRub is the first character of the key. Rubros 1 to 3 are balance accounts, and 4 and 5
         ' are results accounts.
         strFilBal = "(aRub = '1' OR aRub = '2' OR aRub = '3')"

@@ -74,8 +74,8 @@ Partial Public Class frmCnt_ConsultarCatMon
 
     Private Sub Procesa_grid()
         ' Prefix matches, as in the other catalogues: "11" keeps the keys that start with 11.
-        strFiltro = "(aCve LIKE " & PreparaStr(txtCve.Text & "*") & ")"
-        If txtNombre.Text <> "" Then strFiltro = strFiltro & " AND (aDes LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFiltro = "(aCve LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtCve.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
+        If txtNombre.Text <> "" Then strFiltro = strFiltro & " AND (aDes LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
         davCatMon.RowFilter = strFiltro
         lblReg.Text = davCatMon.Count.ToString
         If davCatMon.Count > 0 Then

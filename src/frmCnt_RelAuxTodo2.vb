@@ -499,7 +499,7 @@ Partial Public Class frmCnt_RelAuxTodo2
 
         ' LIKE with a trailing * is a prefix match on the description; an empty box matches every
         ' row.
-        strFilNombre = "(aNom LIKE " & PreparaStr(txtNombre.Text & "*") & ")"
+        strFilNombre = "(aNom LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
         strFilZro = "(aIni <> " & PreparaStr(0) & " OR " & "aDeb <> " & PreparaStr(0) & " OR " & "aHab <> " & PreparaStr(0) & " OR " & "aFin <> " & PreparaStr(0) & ")"
         ' Keys compare as text. A prefix sorts before its sub-accounts, so a lower bound of "1101"
         ' includes "1101 0001". An upper bound of "2101" keeps "2101" but drops "2101 0001".

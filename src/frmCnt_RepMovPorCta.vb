@@ -594,7 +594,7 @@ Public Class frmCnt_RepMovPorCta
             PBar1.Visible = False
             ' In a DataView LIKE, * is the wildcard, so this keeps accounts starting with txtCta.
             ' An empty box gives '*', which keeps all of them.
-            strFilCta = "(aCta LIKE " & PreparaStr(txtCta.Text & "*") & ")"
+            strFilCta = "(aCta LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtCta.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") & "*") & ")"
             strFiltro = strFilCta
             If chkZro.Checked Then
                 ' The integer 0 becomes '0' in the filter, so an account is kept if either total
