@@ -1,5 +1,5 @@
-' El grid de J24 da un renglón por concepto de los movimientos de una póliza (COBRO y VENTA, HOJAS y
-' PAGO en las dos pólizas de Alta_Polizas); cada exportación escribe cada póliza una sola vez.
+' Las dos pólizas de Alta_Polizas tienen dos conceptos cada una (COBRO y VENTA, HOJAS y PAGO); el grid de J24 da
+' un renglón por póliza y cada exportación escribe cada póliza una sola vez.
 Public Class Exportaciones
     Public Sub New()
         Preparar()
@@ -14,5 +14,17 @@ Public Class Exportaciones
         Assert.Equal({2, 2}, {lineas(0).Count(Function(l) l.StartsWith("P ")), lineas(1).Count(Function(l) l.StartsWith("P  "))})
         Assert.Equal({6, 6, 4}, lineas.Select(Function(l) l.Length))
         Assert.Equal(1, lineas(2).Count(Function(l) l.StartsWith("1|000001|31/01/2026||COBRO|")))
+    End Sub
+
+    ' El grid de J24 da un renglón por póliza con sus cargos y abonos completos: ninguna póliza cuadrada sale descuadrada.
+    <Fact> Public Sub J24_Un_renglon_por_poliza()
+        Dim strReg = "", intDif = -1
+        Con_Forma(Of frmCnt_ConsultarPolsRes)("mnuPolRes_Click",
+            Sub(f)
+                strReg = f.lblReg.Text
+                f.chkPolDif.Checked = True
+                intDif = CType(Campo(f, "davPol"), DataView).Count
+            End Sub)
+        Assert.Equal("2", strReg) : Assert.Equal(0, intDif)
     End Sub
 End Class
