@@ -77,6 +77,7 @@ Public Class frmCnt_AltaSatMon
                     End If
 
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
 
                 End Try
 
@@ -210,7 +211,7 @@ Public Class frmCnt_AltaSatMon
         Finally
             cmdCat.Dispose()
             dapCat.Dispose()
-            darCat.Close()
+            If darCat IsNot Nothing Then darCat.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -228,6 +229,7 @@ Public Class frmCnt_AltaSatMon
                 strDatos = strCat
                 prmDatos = New SqlParameter() {New SqlParameter("@Des", PreparaStr(txtDesc.Text)), New SqlParameter("@Cve", PreparaStr(txtCve.Text))}
                 Actualiza_datos()
+                If bolError Then Exit Try
                 ' The codes M, A and B pair with the Modificación, Alta and Baja texts written to
                 ' the audit entry.
                 strTipo = "M"
@@ -245,6 +247,7 @@ Public Class frmCnt_AltaSatMon
                 strDatos = strCat
                 prmDatos = New SqlParameter() {New SqlParameter("@Cve", PreparaStr(txtCve.Text)), New SqlParameter("@Des", PreparaStr(txtDesc.Text))}
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "A"
                 strActividad = "Alta: Catálogo Monedas Sat, " & txtCve.Text & ", " & txtDesc.Text.Trim
                 Call Registra_seguridad()
@@ -272,6 +275,7 @@ Public Class frmCnt_AltaSatMon
             strDatos = strCat
             prmDatos = New SqlParameter() {New SqlParameter("@Cve", PreparaStr(txtCve.Text))}
             Actualiza_datos()
+            If bolError Then Exit Try
             strTipo = "B"
             strActividad = "Baja: Catálogo monedas Sat, " & txtCve.Text & ", " & txtDesc.Text.Trim
             Call Registra_seguridad()
@@ -286,12 +290,14 @@ Public Class frmCnt_AltaSatMon
     End Sub
     Private Sub Actualiza_datos()
         Try
+            bolError = False
             cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.Parameters.AddRange(prmDatos)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
+            bolError = True
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()

@@ -45,6 +45,7 @@ Public Class frmCnt_ManCtaAju2
     ''' </summary>
     Dim strClave As String = "0001"
     Dim bolExisteRegistro As Boolean
+    Dim bolErrorGrabar As Boolean
     Dim MsgErr(10) As String
     Dim strClaveParametros As String
     Dim intMensaje As Integer
@@ -120,7 +121,12 @@ Public Class frmCnt_ManCtaAju2
                     ' two empty boxes gives "1101 0002", not "1101 0002  ".
                     modCtaAju = (txtCc1.Text & " " & txtCc2.Text & _
                     " " & txtCc3.Text & " " & txtCc4.Text).Trim
+                    bolErrorGrabar = False
                     Grabar_parametros()
+                    If bolErrorGrabar = True Then
+                        txtCc1.Focus()
+                        Exit Sub
+                    End If
                     strTipo = "M"
                     strActividad = "Modificación: Cuenta de Ajuste. " & modCtaAju
                     Registra_seguridad()
@@ -244,7 +250,7 @@ Public Class frmCnt_ManCtaAju2
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -262,6 +268,7 @@ Public Class frmCnt_ManCtaAju2
             cmdDatos.ExecuteNonQuery()
             Exit Sub
         Catch Exc As Exception
+            bolErrorGrabar = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " _
             & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
             Exit Sub
@@ -609,10 +616,10 @@ Public Class frmCnt_ManCtaAju2
             cmdNomCta = New SqlClient.SqlCommand(strNomCta, cnnBDCntNomCta)
             cmdNomCta.Parameters.AddWithValue("@Cta", ValorParametro(strCtaContab))
             ' When the procedure returns no row, ExecuteScalar gives Nothing. If the call throws,
-            ' strCtaM123 keeps the name from the previous lookup, and callers testing it against
-            ' Nothing see that earlier result.
+            ' strCtaM123 is cleared, so callers testing it against Nothing see no name.
             strCtaM123 = cmdNomCta.ExecuteScalar
         Catch Exc As Exception
+            strCtaM123 = Nothing
             MessageBox.Show(Exc.Message.ToString)
             Exit Sub
         Finally
@@ -645,7 +652,7 @@ Public Class frmCnt_ManCtaAju2
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -757,7 +764,7 @@ Public Class frmCnt_ManCtaAju2
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -813,11 +820,11 @@ Public Class frmCnt_ManCtaAju2
 
 
     ''' <summary>
-    ''' Validates the code in the first three boxes and sets bolExisteRegistro. The result is False
+    ''' Validates the code in the four boxes and sets bolExisteRegistro. The result is False
     ''' when a level name is missing or the account still has children.
     ''' </summary>
     Private Function ValidaCtaContab() As Boolean
-        strCtaContab = (txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text).Trim
+        strCtaContab = (txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text).Trim
         Select Case Len(strCtaContab)
             Case 4
                 Exhibe_Mayor()

@@ -46,6 +46,7 @@ Public Class frmCnt_ManCtaRes2
     ''' </summary>
     Dim strClave As String = "0001"
     Dim bolExisteRegistro As Boolean
+    Dim bolErrorGrabar As Boolean
     Dim MsgErr(10) As String
     Dim strClaveParametros As String
     Dim intMensaje As Integer
@@ -120,11 +121,16 @@ Public Class frmCnt_ManCtaRes2
                 Try
                     modCtaRes = (txtCc1.Text + " " + txtCc2.Text + " " + txtCc3.Text + " " + txtCc4.Text).Trim
                     modNomCtaCntDep = lblDesc.Text
+                    bolErrorGrabar = False
                     Grabar_parametros()
+                    If bolErrorGrabar = True Then
+                        txtCc1.Focus()
+                        Exit Sub
+                    End If
 
 
-                    ' Grabar_parametros and Actualiza_datos show their own errors and do not
-                    ' rethrow, so this log entry is written either way.
+                    ' Grabar_parametros and Actualiza_datos show their own errors; a failed update
+                    ' leaves above, so this log entry is written only when it went through.
                     strTipo = "M"
                     strActividad = "Modificación: Cuenta de Resultados. " + modCtaRes
                     Registra_seguridad()
@@ -244,7 +250,7 @@ Public Class frmCnt_ManCtaRes2
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -260,6 +266,7 @@ Public Class frmCnt_ManCtaRes2
             cmdDatos.ExecuteNonQuery()
 
         Catch ex As Exception
+            bolErrorGrabar = True
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
@@ -571,6 +578,7 @@ Public Class frmCnt_ManCtaRes2
             ' the callers test as not found.
             strCtaM123 = CStr(cmdNomCta.ExecuteScalar)
         Catch ex As Exception
+            strCtaM123 = Nothing
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdNomCta.Dispose()
@@ -600,7 +608,7 @@ Public Class frmCnt_ManCtaRes2
         Finally
             cmdCuenta.Dispose()
             dapCuenta.Dispose()
-            darCuenta.Close()
+            If darCuenta IsNot Nothing Then darCuenta.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -713,7 +721,7 @@ Public Class frmCnt_ManCtaRes2
         Finally
             cmdNivInf.Dispose()
             dapNivInf.Dispose()
-            darNivInf.Close()
+            If darNivInf IsNot Nothing Then darNivInf.Close()
             cnnBDCnt2.Close()
             cnnBDCnt2.Dispose()
         End Try
@@ -769,7 +777,7 @@ Public Class frmCnt_ManCtaRes2
     End Sub
 
     Private Function ValidaCtaContab() As Boolean
-        strCtaContab = (txtCc1.Text + " " + txtCc2.Text + " " + txtCc3.Text).Trim
+        strCtaContab = (txtCc1.Text + " " + txtCc2.Text + " " + txtCc3.Text + " " + txtCc4.Text).Trim
         Select Case Len(strCtaContab)
             Case 4
                 Exhibe_Mayor()
