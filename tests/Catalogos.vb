@@ -302,6 +302,16 @@ Public Class Catalogos
         Assert.Equal({"101.01", "102.01"}, Columna(rpt(), "aCve"))
     End Sub
 
+    ' J61: una clave de grupo de tres caracteres completada con Enter y sin nivel se graba como grupo (status 0).
+    <Fact> Public Sub J61_Grupo_SAT_de_tres_caracteres()
+        Con_Forma(Of frmCnt_AltaSatCat)("mnuCeCtaCnt_Click",
+            Sub(f)
+                f.txtCve.Text = "101" : Tecla(f, f.txtCve, Keys.Enter)
+                f.txtDesc.Text = "CAJA" : Boton(f, 8)
+            End Sub)
+        Assert.Equal("0", Valor(bd, "SELECT CntCatSat_Sta FROM CntCatSat WHERE CntCatSat_Cve='101'"))
+    End Sub
+
     ' J62: monedas del SAT dadas de alta, una tomada de su consulta y cambiada, impresas desde la consulta.
     <Fact> Public Sub J62_Monedas_SAT()
         Dim rpt = Reporte()
@@ -386,6 +396,20 @@ Public Class Catalogos
         Assert.Equal("VENTAS NACIONALES|1|1|401.01|MXN", String.Join("|", dt.Rows(14).ItemArray.Skip(1).Select(Function(v) v.ToString.Trim)))
         Assert.Equal("BANAMEX|0|0|102.01|MXN", String.Join("|", dt.Rows(5).ItemArray.Skip(1).Select(Function(v) v.ToString.Trim)))
         Assert.Equal("BBVA", dt.Rows(7)(1).ToString.Trim)
+    End Sub
+
+    ' J02: un nombre entre comillas con una coma en el CSV importado queda entero y el código SAT en su columna.
+    <Fact> Public Sub J02_Importacion_con_nombre_entre_comillas()
+        Alta_Catalogo()
+        Dim strCsv = IO.Path.Combine(IO.Path.GetTempPath(), "cuentas33.csv")
+        IO.File.WriteAllLines(strCsv, {"Cuenta,Nombre,Codigo", "1102001001,""BANAMEX, CHEQUES"",102.01"})
+        Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
+            Sub(f)
+                f.txtCc1.Text = "1102" : Tecla(f, f.txtCc2, Keys.Enter)
+                Al_Abrir_Archivo(strCsv)
+                Boton(f, 21)
+            End Sub)
+        Assert.Equal("BANAMEX  CHEQUES|102.01", Valor(bd, "SELECT CONCAT(CntCat_Nombre,'|',CntCat_CodAgr) FROM CntCat WHERE CntCat_Clave='1102 0001 0001'"))
     End Sub
 
     ' J09: el catálogo de cuentas listado, filtrado por resultados e impreso; tomado como consulta desde la forma de cuentas.

@@ -62,6 +62,24 @@ Public Class Mantenimiento
                      rpt().Datos.Rows.Cast(Of DataRow).Select(Function(r) r("aCta").ToString.Trim & "|" & r("aNom").ToString.Trim & "|" & r("aTipo").ToString.Trim).OrderBy(Function(x) x))
     End Sub
 
+    ' J42: una cuenta de cuatro niveles tecleada tras leer otra que ya es DIOT se da de alta, no se toma por existente.
+    <Fact> Public Sub J42_Cuenta_DIOT_de_cuatro_niveles()
+        Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
+            Sub(f)
+                Cuenta(f, "5101 0001 0001", "PAPELERIA OFICINA", "601.01")
+                Cuenta(f, "5101 0001 0001 0001", "HOJAS", "601.01")
+            End Sub)
+        Con_Forma(Of frmCnt_ManCtaDiot)("mnuManCtaDiot_Click",
+            Sub(f)
+                f.txtCc1.Text = "1102" : f.txtCc2.Text = "0001" : Tecla(f, f.txtCc3, Keys.Enter)
+                f.cmbDiot.SelectedIndex = 1 : Boton(f, 6)
+                f.txtCc1.Text = "1102" : f.txtCc2.Text = "0001" : Tecla(f, f.txtCc3, Keys.Enter)
+                f.txtCc1.Text = "5101" : f.txtCc2.Text = "0001" : f.txtCc3.Text = "0001" : f.txtCc4.Text = "0001"
+                f.cmbDiot.SelectedIndex = 0 : Boton(f, 6)
+            End Sub)
+        Assert.Equal("0", Valor(bd, "SELECT CntDot_Tip FROM CntDot WHERE CntDot_Cta='5101 0001 0001 0001'"))
+    End Sub
+
     ' J43: tipos de cambio de enero y febrero tecleados; los demás meses quedan en 1.
     <Fact> Public Sub J43_Tipos_de_cambio()
         Con_Forma(Of frmCnt_Tc)("mnuTipCam_Click",
