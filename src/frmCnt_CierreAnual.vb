@@ -788,7 +788,7 @@ Public Class frmCnt_CierreAnual
         Finally
             cmdTipPol.Dispose()
             dapTipPol.Dispose()
-            darTipPol.Close()
+            If darTipPol IsNot Nothing Then darTipPol.Close()
 
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
@@ -1664,7 +1664,7 @@ Public Class frmCnt_CierreAnual
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If darPol IsNot Nothing Then darPol.Close()
         End Try
     End Sub
 
@@ -1686,7 +1686,7 @@ Public Class frmCnt_CierreAnual
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
         End Try
     End Sub
 

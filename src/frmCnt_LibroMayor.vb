@@ -104,6 +104,7 @@ Partial Public Class frmCnt_LibroMayor
                 txtMay1.Focus()
                 Cursor.Current = Cursors.Default
             Case 4
+                If Bw1.IsBusy Then Exit Sub
                 ' vwLim is loaded first because Grabar_EnGrid appends the ledger rows to davCdx2.
                 Exhibir_EnGrid()
                 ' The progress maximum equals the account count, because Bw1 reports the row index
@@ -563,7 +564,7 @@ Partial Public Class frmCnt_LibroMayor
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If darPol IsNot Nothing Then darPol.Close()
         End Try
     End Sub
 
@@ -591,7 +592,7 @@ Partial Public Class frmCnt_LibroMayor
         Finally
             cmdNat.Dispose()
             dapNat.Dispose()
-            darNat.Close()
+            If darNat IsNot Nothing Then darNat.Close()
         End Try
     End Sub
 

@@ -615,7 +615,7 @@ Public Class frmCnt_ManPolSalIni
             MessageBox.Show(ex.Message.ToString)
         Finally
             cmdCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
         End Try
     End Sub
     ''' <summary>
@@ -843,7 +843,7 @@ Public Class frmCnt_ManPolSalIni
         Finally
             cmdTipPol.Dispose()
             dapTipPol.Dispose()
-            darTipPol.Close()
+            If darTipPol IsNot Nothing Then darTipPol.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1672,7 +1672,7 @@ Public Class frmCnt_ManPolSalIni
         Finally
             cmdPol.Dispose()
             dapPol.Dispose()
-            darPol.Close()
+            If darPol IsNot Nothing Then darPol.Close()
         End Try
     End Sub
     ''' <summary>
@@ -1696,7 +1696,7 @@ Public Class frmCnt_ManPolSalIni
         Finally
             cmdCta.Dispose()
             dapCta.Dispose()
-            darCta.Close()
+            If darCta IsNot Nothing Then darCta.Close()
         End Try
     End Sub
     ''' <summary>

@@ -248,6 +248,7 @@ Partial Public Class frmCnt_RelAuxTodo2
                 grdCta.Focus()
 
             Case 6
+                If Bw1.IsBusy Then Exit Sub
                 ' The progress bar has one step per visible row.
                 intMax = davCta.Count
                 Parametros_ProgressBar()

@@ -415,6 +415,7 @@ Public Class frmCnt_RepCompAnual
 
                 Cursor.Current = Cursors.Default
             Case 6
+                If Bw1.IsBusy Then Exit Sub
                 Cursor.Current = Cursors.WaitCursor
                 ErrorProv.SetError(txtRep, "")
                 ' Only personalized mode needs a report key. Account mode is checked for an empty
@@ -1293,7 +1294,7 @@ Public Class frmCnt_RepCompAnual
         Finally
             cmdCnt.Dispose()
             dapCnt.Dispose()
-            darCnt.Close()
+            If darCnt IsNot Nothing Then darCnt.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try
@@ -1363,7 +1364,7 @@ Public Class frmCnt_RepCompAnual
         Finally
             cmdRepPer.Dispose()
             dapRepPer.Dispose()
-            darRepPer.Close()
+            If darRepPer IsNot Nothing Then darRepPer.Close()
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
         End Try

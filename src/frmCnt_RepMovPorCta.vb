@@ -101,6 +101,7 @@ Public Class frmCnt_RepMovPorCta
                 Cursor.Current = Cursors.Default
 
             Case 4
+                If Bw1.IsBusy Then Exit Sub
                 Cursor.Current = Cursors.WaitCursor
 
                 modFecImp = dtpFecImp.Value.ToShortDateString
@@ -132,7 +133,6 @@ Public Class frmCnt_RepMovPorCta
                     btnCancelar.Visible = True
                     Bw1.WorkerReportsProgress = True
                     Bw1.WorkerSupportsCancellation = True
-                    ' RunWorkerAsync throws InvalidOperationException if Bw1 is still busy.
                     Bw1.RunWorkerAsync()
 
                 Else
