@@ -261,6 +261,21 @@ Public Class Reportes
         Assert.Equal({50000D, 5000D, 5000D, 50000D}, {CDec(r(0)("aIni")), CDec(r(0)("aDeb")), CDec(r(0)("aHab")), CDec(r(0)("aFin"))})
     End Sub
 
+    ' Balanza anual con el rango de cuentas en blanco: quedan todas las cuentas, como con el rango completo.
+    <Fact> Public Sub J27a_Balanza_anual_sin_rango()
+        Dim lbl As New List(Of String)
+        Abrir_Desde(Of frmCnt_RelAuxTodo2, frmCnt_BalAnual)("mnuRepRelAux_Click", 12,
+            Sub(f)
+                lbl.Add(f.lblReg.Text)
+                For Each t In {f.txtCc4, f.txtCc3, f.txtCc2, f.txtCc1, f.txtCc4x, f.txtCc3x, f.txtCc2x, f.txtCc1x}
+                    t.Text = ""
+                Next
+                lbl.Add(f.lblReg.Text)
+            End Sub)
+        Assert.NotEqual("0", lbl(0))
+        Assert.Equal(lbl(0), lbl(1))
+    End Sub
+
     ' Movimientos de enero a febrero sin la apertura: 18,000 de cargos y de abonos; los de Bancos, 5,000 y 5,000.
     <Fact> Public Sub J29_Movimientos_por_cuenta()
         Dim v As New List(Of Decimal), lbl As New List(Of String)
