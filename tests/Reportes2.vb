@@ -309,6 +309,39 @@ Public Class Reportes2Reglas
         Assert.Equal("No existe la cuenta contable", strErr)
         Assert.Equal("", Valor(modstrBDCnt, "SELECT COALESCE(AnfCta_CtaCnt,'') FROM AnfCta WHERE AnfCta_Cve='001'"))
     End Sub
+    ' J51: en el reporte 002, un renglón de cuenta con el mayor incompleto (41) no se graba, y uno en el último
+    ' orden (999) se graba sin fallar.
+    <Fact> Public Sub J51_Mayor_incompleto_no_se_graba_y_orden_999()
+        Reporte_personalizado()
+        Con_Forma(Of frmCnt_CrearRepPer)("mnuCrearRepPer_Click",
+            Sub(f)
+                f.txtRep.Text = "002" : Boton(f, 6)
+                f.cmbOrd.SelectedIndex = 0 : f.cmbReg1.SelectedIndex = 0 : f.txtCc1.Text = "41" : Boton(f, 10)
+                f.cmbOrd.SelectedIndex = 999 : f.cmbReg1.SelectedIndex = 0 : f.txtCc1.Text = "4101" : Boton(f, 10)
+            End Sub)
+        Assert.Equal({"999 4101"}, Filas(modstrBDCnt, "SELECT CONCAT(CntRep_Ord, ' ', RTRIM(CntRep_Cta1)) FROM CntRep WHERE CntRep_Rep='002'"))
+    End Sub
+
+    ' J31: en el reporte 002 de enero, el renglón 5101 01 (clave que no se consulta) sale en cero, no con el
+    ' saldo de ventas del renglón anterior.
+    <Fact> Public Sub J31_Clave_no_consultada_sale_en_cero()
+        Reporte_personalizado()
+        Con_Forma(Of frmCnt_CrearRepPer)("mnuCrearRepPer_Click",
+            Sub(f)
+                f.txtRep.Text = "002" : Boton(f, 6)
+                f.cmbOrd.SelectedIndex = 0 : f.cmbReg1.SelectedIndex = 0 : f.txtCc1.Text = "4101" : Boton(f, 10)
+                f.cmbOrd.SelectedIndex = 1 : f.cmbReg1.SelectedIndex = 0 : f.txtCc1.Text = "5101" : f.txtCc2.Text = "01" : Boton(f, 10)
+            End Sub)
+        Dim rpt As ReportDocument = Nothing
+        Con_Forma(Of frmCnt_ImpRepPer2)("mnuRepPers_Click",
+            Sub(f)
+                f.cmbMes.SelectedIndex = 0
+                f.txtNombre.Text = "VAC" : f.grdRepPer.CurrentRowIndex = 0
+                rpt = Contabilidad.Imprimir(f, 4)
+            End Sub)
+        Assert.Equal({1460D, 0D}, Numeros(rpt, "aTot1"))
+    End Sub
+
     <Fact> Public Sub Reporte_anual_sin_reporte_elegido_o_sin_renglones()
         Reporte_personalizado()
         Con_Forma(Of frmCnt_RepPerAnu2)("mnuRepPerAnu_Click",
