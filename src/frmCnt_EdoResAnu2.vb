@@ -392,42 +392,27 @@ Public Class frmCnt_EdoResAnu2
         grdCdx.DataSource = davCdx
         tbaPrincipal.Enabled = True
         chkDll.Enabled = True
+        cnnBDCntTot.Close()
+        cnnBDCntTot.Dispose()
+        cnnBDCntCdx5.Close()
+        cnnBDCntCdx5.Dispose()
+        cnnBDCntSum2.Close()
+        cnnBDCntSum2.Dispose()
+        ' The month loop overwrote the shared modMesOpe; every outcome puts back the value saved in Bw1_DoWork.
+        modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") + strMesOpeAnt.Trim
         If e.Cancelled Then
-            modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") + strMesOpeAnt.Trim
             btnCancelar.Visible = False
             PBar1.Visible = False
-            cnnBDCntTot.Close()
-            cnnBDCntTot.Dispose()
-            cnnBDCntCdx5.Close()
-            cnnBDCntCdx5.Dispose()
-            cnnBDCntSum2.Close()
-            cnnBDCntSum2.Dispose()
             tbaPrincipal.Buttons(2).Enabled = False
             tbaPrincipal.Buttons(8).Enabled = True
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
-            modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") + strMesOpeAnt.Trim
             btnCancelar.Visible = False
             PBar1.Visible = False
-            cnnBDCntTot.Close()
-            cnnBDCntTot.Dispose()
-            cnnBDCntCdx5.Close()
-            cnnBDCntCdx5.Dispose()
-            cnnBDCntSum2.Close()
-            cnnBDCntSum2.Dispose()
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
-            cnnBDCntTot.Close()
-            cnnBDCntTot.Dispose()
-            cnnBDCntCdx5.Close()
-            cnnBDCntCdx5.Dispose()
-            cnnBDCntSum2.Close()
-            cnnBDCntSum2.Dispose()
-            ' The month loop overwrote the shared modMesOpe, and each branch puts back the
-            ' value saved in Bw1_DoWork.
-            modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") + strMesOpeAnt.Trim
             If chkDll.Checked Then
                 Calcular_Dolares()
             End If
