@@ -377,17 +377,22 @@ Public Class Catalogos
         Assert.Equal("INTERMEDIARIO PAGOS", Columna(rpt(), "aDes")(20))
     End Sub
 
-    ' J02: el catálogo de cuentas en cuatro niveles con tipo, naturaleza y código SAT; subcuentas importadas de un CSV.
-    <Fact> Public Sub J02_Catalogo_de_cuentas_e_importacion()
+    ' Importa al mayor 1102 las subcuentas de un CSV con las líneas dadas, desde la forma de cuentas.
+    Private Sub Importar_Cuentas(ByVal strArchivo As String, ParamArray strLineas() As String)
         Alta_Catalogo()
-        Dim strCsv = IO.Path.Combine(IO.Path.GetTempPath(), "cuentas15.csv")
-        IO.File.WriteAllLines(strCsv, {"Cuenta,Nombre,Codigo", ",BBVA,102.01", "1102001001,BANAMEX CHEQUES,102.01"})
+        Dim strCsv = IO.Path.Combine(IO.Path.GetTempPath(), strArchivo)
+        IO.File.WriteAllLines(strCsv, strLineas)
         Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
             Sub(f)
                 f.txtCc1.Text = "1102" : Tecla(f, f.txtCc2, Keys.Enter)
                 Al_Abrir_Archivo(strCsv)
                 Boton(f, 21)
             End Sub)
+    End Sub
+
+    ' J02: el catálogo de cuentas en cuatro niveles con tipo, naturaleza y código SAT; subcuentas importadas de un CSV.
+    <Fact> Public Sub J02_Catalogo_de_cuentas_e_importacion()
+        Importar_Cuentas("cuentas15.csv", "Cuenta,Nombre,Codigo", ",BBVA,102.01", "1102001001,BANAMEX CHEQUES,102.01")
         Assert.Contains(Mensajes, Function(m) m.StartsWith("Desea dar de alta 2 cuentas contables"))
         Assert.Contains("Fueron registradas 2 cuentas", Mensajes)
         Dim dt = Consultar(bd, "SELECT CntCat_Clave, CntCat_Nombre, CntCat_Tip, CntCat_Nat, CntCat_CodAgr, CntCat_Mon FROM CntCat ORDER BY CntCat_Clave")
@@ -400,15 +405,7 @@ Public Class Catalogos
 
     ' J02: un nombre entre comillas con una coma en el CSV importado queda entero y el código SAT en su columna.
     <Fact> Public Sub J02_Importacion_con_nombre_entre_comillas()
-        Alta_Catalogo()
-        Dim strCsv = IO.Path.Combine(IO.Path.GetTempPath(), "cuentas33.csv")
-        IO.File.WriteAllLines(strCsv, {"Cuenta,Nombre,Codigo", "1102001001,""BANAMEX, CHEQUES"",102.01"})
-        Con_Forma(Of frmCnt_AltaCtaContab)("mnuAltaCtaContab_Click",
-            Sub(f)
-                f.txtCc1.Text = "1102" : Tecla(f, f.txtCc2, Keys.Enter)
-                Al_Abrir_Archivo(strCsv)
-                Boton(f, 21)
-            End Sub)
+        Importar_Cuentas("cuentas33.csv", "Cuenta,Nombre,Codigo", "1102001001,""BANAMEX, CHEQUES"",102.01")
         Assert.Equal("BANAMEX  CHEQUES|102.01", Valor(bd, "SELECT CONCAT(CntCat_Nombre,'|',CntCat_CodAgr) FROM CntCat WHERE CntCat_Clave='1102 0001 0001'"))
     End Sub
 

@@ -60,20 +60,7 @@ Public Class ReportesNomina
             End Sub)
         Assert.Equal(New Object() {"cyrPoliza", 2, 5000D, "cyrNominaTimbrada", 1, "JUAN PEREZ LOPEZ", "11111111-2222-3333-4444-555555555555"}, v.ToArray)
         Assert.Empty(Mensajes)
-    End Sub
-
-    ' J22: la bitácora registra la póliza de nómina impresa, no la clave del último empleado leído.
-    <Fact> Public Sub J22_Bitacora_de_poliza_de_nomina()
-        mCnxNom = 1
-        Contabilidad.Menu_Abrir(Of frmCnt_ConsultaPol)("mnuPolUna_Click",
-            Sub(f)
-                f.cmbPer.SelectedIndex = 2
-                f.txtNombre.Text = "PN" : Llamar(f, "grdPol_Click")
-                For i = 1 To 2
-                    Al_Abrir(Of frmCnt_ImpReportes)(Sub(r) r.Close())
-                Next
-                Boton(f, 6)
-            End Sub)
+        ' La bitácora registra la póliza impresa, no la clave del último empleado leído.
         Dim act = Consultar(modstrBDCnt, "SELECT CntSeguridad_Actividad FROM CntSeguridad WHERE CntSeguridad_Actividad LIKE 'Reporte: P_liza %'").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray
         Assert.NotEmpty(act)
         Assert.All(act, Sub(a) Assert.StartsWith("Reporte: Póliza PN02000001, ", a))
