@@ -149,7 +149,7 @@ Public Class frmCnt_RelAuxUno
                     strActividad = "Reporte: Relación de auxiliares. " & modCtaContab & ", " & modNomCtaContab
                     Registra_seguridad()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
                 grdCta.Focus()
         End Select
@@ -475,6 +475,9 @@ Public Class frmCnt_RelAuxUno
     Private Sub cmbAno_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAno.SelectedIndexChanged
         If bLoad = True Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
+        Dim strAnoAct As String = modAno
+        Dim strBDCntAct As String = modstrBDCnt
+        Dim strCnnBDCntAct As String = modstrcnnBDCnt
         ' Toma el valor seleccionado
         modAno = cmbAno.SelectedItem
 
@@ -490,9 +493,9 @@ Public Class frmCnt_RelAuxUno
             Beep()
             ErrorProv.SetError(cmbAno, "No existe la Base de Datos")
             ' No existe, por lo tanto no cambia
-            modAno = strAnoAnt
-            modstrBDCnt = strBDCntAnt
-            modstrcnnBDCnt = strCnnBDCntAnt
+            modAno = strAnoAct
+            modstrBDCnt = strBDCntAct
+            modstrcnnBDCnt = strCnnBDCntAct
             cmbAno.Focus()
         Else
             ' Si existe la BD, inicializa la pantalla y procesa
