@@ -290,6 +290,7 @@ Public Class frmCnt_RepAudAnual
                 Cursor.Current = Cursors.Default
 
             Case 4 'Calcular Edo. de Resultado
+                If Bw1.IsBusy Then Exit Sub
 
                 Cursor.Current = Cursors.WaitCursor
 
@@ -301,7 +302,7 @@ Public Class frmCnt_RepAudAnual
                     Exit Sub
                 End If
 
-                ' Fills bolSta and strMsgAno for the selected year and the year before it.
+                ' Fills bolSta and strMsgAno for the selected year and the four years before it.
                 Validar_Cnx_a_BD()
 
                 bolRespuesta = True
@@ -352,15 +353,16 @@ Public Class frmCnt_RepAudAnual
                         mMsgPrm = ""
                     End If
 
-                    ' Bw1_DoWork reports intK, which runs 1 to 2 over the two years set by
-                    ' Validar_Cnx_a_BD, so the bar maximum must be 2. This replaces the value
+                    ' Bw1_DoWork reports intK, which runs 1 to 5 over the five years set by
+                    ' Validar_Cnx_a_BD, so the bar maximum must be 5. This replaces the value
                     ' computed above.
-                    intMax = 2
+                    intMax = 5
 
                     Parametros_ProgressBar()
 
                     btnCancelar.Visible = True
 
+                    grdCdx.DataSource = Nothing
                     Bw1.WorkerReportsProgress = True
                     Bw1.WorkerSupportsCancellation = True
 
@@ -458,11 +460,17 @@ Public Class frmCnt_RepAudAnual
         If chkDll.Checked Then
             Calcular_Dolares()
         Else
+            If Bw1.IsBusy Then Exit Sub
             strRep = txtRep.Text
             Exhibe_Grid()
-            intMax = (cmbMes.SelectedIndex + 2) * davCdx.Count
+            Validar_Cnx_a_BD()
+            intMax = 5
             Parametros_ProgressBar()
-            Crear_EdoRes()
+            btnCancelar.Visible = True
+            grdCdx.DataSource = Nothing
+            Bw1.WorkerReportsProgress = True
+            Bw1.WorkerSupportsCancellation = True
+            Bw1.RunWorkerAsync()
         End If
     End Sub
 
@@ -496,7 +504,7 @@ Public Class frmCnt_RepAudAnual
                 intPer = 2
 
                 ' The cancel check runs after the three connections are opened, so a cancelled run
-                ' leaves them open. The Cancelled branch of Bw1_RunWorkerCompleted closes them.
+                ' leaves them open. Bw1_RunWorkerCompleted closes them.
                 If Bw1.CancellationPending Then
                     e.Cancel = True
                     Exit For
@@ -528,29 +536,25 @@ Public Class frmCnt_RepAudAnual
     End Sub
 
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
+        ' Every outcome closes the three connections, which a cancel or a failed open leaves open
+        ' (Close does nothing on one never opened), and restores the operating month saved at the
+        ' start of Bw1_DoWork.
+        cnnBDCntTot.Close()
+        cnnBDCntTot.Dispose()
+        cnnBDCntCdx5.Close()
+        cnnBDCntCdx5.Dispose()
+        cnnBDCntSum2.Close()
+        cnnBDCntSum2.Dispose()
+        modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") & strMesOpeAnt.Trim
         If e.Cancelled Then
             btnCancelar.Visible = False
             PBar1.Visible = False
-            cnnBDCntTot.Close()
-            cnnBDCntTot.Dispose()
-            cnnBDCntCdx5.Close()
-            cnnBDCntCdx5.Dispose()
-            cnnBDCntSum2.Close()
-            cnnBDCntSum2.Dispose()
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
-            cnnBDCntTot.Close()
-            cnnBDCntTot.Dispose()
-            cnnBDCntCdx5.Close()
-            cnnBDCntCdx5.Dispose()
-            cnnBDCntSum2.Close()
-            cnnBDCntSum2.Dispose()
-            ' Restores the operating month saved at the start of Bw1_DoWork.
-            modMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") & strMesOpeAnt.Trim
             btnCancelar.Visible = False
             PBar1.Visible = False
             tbaPrincipal.Buttons(2).Enabled = True
@@ -558,8 +562,10 @@ Public Class frmCnt_RepAudAnual
             tbaPrincipal.Buttons(4).Enabled = False
             Beep()
         End If
-        ' Resets the bar on every outcome, including an error.
+        ' Resets the bar and binds the grid again, unbound while the worker wrote its rows, on every
+        ' outcome, including an error.
         PBar1.Value = 0
+        grdCdx.DataSource = davCdx
     End Sub
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
@@ -818,8 +824,7 @@ Public Class frmCnt_RepAudAnual
 
         Select Case Len(strCtaX)
 
-            ' Only these lengths query the database. For any other length decTot keeps the value
-            ' from the previous account, and the caller still uses it.
+            ' Only these lengths query the database. Any other length gives a decTot of 0.
             Case 4, 9, 14, 19
 
                 Select Case intPer
@@ -831,6 +836,9 @@ Public Class frmCnt_RepAudAnual
                     Case Else
 
                 End Select
+
+            Case Else
+                decTot = 0
 
         End Select
 
@@ -851,7 +859,7 @@ Public Class frmCnt_RepAudAnual
             ' SUM over no matching rows returns NULL, and assigning DBNull to a Decimal throws.
             ' The Catch therefore turns an account with no entries into 0.
             decSum2 = cmdSum2.ExecuteScalar()
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0
         End Try
         decDeb = decSum2
@@ -864,7 +872,7 @@ Public Class frmCnt_RepAudAnual
         AgregaParametro(cmdSum2, "@Mes", modMesOpe)
         Try
             decSum2 = cmdSum2.ExecuteScalar()
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0
         End Try
         decHab = decSum2
@@ -885,7 +893,7 @@ Public Class frmCnt_RepAudAnual
         AgregaParametro(cmdSum2, "@Cta", strCtaX)
         Try
             decSum2 = cmdSum2.ExecuteScalar()
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0
         End Try
         decDeb = decSum2
@@ -897,7 +905,7 @@ Public Class frmCnt_RepAudAnual
         AgregaParametro(cmdSum2, "@Cta", strCtaX)
         Try
             decSum2 = cmdSum2.ExecuteScalar()
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0
         End Try
         decHab = decSum2
@@ -1303,6 +1311,7 @@ Public Class frmCnt_RepAudAnual
 
 
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message.ToString)
                 End Try
             Catch ex As Exception
             End Try
@@ -1379,7 +1388,7 @@ Public Class frmCnt_RepAudAnual
 
     Private Sub Validar_Cnx_a_BD()
 
-        intAnoI = cmbAno.SelectedItem - 1
+        intAnoI = cmbAno.SelectedItem - 4
         intAnoF = cmbAno.SelectedItem
         intK = 0
         bolStaCnx = True
