@@ -280,8 +280,10 @@ Partial Public Class frmCnt_RelAuxTodo2
                 If Respuesta = MsgBoxResult.Yes Then
                     Crear_Xml()
                     Compacta_Arch()
-                    Beep()
-                    MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip, " & " creado en:" & vbCr & mPathXml & modAno & "\Balanzas", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    If Not System.IO.File.Exists(strArchXml) Then
+                        Beep()
+                        MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip, " & " creado en:" & vbCr & mPathXml & modAno & "\Balanzas", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    End If
                 End If
 
             Case Is = 10    'Validar xml
@@ -491,10 +493,10 @@ Partial Public Class frmCnt_RelAuxTodo2
         strCtaContab1 = txtCc1.Text & " " & txtCc2.Text & " " & txtCc3.Text & " " & txtCc4.Text
         strCtaContab2 = txtCc1x.Text & " " & txtCc2x.Text & " " & txtCc3x.Text & " " & txtCc4x.Text
 
-        If Len(strCtaContab1) = 0 Then
+        If Len(strCtaContab1.Trim) = 0 Then
             strCtaContab1 = "1"
         End If
-        If Len(strCtaContab2) = 0 Then
+        If Len(strCtaContab2.Trim) = 0 Then
             strCtaContab2 = "9999 9999 9999 9999"
         End If
 
@@ -1315,13 +1317,14 @@ Partial Public Class frmCnt_RelAuxTodo2
 
         Try
             With ZipForge
-                .FileName = txtXml.Text & ".zip"
+                .FileName = txtXml.Text.Trim & ".zip"
                 .OpenArchive(System.IO.FileMode.Create)
                 .BaseDir = strArchZip
-                .AddFiles(txtXml.Text & ".xml")
+                .AddFiles(txtXml.Text.Trim & ".xml")
             End With
         Catch ex As System.Exception
             MsgBox(ex.ToString)
+            Exit Sub
         Finally
             'Aquí cerramos el archivo ZIP
             ZipForge.CloseArchive()
@@ -1329,8 +1332,8 @@ Partial Public Class frmCnt_RelAuxTodo2
 
         'Valida que no existe el archivo actual .xml y lo mata.
         Try
-            ' Only the .zip is left in the folder. The .xml is deleted even when zipping failed.
-            Kill(strArchZip & txtXml.Text & ".xml")      'Despues de compactarlo, lo mata junto con el path lecturaDir_ seguido del archivo.xml
+            ' Only the .zip is left in the folder. When zipping fails, the .xml is kept.
+            Kill(strArchZip & txtXml.Text.Trim & ".xml")      'Despues de compactarlo, lo mata junto con el path lecturaDir_ seguido del archivo.xml
         Catch ex As Exception
         End Try
 
