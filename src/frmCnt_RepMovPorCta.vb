@@ -68,7 +68,7 @@ Public Class frmCnt_RepMovPorCta
 
         lblNomMes.Text = modNomMes
 
-        If modMesOpe = "01" Then
+        If dtpFechaIni.Value.Month = 1 Then
             chkPolApe.Visible = True
         Else
             chkPolApe.Visible = False
@@ -95,8 +95,8 @@ Public Class frmCnt_RepMovPorCta
                 Inicializar_filtros()
                 Procesa_grid()
 
-                tbaPrincipal.Buttons(4).Enabled = True
-                tbaPrincipal.Buttons(6).Enabled = False
+                tbaPrincipal.Buttons(4).Enabled = (datCdx.Rows.Count <> 0)
+                tbaPrincipal.Buttons(6).Enabled = (datCdx.Rows.Count = 0)
 
                 Cursor.Current = Cursors.Default
 
@@ -133,6 +133,7 @@ Public Class frmCnt_RepMovPorCta
                     btnCancelar.Visible = True
                     Bw1.WorkerReportsProgress = True
                     Bw1.WorkerSupportsCancellation = True
+                    Habilitar_filtros(False)
                     Bw1.RunWorkerAsync()
 
                 Else
@@ -546,24 +547,24 @@ Public Class frmCnt_RepMovPorCta
                             ' ExecuteScalar returns DBNull when the account has no movements in
                             ' range, and the catch records 0.
                             decDeb = cmdSum.ExecuteScalar
-                        Catch ex As Exception
+                        Catch ex As InvalidCastException
                             decDeb = 0
                         End Try
                         strSum = "SELECT SUM(aHab) FROM vwMovXcta WHERE " & strFiltro
                         cmdSum = New SqlCommand(strSum, cnnBDCntSum)
                         Try
                             decHab = cmdSum.ExecuteScalar
-                        Catch ex As Exception
+                        Catch ex As InvalidCastException
                             decHab = 0
                         End Try
                         dr1("aDeb") = decDeb
                         dr1("aHab") = decHab
 
-                    Catch ex As Exception
+                    Catch ex As Exception When Not TypeOf ex Is SqlException
                         MessageBox.Show(ex.Message.ToString)
 
                     End Try
-                Catch ex As Exception
+                Catch ex As Exception When Not TypeOf ex Is SqlException
                     MessageBox.Show(ex.Message.ToString)
 
                 End Try
@@ -581,6 +582,8 @@ Public Class frmCnt_RepMovPorCta
 
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
         ' On cancel or error the partly filled totals are not printed.
+        cnnBDCntSum.Close()
+        Habilitar_filtros(True)
         If e.Cancelled Then
             btnCancelar.Visible = False
             PBar1.Visible = False
@@ -628,6 +631,16 @@ Public Class frmCnt_RepMovPorCta
         If chkRes.Checked Then
             tbaPrincipal.Buttons(4).Enabled = True
         End If
+    End Sub
+
+    Private Sub Habilitar_filtros(ByVal bolHab As Boolean)
+        tbaPrincipal.Enabled = bolHab
+        mnuConCatCta.Enabled = bolHab
+        txtNombre.Enabled = bolHab
+        txtCta.Enabled = bolHab
+        dtpFechaIni.Enabled = bolHab
+        dtpFechaFin.Enabled = bolHab
+        chkPolApe.Enabled = bolHab
     End Sub
 End Class
 End Namespace
