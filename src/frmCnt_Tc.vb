@@ -51,9 +51,9 @@ Public Class frmCnt_Tc
         Select Case intNumBoton
             Case 2
                 Try
-                    ' Grabar_parametros and Actualiza_datos show their own errors and do not
-                    ' rethrow. The log entry and the close therefore run even when the update did
-                    ' not happen.
+                    ' Grabar_parametros and Actualiza_datos show their own errors and rethrow them.
+                    ' The log entry and the close are therefore skipped when the update did not
+                    ' happen.
                     Grabar_parametros()
                     strTipo = "M"
                     strActividad = "Modificación: Tipo de cambio. "
@@ -75,9 +75,10 @@ Public Class frmCnt_Tc
         strNum = txt01.Text
         Verifica_Num()
 
-        ' Only an entry with two or more periods counts as an error, and it becomes 1. Any other
-        ' text is converted as typed, so "17.5" is stored as 17.5 and shown as "17.5000".
-        If bolErrorNum = True Then
+        ' An entry with two or more periods, a non-numeric entry or a zero counts as an error,
+        ' and it becomes 1. Any other text is converted as typed, so "17.5" is stored as 17.5 and
+        ' shown as "17.5000".
+        If bolErrorNum = True OrElse Not IsNumeric(txt01.Text) OrElse Val(txt01.Text) = 0 Then
             decTc(1) = 1
         Else
             decTc(1) = txt01.Text
@@ -97,7 +98,7 @@ Public Class frmCnt_Tc
         strNum = txt02.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt02.Text) OrElse Val(txt02.Text) = 0 Then
             decTc(2) = 1
         Else
             decTc(2) = txt02.Text
@@ -115,7 +116,7 @@ Public Class frmCnt_Tc
         strNum = txt03.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt03.Text) OrElse Val(txt03.Text) = 0 Then
             decTc(3) = 1
         Else
             decTc(3) = txt03.Text
@@ -133,7 +134,7 @@ Public Class frmCnt_Tc
         strNum = txt04.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt04.Text) OrElse Val(txt04.Text) = 0 Then
             decTc(4) = 1
         Else
             decTc(4) = txt04.Text
@@ -150,7 +151,7 @@ Public Class frmCnt_Tc
         strNum = txt05.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt05.Text) OrElse Val(txt05.Text) = 0 Then
             decTc(5) = 1
         Else
             decTc(5) = txt05.Text
@@ -167,7 +168,7 @@ Public Class frmCnt_Tc
         strNum = txt06.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt06.Text) OrElse Val(txt06.Text) = 0 Then
             decTc(6) = 1
         Else
             decTc(6) = txt06.Text
@@ -184,7 +185,7 @@ Public Class frmCnt_Tc
         strNum = txt07.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt07.Text) OrElse Val(txt07.Text) = 0 Then
             decTc(7) = 1
         Else
             decTc(7) = txt07.Text
@@ -200,7 +201,7 @@ Public Class frmCnt_Tc
         strNum = txt08.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt08.Text) OrElse Val(txt08.Text) = 0 Then
             decTc(8) = 1
         Else
             decTc(8) = txt08.Text
@@ -216,7 +217,7 @@ Public Class frmCnt_Tc
         strNum = txt09.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt09.Text) OrElse Val(txt09.Text) = 0 Then
             decTc(9) = 1
         Else
             decTc(9) = txt09.Text
@@ -232,7 +233,7 @@ Public Class frmCnt_Tc
         strNum = txt10.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt10.Text) OrElse Val(txt10.Text) = 0 Then
             decTc(10) = 1
         Else
             decTc(10) = txt10.Text
@@ -249,7 +250,7 @@ Public Class frmCnt_Tc
         strNum = txt11.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt11.Text) OrElse Val(txt11.Text) = 0 Then
             decTc(11) = 1
         Else
             decTc(11) = txt11.Text
@@ -265,7 +266,7 @@ Public Class frmCnt_Tc
         strNum = txt12.Text
         Verifica_Num()
 
-        If bolErrorNum = True Then
+        If bolErrorNum = True OrElse Not IsNumeric(txt12.Text) OrElse Val(txt12.Text) = 0 Then
             decTc(12) = 1
         Else
             decTc(12) = txt12.Text
@@ -371,6 +372,7 @@ Public Class frmCnt_Tc
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
@@ -404,7 +406,7 @@ Public Class frmCnt_Tc
             Beep()
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Status", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Sub
+            Throw
         Finally
             dapCnt.Dispose()
         End Try
