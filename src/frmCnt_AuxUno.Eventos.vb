@@ -235,10 +235,12 @@ Partial Public Class frmCnt_AuxUno
                                 Crear_XmlFol()
                         End Select
                         Compacta_Arch()
-                        Beep()
-                        MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip, " & " creado en:" & vbCr & mPathXml & modAno & "\Auxiliares",
-                                        "Fin de proceso...",
-                                        MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        If Not System.IO.File.Exists(mPathXml & modAno & "\Auxiliares\" & txtXml.Text.Trim & ".xml") Then
+                            Beep()
+                            MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip, " & " creado en:" & vbCr & mPathXml & modAno & "\Auxiliares",
+                                            "Fin de proceso...",
+                                            MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
                     Else
                         If Mid(modVecCnt, 14, 1) <> "1" Then
                             Beep()
@@ -255,10 +257,12 @@ Partial Public Class frmCnt_AuxUno
                                     Crear_XmlFol()
                             End Select
                             Compacta_Arch()
-                            Beep()
-                            MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip, " & " creado en:" & vbCr & mPathXml & modAno & "\Auxiliares",
-                                            "Fin de proceso...",
-                                            MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            If Not System.IO.File.Exists(mPathXml & modAno & "\Auxiliares\" & txtXml.Text.Trim & ".xml") Then
+                                Beep()
+                                MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip, " & " creado en:" & vbCr & mPathXml & modAno & "\Auxiliares",
+                                                "Fin de proceso...",
+                                                MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            End If
                         End If
                     End If
                 End If

@@ -298,13 +298,14 @@ Namespace TeldeLio
 
         Try
             With ZipForge
-                .FileName = txtXml.Text & ".zip"
+                .FileName = txtXml.Text.Trim & ".zip"
                 .OpenArchive(FileMode.Create)
                 .BaseDir = strArchZip
-                .AddFiles(txtXml.Text & ".xml")
+                .AddFiles(txtXml.Text.Trim & ".xml")
             End With
         Catch exZip As Exception
             MsgBox(exZip.ToString)
+            Exit Sub
         Finally
             ' Runs even when AddFiles fails, so the archive is not left open.
             ZipForge.CloseArchive()
@@ -312,7 +313,7 @@ Namespace TeldeLio
 
         'Borra el archivo xml después de empaquetarlo.
         Try
-            Kill(strArchZip & txtXml.Text & ".xml")
+            Kill(strArchZip & txtXml.Text.Trim & ".xml")
         Catch exArc
         End Try
     End Sub

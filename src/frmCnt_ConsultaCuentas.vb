@@ -189,8 +189,10 @@ Public Class frmCnt_ConsultaCuentas
                     If intKont = 0 Then
                         Crear_Xml()
                         Compacta_Arch()
-                        Beep()
-                        MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip,  creado en:" & Chr(13) & mPathXml & modAno & "\Catalogos", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        If Not System.IO.File.Exists(strArchXml) Then
+                            Beep()
+                            MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip,  creado en:" & Chr(13) & mPathXml & modAno & "\Catalogos", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
                     Else
                         ' The fourteenth flag in modVecCnt allows the XML even when some accounts
                         ' lack a grouping code. Without it, the list is only shown.
@@ -201,8 +203,10 @@ Public Class frmCnt_ConsultaCuentas
                         Else
                             Crear_Xml()
                             Compacta_Arch()
-                            Beep()
-                            MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip,  creado en:" & Chr(13) & mPathXml & modAno & "\Catalogos", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            If Not System.IO.File.Exists(strArchXml) Then
+                                Beep()
+                                MessageBox.Show("Archivo: " & txtXml.Text.Trim & ".zip,  creado en:" & Chr(13) & mPathXml & modAno & "\Catalogos", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            End If
                         End If
                     End If
 
@@ -727,20 +731,21 @@ Public Class frmCnt_ConsultaCuentas
         ' there.
         ChDir(strArchZip)
         Try
-            ZipForge.FileName = txtXml.Text & ".zip"
+            ZipForge.FileName = txtXml.Text.Trim & ".zip"
             ZipForge.OpenArchive(System.IO.FileMode.Create)
 
             ZipForge.BaseDir = strArchZip
-            ZipForge.AddFiles(txtXml.Text & ".xml")
+            ZipForge.AddFiles(txtXml.Text.Trim & ".xml")
         Catch ex2
             MsgBox(ex2.ToString)
+            Exit Sub
         Finally
             ZipForge.CloseArchive()
         End Try
 
         Try
             ' This leaves only the .zip in the folder.
-            Kill(strArchZip & txtXml.Text & ".xml")
+            Kill(strArchZip & txtXml.Text.Trim & ".xml")
         Catch ex3
         End Try
     End Sub

@@ -265,8 +265,10 @@ Partial Public Class frmCnt_ConsultarPolsRes
                         Call Crear_Xml()
                         Call Compacta_Arch()
 
-                        Beep()
-                        MessageBox.Show("Archivo: " + txtXml.Text.Trim + ".zip,  creado en:" + Chr(13) + mPathXml + modAno + "\Polizas", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        If Not System.IO.File.Exists(mPathXml + modAno + "\Polizas\" + txtXml.Text.Trim + ".xml") Then
+                            Beep()
+                            MessageBox.Show("Archivo: " + txtXml.Text.Trim + ".zip,  creado en:" + Chr(13) + mPathXml + modAno + "\Polizas", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
 
                     Else
                         ' With character 14 set to "1", the XML is built even when records lack
@@ -279,8 +281,10 @@ Partial Public Class frmCnt_ConsultarPolsRes
                             Call Crear_Xml()
                             Call Compacta_Arch()
 
-                            Beep()
-                            MessageBox.Show("Archivo: " + txtXml.Text.Trim + ".zip,  creado en:" + Chr(13) + mPathXml + modAno + "\Polizas", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            If Not System.IO.File.Exists(mPathXml + modAno + "\Polizas\" + txtXml.Text.Trim + ".xml") Then
+                                Beep()
+                                MessageBox.Show("Archivo: " + txtXml.Text.Trim + ".zip,  creado en:" + Chr(13) + mPathXml + modAno + "\Polizas", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            End If
 
                         End If
                     End If

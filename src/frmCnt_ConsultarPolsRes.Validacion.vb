@@ -332,19 +332,20 @@ Partial Public Class frmCnt_ConsultarPolsRes
         ChDir(strArchZip)
 
         Try
-            ZipForge.FileName = txtXml.Text + ".zip"
+            ZipForge.FileName = txtXml.Text.Trim + ".zip"
             ZipForge.OpenArchive(FileMode.Create)
             ZipForge.BaseDir = strArchZip
-            ZipForge.AddFiles(txtXml.Text + ".xml")
+            ZipForge.AddFiles(txtXml.Text.Trim + ".xml")
         Catch ex As Exception
             MsgBox(ex.ToString)
+            Exit Sub
         Finally
             ' CloseArchive runs even when adding fails, so the archive is not left open.
             ZipForge.CloseArchive()
         End Try
 
         Try
-            Kill(strArchZip + txtXml.Text + ".xml")
+            Kill(strArchZip + txtXml.Text.Trim + ".xml")
         Catch ex As Exception
         End Try
 
