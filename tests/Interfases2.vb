@@ -75,6 +75,21 @@ Public Class ContabilidadElectronica
         Assert.Contains("NumCta=""5101 0002""", strXml)
     End Sub
 
+    ' Con un espacio al final del nombre, el zip lleva el nombre sin él y guarda el XML.
+    <Fact> Public Sub J58_Balanza_XML_nombre_con_espacio()
+        Con_Forma(Of frmCnt_RelAuxTodo2)("mnuBalanza_Click",
+            Sub(f)
+                Boton(f, 6)
+                Dim t = Date.Now.AddSeconds(20)
+                Do Until f.tbaPrincipal.Buttons(8).Enabled OrElse Date.Now > t
+                    Application.DoEvents()
+                Loop
+                f.txtXml.Text &= " "
+                Boton(f, 8)
+            End Sub)
+        Assert.Contains("NumCta=""1101 0001""", Xml_del_zip("Balanzas", "EPR010101AB1202601BN"))
+    End Sub
+
     <Fact> Public Sub J59_Polizas_XML()
         Dim strErr = ""
         Con_Forma(Of frmCnt_ConsultarPolsRes)("mnuPolizas_Click",
