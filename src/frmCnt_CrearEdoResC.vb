@@ -1267,12 +1267,13 @@ Public Class frmCnt_CrearEdoResC
     Private Sub Calcular_SaldosCuenta()
         Select Case Len(strCtaX)
             ' Only key lengths 4, 9, 14 and 19 match the "0000 0000 0000 0000" layout. For any
-            ' other length no query runs and decTot keeps its previous value.
+            ' other length no query runs and decTot is 0.
             Case 4, 9, 14, 19 '"0000 0000 0000 0000"
                 Select Case intPer
                     Case 1 : Calcular_SaldosMes()
                     Case 2 : Calcular_SaldosAcum()
                 End Select
+            Case Else : decTot = 0
         End Select
     End Sub
     ''' <summary>
@@ -1303,7 +1304,7 @@ Public Class frmCnt_CrearEdoResC
         ' catch turns that into 0.
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch ex As Exception : decSum2 = 0
+        Catch ex As InvalidCastException : decSum2 = 0
         End Try
         decDeb = decSum2
 
@@ -1316,7 +1317,7 @@ Public Class frmCnt_CrearEdoResC
         cmdSum2.Parameters.AddWithValue("@Mes", ParametroStr(modMesOpe))
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch ex As Exception : decSum2 = 0
+        Catch ex As InvalidCastException : decSum2 = 0
         End Try
         decHab = decSum2
         ' Example: debits 500 and credits 200 with intM = 1 give 300. With intM = -1 they give
@@ -1343,7 +1344,7 @@ Public Class frmCnt_CrearEdoResC
         cmdSum2.Parameters.AddWithValue("@Mes", ParametroStr(modMesOpe))
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch ex As Exception : decSum2 = 0
+        Catch ex As InvalidCastException : decSum2 = 0
         End Try
         decDeb = decSum2
 
@@ -1356,7 +1357,7 @@ Public Class frmCnt_CrearEdoResC
         cmdSum2.Parameters.AddWithValue("@Mes", ParametroStr(modMesOpe))
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch ex As Exception : decSum2 = 0
+        Catch ex As InvalidCastException : decSum2 = 0
         End Try
         decHab = decSum2
         decTot = intM * (decDeb - decHab)

@@ -321,7 +321,7 @@ Partial Public Class frmCnt_EdoRes2
             ' catch turns it into 0. Entries whose aCve starts with "PA" are left out of every
             ' sum.
             decSum2 = cmdSum2.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0
         End Try
         decDeb = decSum2
@@ -334,7 +334,7 @@ Partial Public Class frmCnt_EdoRes2
         cmdSum2 = New SqlClient.SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0
         End Try
         decHab = decSum2
@@ -353,7 +353,7 @@ Partial Public Class frmCnt_EdoRes2
             ' This is the same as the monthly query, but it takes every month up to and including
             ' the selected one.
             decSum2 = cmdSum2.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0
         End Try
         decDeb = decSum2
@@ -366,7 +366,7 @@ Partial Public Class frmCnt_EdoRes2
         cmdSum2 = New SqlClient.SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum2 = 0
         End Try
         decHab = decSum2

@@ -637,7 +637,7 @@ Public Class frmCnt_EdoResAnu2
 
     Private Sub Calcular_SaldosCuenta()
         ' Only prefixes of 4, 9, 14 or 19 characters are queried. Any other length runs no query,
-        ' and decTot keeps the value from the last one.
+        ' and decTot is 0.
         Select Case Len(strCtaX)
             Case 4, 9, 14, 19
                 Select Case intPer
@@ -646,6 +646,8 @@ Public Class frmCnt_EdoResAnu2
                     Case 2    'Calcular saldos acumulados al año
                         Calcular_SaldosAcum()
                 End Select
+            Case Else
+                decTot = 0
         End Select
 
     End Sub
@@ -666,7 +668,7 @@ Public Class frmCnt_EdoResAnu2
             ' SUM over no rows gives NULL, which ExecuteScalar returns as DBNull. Converting that
             ' to Decimal throws, so an account with no movements counts as 0.
             decSum2 = cmdSum2.ExecuteScalar
-        Catch excepcion As Exception
+        Catch excepcion As InvalidCastException
             decSum2 = 0
         End Try
         decDeb = decSum2
@@ -677,7 +679,7 @@ Public Class frmCnt_EdoResAnu2
         cmdSum2.Parameters.AddWithValue("@strMes", modMesOpe.Trim)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch excepcion As Exception
+        Catch excepcion As InvalidCastException
             decSum2 = 0
         End Try
         decHab = decSum2
@@ -697,7 +699,7 @@ Public Class frmCnt_EdoResAnu2
         cmdSum2.Parameters.AddWithValue("@strMes", modMesOpe.Trim)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch excepcion As Exception
+        Catch excepcion As InvalidCastException
             decSum2 = 0
         End Try
         decDeb = decSum2
@@ -708,7 +710,7 @@ Public Class frmCnt_EdoResAnu2
         cmdSum2.Parameters.AddWithValue("@strMes", modMesOpe.Trim)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch excepcion As Exception
+        Catch excepcion As InvalidCastException
             decSum2 = 0
         End Try
         decHab = decSum2

@@ -481,6 +481,7 @@ Public Class frmCnt_RepCompAnual
                     ' the combo.
                     intMesCom = cmbMesCom.SelectedIndex
                     lblReg.Text = ""
+                    grdCdx.DataSource = Nothing
                     Bw1.WorkerReportsProgress = True
                     Bw1.WorkerSupportsCancellation = True
                     ' RunWorkerAsync returns at once, so the count shown next is the value before
@@ -578,12 +579,15 @@ Public Class frmCnt_RepCompAnual
             ' Converts the amounts already on the grid in place.
             Calcular_Dolares()
         Else
+            If Bw1.IsBusy Then Exit Sub
             strRep = txtRep.Text
-            ' Going back to pesos rebuilds the report from the database and recomputes it.
+            ' Going back to pesos rebuilds the report from the database and recomputes its five
+            ' years.
             Exhibe_Grid()
-            intMax = (CInt(cmbMes.SelectedIndex) + 2) * (davCdx.Count)
+            Validar_Cnx_a_BD()
+            intMax = 5
             Call Parametros_ProgressBar()
-            Crear_EdoRes()
+            Iniciar_Proceso()
         End If
     End Sub
     Private Sub Iniciar_Proceso()
@@ -682,30 +686,23 @@ Public Class frmCnt_RepCompAnual
         lblReg.Text = davCdx.Count.ToString
     End Sub
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
-        ' A cancelled run closes the connections that the worker left open.
+        ' Every outcome closes the connections, which a cancel or a failed open leaves open.
+        cnnBDCntTot.Close()
+        cnnBDCntTot.Dispose()
+        cnnBDCntCdx5.Close()
+        cnnBDCntCdx5.Dispose()
+        cnnBDCntSum2.Close()
+        cnnBDCntSum2.Dispose()
         If e.Cancelled Then
             btnCancelar.Visible = False
             PBar1.Visible = False
             pBar2.Visible = False
-            cnnBDCntTot.Close()
-            cnnBDCntTot.Dispose()
-
-            cnnBDCntCdx5.Close()
-            cnnBDCntCdx5.Dispose()
-            cnnBDCntSum2.Close()
-            cnnBDCntSum2.Dispose()
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
-            cnnBDCntTot.Close()
-            cnnBDCntTot.Dispose()
-            cnnBDCntCdx5.Close()
-            cnnBDCntCdx5.Dispose()
-            cnnBDCntSum2.Close()
-            cnnBDCntSum2.Dispose()
             ' Restores the operation month saved by the worker, padded to two digits.
             strMesOpe = StrDup(2 - Len(strMesOpeAnt.Trim), "0") & strMesOpeAnt.Trim
             btnCancelar.Visible = False
@@ -717,6 +714,7 @@ Public Class frmCnt_RepCompAnual
             Beep()
         End If
         PBar1.Value = 0
+        grdCdx.DataSource = davCdx
     End Sub
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
         Bw1.CancelAsync()
@@ -973,7 +971,7 @@ Public Class frmCnt_RepCompAnual
                             cmdSum2 = New SqlCommand(strSum2, cnnBDCntSum2)
                             Try
                                 decSum2 = cmdSum2.ExecuteScalar
-                            Catch Err As Exception
+                            Catch Err As InvalidCastException
                                 decSum2 = 0
                             End Try
                             Call Asignar_decSum2()
@@ -1005,8 +1003,7 @@ Public Class frmCnt_RepCompAnual
         End If
     End Sub
     Private Sub Calcular_SaldosCuenta()
-        ' Only key lengths 4, 9, 14 and 19 are queried. For any other length decTot keeps the
-        ' value from the previous call.
+        ' Only key lengths 4, 9, 14 and 19 are queried. Any other length gives a decTot of 0.
         Select Case Len(strCtaX)
             Case 4, 9, 14, 19
                 Select Case intPer
@@ -1015,6 +1012,8 @@ Public Class frmCnt_RepCompAnual
                     Case 2
                         Calcular_SaldosAcum()
                 End Select
+            Case Else
+                decTot = 0
         End Select
     End Sub
     Private Sub Calcular_SaldosMes()
@@ -1029,9 +1028,9 @@ Public Class frmCnt_RepCompAnual
         cmdSum2 = New SqlCommand(strSum2, cnnBDCntSum2)
         Try
             ' SUM over no matching rows returns DBNull, which fails the Decimal conversion and is
-            ' counted as 0 here. A query that fails is counted as 0 the same way.
+            ' counted as 0 here. A query that fails is not caught here.
             decSum2 = cmdSum2.ExecuteScalar
-        Catch Err As Exception
+        Catch Err As InvalidCastException
             decSum2 = 0
         End Try
         decDeb = decSum2
@@ -1045,7 +1044,7 @@ Public Class frmCnt_RepCompAnual
         cmdSum2 = New SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch Err As Exception
+        Catch Err As InvalidCastException
             decSum2 = 0
         End Try
         decHab = decSum2
@@ -1077,7 +1076,7 @@ Public Class frmCnt_RepCompAnual
         cmdSum2 = New SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch Err As Exception
+        Catch Err As InvalidCastException
             decSum2 = 0
         End Try
         decDeb = decSum2
@@ -1103,7 +1102,7 @@ Public Class frmCnt_RepCompAnual
         cmdSum2 = New SqlCommand(strSum2, cnnBDCntSum2)
         Try
             decSum2 = cmdSum2.ExecuteScalar
-        Catch Err As Exception
+        Catch Err As InvalidCastException
             decSum2 = 0
         End Try
         decHab = decSum2
@@ -1410,7 +1409,7 @@ Public Class frmCnt_RepCompAnual
                             ' The division is done in place, so running it twice divides twice,
                             ' and unchecking chkDll reloads from the database instead of
                             ' multiplying back. For example, 20,000 at a rate of 20 becomes 1,000.
-                            ' A rate of 0 throws on Decimal division; the empty Catch swallows it,
+                            ' A rate of 0 throws on Decimal division; the Catch shows the error,
                             ' and the row keeps only the columns converted so far.
                             dr1("Ene") = dr1("Ene") / decTc(1)
                             dr1("Feb") = dr1("Feb") / decTc(2)
@@ -1427,6 +1426,7 @@ Public Class frmCnt_RepCompAnual
                             dr1("Tot") = dr1("Ene") + dr1("Feb") + dr1("Mar") + dr1("Abr") + dr1("May") + dr1("Jun") + dr1("Jul") + dr1("Ago") + dr1("Sep") + dr1("Oct") + dr1("Nov") + dr1("Dic")
                     End Select
                 Catch err As Exception
+                    MessageBox.Show(err.Message.ToString)
                 End Try
             Catch err As Exception
             End Try
