@@ -114,6 +114,9 @@ Partial Public Class frmCnt_LibroMayor
                 btnCancelar.Visible = True
                 Bw1.WorkerReportsProgress = True
                 Bw1.WorkerSupportsCancellation = True
+                tbaPrincipal.Enabled = False
+                txtMay1.Enabled = False
+                txtMay2.Enabled = False
                 Bw1.RunWorkerAsync()
         End Select
     End Sub
@@ -525,7 +528,7 @@ Partial Public Class frmCnt_LibroMayor
         cmdSum.Parameters.AddWithValue("@Mes", intMes)
         Try
             decSum = cmdSum.ExecuteScalar
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             decSum = 0
         End Try
 
@@ -800,6 +803,9 @@ Partial Public Class frmCnt_LibroMayor
     End Sub
 
     Private Sub Bw1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Bw1.RunWorkerCompleted
+        tbaPrincipal.Enabled = True
+        txtMay1.Enabled = True
+        txtMay2.Enabled = True
         ' A cancelled run clears the range filter and shows all accounts again.
         If e.Cancelled Then
             Inicializar_Filtros()
@@ -810,6 +816,9 @@ Partial Public Class frmCnt_LibroMayor
             Beep()
             MessageBox.Show("Proceso Cancelado...", "Status...")
         ElseIf e.Error IsNot Nothing Then
+            cnnBDCntSum.Close()
+            cnnBDCntCdx2.Close()
+            cnnBDCntNat.Close()
             Beep()
             MessageBox.Show("Ocurrió un error...", "Status...")
         Else
