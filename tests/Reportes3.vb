@@ -107,7 +107,8 @@ Public Class Reportes3Anual
 End Class
 
 ' J33a: el reporte de auditoría anual (frmCnt_RepAudAnual, que el botón 8 del comparativo abre con ShowDialog; la
-' barra del comparativo no tiene ese botón): 2025 y 2026 en sus columnas.
+' barra del comparativo no tiene ese botón): cinco años, los que no tienen base (2022 a 2024) se avisan y se saltan;
+' 2025 y 2026 en sus columnas (Abr y May, bajo los encabezados 2025 y 2026).
 Public Class Reportes3Auditoria
     Public Sub New()
         Preparar("000001", "2025")
@@ -133,10 +134,36 @@ Public Class Reportes3Auditoria
             frmGraficaCta.ShowDialog()
         End Using
         falla()
-        Assert.Empty(Mensajes)
+        Assert.Contains("de Contabilidad de los años 2022, 2023, 2024", Assert.Single(Mensajes))
         Assert.Equal({"4101", "5101"}, Columna(rpt(), "aCta1"))
-        Assert.Equal({1160D, 250D}, Numeros(rpt(), "Ene"))
-        Assert.Equal({1460D, 250D}, Numeros(rpt(), "Feb"))
+        Assert.Equal({0D, 0D}, Numeros(rpt(), "Ene"))
+        Assert.Equal({1160D, 250D}, Numeros(rpt(), "Abr"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "May"))
+    End Sub
+
+    ' Quitar la casilla de dólares vuelve a calcular en pesos cada año en su columna.
+    <Fact> Public Sub J33a_Quitar_dolares_recalcula_en_pesos()
+        Dim rpt = Reporte()
+        Dim falla = Al_Manejar(Of frmCnt_RepAudAnual)(
+            Sub(a)
+                a.cmbAno.SelectedItem = "2026"
+                a.txtRep.Text = "001"
+                Calcular(a, 4, "Bw1")
+                a.chkDll.Checked = True
+                a.chkDll.Checked = False
+                Dim dtmFin = Now.AddSeconds(60)
+                Do While a.Bw1.IsBusy AndAlso Now < dtmFin
+                    Application.DoEvents() : Threading.Thread.Sleep(20)
+                Loop
+                Application.DoEvents()
+                Boton(a, 2)
+            End Sub)
+        Using frmGraficaCta As New frmCnt_RepAudAnual
+            frmGraficaCta.ShowDialog()
+        End Using
+        falla()
+        Assert.Equal({1160D, 250D}, Numeros(rpt(), "Abr"))
+        Assert.Equal({1460D, 250D}, Numeros(rpt(), "May"))
     End Sub
 End Class
 
