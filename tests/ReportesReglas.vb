@@ -92,6 +92,21 @@ Public Class ReportesReglas
         Assert.Equal({"0", "0.00", "0.00"}, v)
     End Sub
 
+    ' Movimientos por cuenta (J29): Exhibir todo antes de exhibir los movimientos no deja imprimir la vista vacía, y los
+    ' movimientos se exhiben después.
+    <Fact> Public Sub Exhibir_todo_antes_de_los_movimientos_deja_exhibirlos()
+        Dim v As New List(Of String), bolImp = True
+        Contabilidad.Menu_Abrir(Of frmCnt_RepMovPorCta)("mnuRepMovCta_Click",
+            Sub(f)
+                Boton(f, 2)
+                bolImp = f.tbaPrincipal.Buttons(4).Enabled
+                Boton(f, 6)
+                v.AddRange({f.lblReg.Text, f.lblDeb.Text, f.lblHab.Text})
+            End Sub)
+        Assert.False(bolImp)
+        Assert.Equal({"12", "78,000.00", "78,000.00"}, v)
+    End Sub
+
     ' Auxiliar de una cuenta sin movimientos (Resultado del ejercicio): no hay qué imprimir.
     <Fact> Public Sub Auxiliar_sin_movimientos_no_imprime()
         Dim bolImp = True
