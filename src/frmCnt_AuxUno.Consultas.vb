@@ -516,6 +516,9 @@ Partial Public Class frmCnt_AuxUno
             Exit Sub
         End If
         Cursor.Current = Cursors.WaitCursor
+        Dim strAnoAct As String = modAno
+        Dim strBDCntAct As String = modstrBDCnt
+        Dim strCnnBDCntAct As String = modstrcnnBDCnt
         '
         modAno = cmbAno.SelectedItem
         ' There is one database per licence and year, named BDCnt_<licence>_<year>.
@@ -530,9 +533,9 @@ Partial Public Class frmCnt_AuxUno
         If PruebaConexion_BDCnt() <> "" Then
             Beep()
             ErrorProv.SetError(cmbAno, "No existe la Base de Datos")
-            modAno = strAnoAnt
-            modstrBDCnt = strBDCntAnt
-            modstrcnnBDCnt = strCnnBDCntAnt
+            modAno = strAnoAct
+            modstrBDCnt = strBDCntAct
+            modstrcnnBDCnt = strCnnBDCntAct
             cmbAno.Focus()
         Else
             ErrorProv.SetError(cmbAno, "")

@@ -219,8 +219,8 @@ Public Class frmCnt_BalGrl
 
         Cursor.Current = Cursors.Default
 
-        ' These saved values are what Closed and a failed year change restore. Other forms then
-        ' keep using the original database.
+        ' These saved values are what Closed restores. Other forms then keep using the original
+        ' database.
         strAnoAnt = modAno
         strBDCntAnt = modstrBDCnt
         strCnnBDCntAnt = modstrcnnBDCnt
@@ -1043,20 +1043,23 @@ Public Class frmCnt_BalGrl
         End If
 
         Cursor.Current = Cursors.WaitCursor
+        Dim strAnoAct As String = modAno
+        Dim strBDCntAct As String = modstrBDCnt
+        Dim strCnnBDCntAct As String = modstrcnnBDCnt
 
         modAno = cmbAno.SelectedItem
         ' The database name is built from the license key and the chosen year.
         modstrBDCnt = "BDCnt_" & modClaveLicencia & "_" & modAno
         modstrcnnBDCnt = "Data Source=" & modSvrSql & ";User ID=sa;Password=" & modPswSql & ";Initial Catalog=" & modstrBDCnt & ";POOLING=FALSE"
 
-        ' On failure the module globals go back to the values saved at load, but the combo keeps
-        ' showing the year that failed.
+        ' On failure the module globals go back to the year shown before the change, but the combo
+        ' keeps showing the year that failed.
         If PruebaConexion_BDCnt() <> "" Then
             Beep()
             ErrorProv.SetError(cmbAno, "No existe la Base de Datos")
-            modAno = strAnoAnt
-            modstrBDCnt = strBDCntAnt
-            modstrcnnBDCnt = strCnnBDCntAnt
+            modAno = strAnoAct
+            modstrBDCnt = strBDCntAct
+            modstrcnnBDCnt = strCnnBDCntAct
             cmbAno.Focus()
         Else
             ErrorProv.SetError(cmbAno, "")
