@@ -142,6 +142,22 @@ Public Class ReglasCatalogos
         Assert.Equal("01||0", Valor(bd, "SELECT CONCAT(CntPrm_Per,'|',CntPrm_Dom,'|',(SELECT COUNT(*) FROM CntDot)) FROM CntPrm"))
     End Sub
 
+    ' Tipo de cambio borrado o con letras: queda en 1 y se graba; el que ya muestra separador de miles se conserva.
+    <Fact> Public Sub Tipo_de_cambio_borrado_o_con_letras_queda_en_1()
+        Dim v As New List(Of String)
+        Con_Forma(Of frmCnt_Tc)("mnuTipCam_Click",
+            Sub(f)
+                f.txt01.Text = "1234.5" : Llamar(f, "txt01_LostFocus") : Llamar(f, "txt01_LostFocus")
+                f.txt02.Text = "17.25" : Llamar(f, "txt02_LostFocus")
+                f.txt02.Text = "" : Llamar(f, "txt02_LostFocus")
+                f.txt03.Text = "abc" : Llamar(f, "txt03_LostFocus")
+                v.AddRange({f.txt01.Text, f.txt02.Text, f.txt03.Text})
+                Boton(f, 2)
+            End Sub)
+        Assert.Equal({"1,234.5000", "1.0000", "1.0000"}, v)
+        Assert.Equal("1234.50000|1.00000|1.00000", Valor(bd, "SELECT CONCAT(CntPrm_Tc01,'|',CntPrm_Tc02,'|',CntPrm_Tc03) FROM CntPrm"))
+    End Sub
+
     ' Pólizas: la que escribió otro módulo (Compras) no se cancela ni se borra aquí; sin póliza elegida no se borra nada.
     <Fact> Public Sub Reglas_de_las_polizas()
         Alta_Catalogo()

@@ -34,6 +34,25 @@ Public Class ReportesReglas
         Assert.Equal({"50,000.00", "47,000.00", "47,000.00", "50,000.00"}, lbl)
     End Sub
 
+    ' Relación de auxiliares (J26): de 2026 a 2025 (sin cuentas) y luego a 2024, que no tiene base: sigue en 2025, y
+    ' el catálogo que abre su menú es el de 2025.
+    <Fact> Public Sub Relacion_de_auxiliares_sigue_en_el_año_mostrado_si_el_elegido_no_tiene_base()
+        Dim v As New List(Of String)
+        Borrar_Bases("BDCnt_000001_2025", "BDCnt_000001_2024")
+        Contabilidad.Crear_Base("BDCnt_000001_2025", "BDCnt")
+        Try
+            Contabilidad.Menu_Abrir(Of frmCnt_RelAuxUno)("mnuRelAux_Click",
+                Sub(f)
+                    f.cmbAno.SelectedItem = "2025" : f.cmbAno.SelectedItem = "2024"
+                    v.AddRange({f.ErrorProv.GetError(f.cmbAno), f.lblAno.Text})
+                    Dialogo(Of frmCnt_CatCtaDesMay)(f, "cmnuConCatCta_Click", Sub(c) v.Add(c.lblReg.Text))
+                End Sub)
+        Finally
+            Borrar_Bases("BDCnt_000001_2025")
+        End Try
+        Assert.Equal({"No existe la Base de Datos", "2025", "0"}, v)
+    End Sub
+
     ' Una cuenta de mayor que no existe se señala en el rango de cuentas del libro mayor (J16) y de la balanza (J17).
     <Fact> Public Sub Cuenta_de_mayor_inexistente_se_senala()
         Dim v As New List(Of String)
