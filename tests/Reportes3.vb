@@ -151,11 +151,7 @@ Public Class Reportes3Auditoria
                 Calcular(a, 4, "Bw1")
                 a.chkDll.Checked = True
                 a.chkDll.Checked = False
-                Dim dtmFin = Now.AddSeconds(60)
-                Do While a.Bw1.IsBusy AndAlso Now < dtmFin
-                    Application.DoEvents() : Threading.Thread.Sleep(20)
-                Loop
-                Application.DoEvents()
+                Contabilidad.Esperar(Function() Not a.btnCancelar.Visible)
                 Boton(a, 2)
             End Sub)
         Using frmGraficaCta As New frmCnt_RepAudAnual
