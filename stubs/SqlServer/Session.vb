@@ -206,13 +206,13 @@ Public Class Session
         Dim t = st(i), k = t(0).U
         If k = "BEGIN" AndAlso t.Count = 1 Then
             i += 1
-            While i < st.Count AndAlso Not (st(i).Count = 1 AndAlso st(i)(0).Iz("END")) AndAlso Not Ret : Stmt(st, i, prm) : End While
+            While i < st.Count AndAlso Not (st(i).Count = 1 AndAlso st(i)(0).IsWord("END")) AndAlso Not Ret : Stmt(st, i, prm) : End While
             If Ret Then i = st.Count Else i += 1
         ElseIf k = "IF" Then
             Dim ok = Cond(t, prm)
             i += 1
             If ok Then Stmt(st, i, prm) Else Skip(st, i)
-            If i < st.Count AndAlso st(i)(0).Iz("ELSE") Then
+            If i < st.Count AndAlso st(i)(0).IsWord("ELSE") Then
                 i += 1
                 If ok Then Skip(st, i) Else Stmt(st, i, prm)
             End If
@@ -234,11 +234,11 @@ Public Class Session
         Dim k = st(i)(0).U
         If k = "BEGIN" AndAlso st(i).Count = 1 Then
             i += 1
-            While i < st.Count AndAlso Not (st(i).Count = 1 AndAlso st(i)(0).Iz("END")) : Skip(st, i) : End While
+            While i < st.Count AndAlso Not (st(i).Count = 1 AndAlso st(i)(0).IsWord("END")) : Skip(st, i) : End While
             i += 1
         ElseIf k = "IF" Then
             i += 1 : Skip(st, i)
-            If i < st.Count AndAlso st(i)(0).Iz("ELSE") Then i += 1 : Skip(st, i)
+            If i < st.Count AndAlso st(i)(0).IsWord("ELSE") Then i += 1 : Skip(st, i)
         ElseIf k = "WHILE" Then
             i += 1 : Skip(st, i)
         Else
@@ -270,7 +270,7 @@ Public Class Session
             Case "BEGIN" : Exec1("START TRANSACTION")
             Case "COMMIT", "ROLLBACK" : Exec1(k)
             Case "DBCC"
-                If k2 = "CHECKIDENT" AndAlso t.Count > 7 AndAlso t(5).Iz("RESEED") Then
+                If k2 = "CHECKIDENT" AndAlso t.Count > 7 AndAlso t(5).IsWord("RESEED") Then
                     Exec1("ALTER TABLE `" & If(t(3).K = "S"c, TSql.StrVal(t(3)), t(3).T) & "` AUTO_INCREMENT = " & (CLng(t(7).T) + 1))
                 End If
             Case "CREATE", "ALTER", "DROP"
@@ -287,7 +287,7 @@ Public Class Session
                     End SyncLock
                 End If
             Case "SELECT"
-                Dim ii = t.FindIndex(Function(x) x.Iz("INTO"))
+                Dim ii = t.FindIndex(Function(x) x.IsWord("INTO"))
                 If ii > 0 AndAlso ii + 1 < t.Count AndAlso t(ii + 1).T.StartsWith("#") Then Exec1("DROP TEMPORARY TABLE IF EXISTS `" & t(ii + 1).T & "`")
                 If k2.StartsWith("@") AndAlso t.Count > 2 AndAlso t(2).T = "=" Then SelAssign(t, prm) Else Run(t, prm)
             Case Else : Run(t, prm)
@@ -320,10 +320,10 @@ Public Class Session
     End Function
 
     Sub Run(t As List(Of Tok), prm As Dictionary(Of String, Object))
-        If t(0).Iz("INSERT") Then t = NoIdentity(t)
+        If t(0).IsWord("INSERT") Then t = NoIdentity(t)
         Dim sql = Tr(t, prm), k = t(0).U
-        Dim ti = t.FindIndex(Function(x) x.Iz("INTO") OrElse x.Iz("UPDATE") OrElse x.Iz("INSERT"))
-        LastTable = If(ti >= 0 AndAlso ti + 1 < t.Count, If(t(ti + 1).Iz("INTO"), If(ti + 2 < t.Count, t(ti + 2).T, ""), t(ti + 1).T), "")
+        Dim ti = t.FindIndex(Function(x) x.IsWord("INTO") OrElse x.IsWord("UPDATE") OrElse x.IsWord("INSERT"))
+        LastTable = If(ti >= 0 AndAlso ti + 1 < t.Count, If(t(ti + 1).IsWord("INTO"), If(ti + 2 < t.Count, t(ti + 2).T, ""), t(ti + 1).T), "")
         If sql.IndexOf("sysprocesses", StringComparison.OrdinalIgnoreCase) >= 0 Then RefreshProcs()
         Using c = Cmd(sql, prm), r = c.ExecuteReader()
             If r.FieldCount > 0 Then
@@ -351,9 +351,9 @@ Public Class Session
 
     ' INSERT [INTO] T VALUES/SELECT without a column list leaves out T's IDENTITY column, as on SQL Server.
     Function NoIdentity(t As List(Of Tok)) As List(Of Tok)
-        Dim n = If(t.Count > 1 AndAlso t(1).Iz("INTO"), 2, 1)
+        Dim n = If(t.Count > 1 AndAlso t(1).IsWord("INTO"), 2, 1)
         While n + 2 < t.Count AndAlso t(n + 1).T = "." : n += If(t(n + 2).T = ".", 3, 2) : End While
-        If n + 1 >= t.Count OrElse Not (t(n + 1).Iz("VALUES") OrElse t(n + 1).Iz("SELECT")) Then Return t
+        If n + 1 >= t.Count OrElse Not (t(n + 1).IsWord("VALUES") OrElse t(n + 1).IsWord("SELECT")) Then Return t
         Using c As New MySqlCommand("SELECT IF(MAX(EXTRA LIKE '%auto_increment%'), GROUP_CONCAT(IF(EXTRA LIKE '%auto_increment%', NULL, CONCAT('`', COLUMN_NAME, '`')) ORDER BY ORDINAL_POSITION), NULL) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @n", My)
             c.Parameters.AddWithValue("@n", t(n).T)
             Dim cols = TryCast(c.ExecuteScalar(), String)
@@ -372,7 +372,7 @@ Public Class Session
     ' SELECT @a = x, @b = y FROM ... : the variables get the last row's values
     Sub SelAssign(t As List(Of Tok), prm As Dictionary(Of String, Object))
         Dim vars As New List(Of String), o As New List(Of Tok) From {t(0)}, i = 1, d = 0, start = True
-        While i < t.Count AndAlso Not (d = 0 AndAlso t(i).Iz("FROM"))
+        While i < t.Count AndAlso Not (d = 0 AndAlso t(i).IsWord("FROM"))
             If start AndAlso t(i).K = "V"c AndAlso i + 1 < t.Count AndAlso t(i + 1).T = "=" Then
                 vars.Add(t(i).T) : i += 2 : start = False : Continue While
             End If
@@ -393,7 +393,7 @@ Public Class Session
 
     Sub DeclareVars(t As List(Of Tok), prm As Dictionary(Of String, Object))
         For Each it In TSql.Commas(t, 1, t.Count)
-            Dim j = If(it.Count > 1 AndAlso it(1).Iz("AS"), 2, 1), e = it.FindIndex(Function(x) x.T = "=")
+            Dim j = If(it.Count > 1 AndAlso it(1).IsWord("AS"), 2, 1), e = it.FindIndex(Function(x) x.T = "=")
             prm("#" & it(0).T) = TSql.Emit(it.GetRange(j, If(e < 0, it.Count, e) - j))
             prm(it(0).T) = DBNull.Value
             If e > 0 Then Assign(prm, it(0).T, Scalar(it.Skip(e + 1).ToList, prm))
@@ -445,8 +445,8 @@ Public Class Session
                 If Not prm.ContainsKey(x.T) Then Throw New SqlErr(137, 15, "Must declare the scalar variable """ & x.T & """.")
                 Return prm(x.T)
         End Select
-        If x.Iz("NULL") Then Return DBNull.Value
-        If x.Iz("DEFAULT") Then Return Nothing
+        If x.IsWord("NULL") Then Return DBNull.Value
+        If x.IsWord("DEFAULT") Then Return Nothing
         Return x.T
     End Function
 
@@ -462,7 +462,7 @@ Public Class Session
         End While
         Dim pos As New List(Of Object), named = NewPrm()
         For Each a In TSql.Commas(t, i, t.Count)
-            If a.Count > 0 AndAlso a(a.Count - 1).Iz("OUTPUT") OrElse a.Count > 0 AndAlso a(a.Count - 1).Iz("OUT") Then a.RemoveAt(a.Count - 1)
+            If a.Count > 0 AndAlso a(a.Count - 1).IsWord("OUTPUT") OrElse a.Count > 0 AndAlso a(a.Count - 1).IsWord("OUT") Then a.RemoveAt(a.Count - 1)
             If a.Count > 2 AndAlso a(0).K = "V"c AndAlso a(1).T = "=" Then named(a(0).T) = ArgVal(a.Skip(2).ToList, prm) Else If a.Count > 0 Then pos.Add(ArgVal(a, prm))
         Next
         CallProc(name, pos, named)
@@ -494,9 +494,9 @@ Public Class Session
         Dim items = TSql.Commas(h, 0, h.Count).Where(Function(x) x.Count > 0 AndAlso x(0).K = "V"c).ToList, np = NewPrm()
         If pos.Count > items.Count Then Throw New SqlErr(8144, 16, "Procedure or function " & name & " has too many arguments specified.")
         For k = 0 To items.Count - 1
-            Dim it = items(k), pn = it(0).T, j = If(it.Count > 1 AndAlso it(1).Iz("AS"), 2, 1), e = it.FindIndex(Function(x) x.T = "=")
+            Dim it = items(k), pn = it(0).T, j = If(it.Count > 1 AndAlso it(1).IsWord("AS"), 2, 1), e = it.FindIndex(Function(x) x.T = "=")
             Dim te = If(e < 0, it.Count, e)
-            While te > j AndAlso (it(te - 1).Iz("OUTPUT") OrElse it(te - 1).Iz("OUT") OrElse it(te - 1).Iz("READONLY")) : te -= 1 : End While
+            While te > j AndAlso (it(te - 1).IsWord("OUTPUT") OrElse it(te - 1).IsWord("OUT") OrElse it(te - 1).IsWord("READONLY")) : te -= 1 : End While
             Dim typ = TSql.Emit(it.GetRange(j, te - j)), v As Object = Nothing
             If named.ContainsKey(pn) Then
                 v = named(pn)
@@ -514,11 +514,11 @@ Public Class Session
     End Sub
 
     Sub DefineProc(t As List(Of Tok), k As String)
-        Dim i = If(t(1).Iz("OR"), 4, 2), name = t(i).T
+        Dim i = If(t(1).IsWord("OR"), 4, 2), name = t(i).T
         i += 1
         While i + 1 < t.Count AndAlso t(i).T = "." : name = t(i + 1).T : i += 2 : End While
         Dim a = i, d = 0
-        While a < t.Count AndAlso Not (d = 0 AndAlso t(a).Iz("AS"))
+        While a < t.Count AndAlso Not (d = 0 AndAlso t(a).IsWord("AS"))
             If t(a).T = "(" Then d += 1
             If t(a).T = ")" Then d -= 1
             a += 1
@@ -529,7 +529,7 @@ Public Class Session
         Using c As New MySqlCommand("SELECT COUNT(*) FROM tds_procedures WHERE name = @n", My)
             c.Parameters.AddWithValue("@n", name)
             Dim exists = Convert.ToInt32(c.ExecuteScalar()) > 0
-            If k = "CREATE" AndAlso Not t(1).Iz("OR") AndAlso exists Then Throw New SqlErr(2714, 16, "There is already an object named '" & name & "' in the database.")
+            If k = "CREATE" AndAlso Not t(1).IsWord("OR") AndAlso exists Then Throw New SqlErr(2714, 16, "There is already an object named '" & name & "' in the database.")
             If k = "ALTER" AndAlso Not exists Then Throw New SqlErr(208, 16, "Invalid object name '" & name & "'.")
         End Using
         Exec1("REPLACE INTO tds_procedures VALUES (@p0, @p1, @p2)", name, hdr, Src.Substring(t(a + 1).P))
@@ -538,7 +538,7 @@ Public Class Session
 
     Sub DropProc(t As List(Of Tok))
         Dim i = 2
-        If t.Count > 4 AndAlso t(2).Iz("IF") Then i = 4
+        If t.Count > 4 AndAlso t(2).IsWord("IF") Then i = 4
         For Each it In TSql.Commas(t, i, t.Count)
             Dim name = it(it.Count - 1).T, n = 0
             Try

@@ -12,7 +12,7 @@ Public Class Tok
     Function U() As String
         Return T.ToUpperInvariant()
     End Function
-    Function Iz(s As String) As Boolean
+    Function IsWord(s As String) As Boolean
         Return K = "W"c AndAlso String.Equals(T, s, StringComparison.OrdinalIgnoreCase)
     End Function
 End Class
@@ -177,7 +177,7 @@ Public Module TSql
         Select Case u
             Case "SELECT"
                 Return Not (pu = "UNION" OrElse pu = "ALL" OrElse pu = "EXCEPT" OrElse pu = "INTERSECT" OrElse
-                    (f = "INSERT" AndAlso Not cur.Any(Function(z) z.Iz("VALUES") OrElse z.Iz("SELECT"))))
+                    (f = "INSERT" AndAlso Not cur.Any(Function(z) z.IsWord("VALUES") OrElse z.IsWord("SELECT"))))
             Case "SET" : Return f <> "UPDATE"
             Case "IF" : Return Not (pu = "TABLE" OrElse pu = "VIEW" OrElse pu = "DATABASE" OrElse pu = "PROCEDURE" OrElse pu = "INDEX")
             Case "DROP", "ALTER" : Return f <> "ALTER"
@@ -193,42 +193,42 @@ Public Module TSql
         Next
         For i = t.Count - 2 To 0 Step -1
             If (t(i).K = "W"c OrElse t(i).K = "Q"c) AndAlso t(i).T.Equals("dbo", StringComparison.OrdinalIgnoreCase) AndAlso t(i + 1).T = "." Then t.RemoveRange(i, 2)
-            If i + 3 < t.Count AndAlso t(i).Iz("WITH") AndAlso t(i + 1).T = "(" AndAlso t(i + 2).Iz("NOLOCK") Then t.RemoveRange(i, 4)
+            If i + 3 < t.Count AndAlso t(i).IsWord("WITH") AndAlso t(i + 1).T = "(" AndAlso t(i + 2).IsWord("NOLOCK") Then t.RemoveRange(i, 4)
         Next
         For i = 0 To t.Count - 1
             If t(i).K = "S"c Then t(i) = New Tok("S"c, DateLit(t(i).T))
             If t(i).K = "W"c AndAlso t(i).T.StartsWith("#") Then t(i) = New Tok("Q"c, t(i).T)   ' #temp table
         Next
-        Dim hv = t.FindIndex(Function(z) z.Iz("HAVING")), fr = t.FindIndex(Function(z) z.Iz("FROM"))
-        If hv > 0 AndAlso fr > 0 AndAlso t(0).Iz("SELECT") Then   ' HAVING f(col): MariaDB takes the select item's alias there
+        Dim hv = t.FindIndex(Function(z) z.IsWord("HAVING")), fr = t.FindIndex(Function(z) z.IsWord("FROM"))
+        If hv > 0 AndAlso fr > 0 AndAlso t(0).IsWord("SELECT") Then   ' HAVING f(col): MariaDB takes the select item's alias there
             For Each it In Commas(t, 1, fr)
                 Dim a = it.Count - 2
-                If a < 2 OrElse Not it(a).Iz("AS") Then Continue For
+                If a < 2 OrElse Not it(a).IsWord("AS") Then Continue For
                 Dim ex = Emit(it.GetRange(0, a))
                 For j = t.Count - a To hv + 1 Step -1
                     If j + a <= t.Count AndAlso String.Equals(Emit(t.GetRange(j, a)), ex, StringComparison.OrdinalIgnoreCase) Then t.RemoveRange(j, a) : t.Insert(j, it(a + 1))
                 Next
             Next
         End If
-        Dim into = If(t.Count > 0 AndAlso t(0).Iz("SELECT"), t.FindIndex(Function(z) z.Iz("INTO")), -1)
+        Dim into = If(t.Count > 0 AndAlso t(0).IsWord("SELECT"), t.FindIndex(Function(z) z.IsWord("INTO")), -1)
         If into > 0 AndAlso into + 1 < t.Count Then   ' SELECT ... INTO x FROM -> CREATE TABLE x AS SELECT ... FROM
             Dim nm = t(into + 1)
             t.RemoveRange(into, 2)
             t.InsertRange(0, {W("CREATE"), W("TABLE"), nm, W("AS")})
         End If
-        If t.Count > 2 AndAlso t(0).Iz("CREATE") AndAlso t(1).Iz("TABLE") AndAlso t(2).T.StartsWith("#") Then t.Insert(1, W("TEMPORARY"))
+        If t.Count > 2 AndAlso t(0).IsWord("CREATE") AndAlso t(1).IsWord("TABLE") AndAlso t(2).T.StartsWith("#") Then t.Insert(1, W("TEMPORARY"))
         t = Rw(t, 0, t.Count)
-        If t.Count > 2 AndAlso t(0).Iz("CREATE") AndAlso (t(1).Iz("TABLE") OrElse t(2).Iz("TABLE")) AndAlso Not t.Any(Function(z) z.Iz("SELECT")) Then t = TableDef(t)
-        If t.Count > 1 AndAlso t(0).Iz("CREATE") Then
+        If t.Count > 2 AndAlso t(0).IsWord("CREATE") AndAlso (t(1).IsWord("TABLE") OrElse t(2).IsWord("TABLE")) AndAlso Not t.Any(Function(z) z.IsWord("SELECT")) Then t = TableDef(t)
+        If t.Count > 1 AndAlso t(0).IsWord("CREATE") Then
             For i = t.Count - 1 To 0 Step -1
-                If t(i).Iz("CLUSTERED") OrElse t(i).Iz("NONCLUSTERED") Then t.RemoveAt(i)
+                If t(i).IsWord("CLUSTERED") OrElse t(i).IsWord("NONCLUSTERED") Then t.RemoveAt(i)
             Next
         End If
-        If t.Count > 1 AndAlso t(0).Iz("DELETE") AndAlso Not t(1).Iz("FROM") Then t.Insert(1, New Tok("W"c, "FROM"))
+        If t.Count > 1 AndAlso t(0).IsWord("DELETE") AndAlso Not t(1).IsWord("FROM") Then t.Insert(1, New Tok("W"c, "FROM"))
         For i = t.Count - 2 To 1 Step -1   ' SELECT [DISTINCT] TOP n ... -> ... LIMIT n
-            If t(i).Iz("TOP") AndAlso (t(i - 1).Iz("SELECT") OrElse t(i - 1).Iz("DISTINCT")) Then
+            If t(i).IsWord("TOP") AndAlso (t(i - 1).IsWord("SELECT") OrElse t(i - 1).IsWord("DISTINCT")) Then
                 Dim c = If(t(i + 1).T = "(", Close(t, i + 1), i + 1), n = If(c > i + 1, t.GetRange(i + 2, c - i - 2), t.GetRange(i + 1, 1))
-                Dim pct = c + 1 < t.Count AndAlso t(c + 1).Iz("PERCENT")
+                Dim pct = c + 1 < t.Count AndAlso t(c + 1).IsWord("PERCENT")
                 t.RemoveRange(i, c - i + If(pct, 2, 1))
                 If pct Then Continue For
                 Dim e = i, d = 0
@@ -288,8 +288,8 @@ Public Module TSql
         If x.T = "(" Then Return If(a + 1 < b, Stry(t, a + 1, PrimEnd(t, a + 1), isStr), -1)
         If x.K = "W"c AndAlso a + 1 <= b AndAlso t(a + 1).T = "(" Then
             If StrFns.Contains(x.T) Then Return 1
-            If x.Iz("CAST") Then Return If(t.Skip(a).Take(b - a).Any(Function(z) z.Iz("CHAR")), 1, 0)
-            If x.Iz("IFNULL") OrElse x.Iz("COALESCE") OrElse x.Iz("NULLIF") Then Return If(a + 2 < b, Stry(t, a + 2, PrimEnd(t, a + 2), isStr), -1)
+            If x.IsWord("CAST") Then Return If(t.Skip(a).Take(b - a).Any(Function(z) z.IsWord("CHAR")), 1, 0)
+            If x.IsWord("IFNULL") OrElse x.IsWord("COALESCE") OrElse x.IsWord("NULLIF") Then Return If(a + 2 < b, Stry(t, a + 2, PrimEnd(t, a + 2), isStr), -1)
             Return If(NumFns.Contains(x.T), 0, -1)
         End If
         Return isStr(t(b))
@@ -354,7 +354,7 @@ Public Module TSql
             Case "DATEDIFF" : Return CallF("TIMESTAMPDIFF", New List(Of List(Of Tok)) From {L(Unit(ar(0))), ar(1), ar(2)})
             Case "DATEPART" : Return CallF("EXTRACT", New List(Of List(Of Tok)) From {L(Unit(ar(0)), W("FROM")).Concat(ar(1)).ToList})
             Case "CAST"
-                Dim a0 = ar(0), k = a0.FindLastIndex(Function(z) z.Iz("AS"))
+                Dim a0 = ar(0), k = a0.FindLastIndex(Function(z) z.IsWord("AS"))
                 If k > 0 Then ar(0) = a0.Take(k + 1).Concat(CastType(a0.Skip(k + 1).ToList)).ToList
                 Return CallF("CAST", ar)
             Case "CONVERT"
@@ -412,7 +412,7 @@ Public Module TSql
 
     ' Column type of CREATE TABLE / ALTER TABLE
     Public Function ColType(t As List(Of Tok)) As List(Of Tok)
-        Dim n = If(t.Count > 2 AndAlso t(1).T = "(", t(2), Nothing), mx = n IsNot Nothing AndAlso n.Iz("MAX")
+        Dim n = If(t.Count > 2 AndAlso t(1).T = "(", t(2), Nothing), mx = n IsNot Nothing AndAlso n.IsWord("MAX")
         Select Case t(0).U
             Case "CHAR", "NCHAR"
                 Dim len = If(n Is Nothing, 1, CInt(n.T))
@@ -466,20 +466,20 @@ Public Module TSql
         Dim r As New List(Of Tok)
         While j < el.Count
             Dim x = el(j)
-            If x.Iz("IDENTITY") Then
+            If x.IsWord("IDENTITY") Then
                 r.Add(W("AUTO_INCREMENT")) : r.Add(W("UNIQUE"))
                 j = If(j + 1 < el.Count AndAlso el(j + 1).T = "(", Close(el, j + 1) + 1, j + 1)
-            ElseIf x.Iz("COLLATE") Then
+            ElseIf x.IsWord("COLLATE") Then
                 j += 2
-            ElseIf x.Iz("ROWGUIDCOL") OrElse x.Iz("CLUSTERED") OrElse x.Iz("NONCLUSTERED") Then
+            ElseIf x.IsWord("ROWGUIDCOL") OrElse x.IsWord("CLUSTERED") OrElse x.IsWord("NONCLUSTERED") Then
                 j += 1
-            ElseIf x.Iz("WITH") AndAlso j + 1 < el.Count AndAlso el(j + 1).T = "(" Then
+            ElseIf x.IsWord("WITH") AndAlso j + 1 < el.Count AndAlso el(j + 1).T = "(" Then
                 j = Close(el, j + 1) + 1
-            ElseIf x.Iz("ON") AndAlso j + 1 < el.Count AndAlso el(j + 1).T.Equals("PRIMARY", StringComparison.OrdinalIgnoreCase) Then
+            ElseIf x.IsWord("ON") AndAlso j + 1 < el.Count AndAlso el(j + 1).T.Equals("PRIMARY", StringComparison.OrdinalIgnoreCase) Then
                 j += 2
-            ElseIf x.Iz("CONSTRAINT") AndAlso j + 2 < el.Count AndAlso el(j + 2).Iz("DEFAULT") Then
+            ElseIf x.IsWord("CONSTRAINT") AndAlso j + 2 < el.Count AndAlso el(j + 2).IsWord("DEFAULT") Then
                 j += 2
-            ElseIf x.Iz("NOT") AndAlso j + 2 < el.Count AndAlso el(j + 1).Iz("FOR") Then
+            ElseIf x.IsWord("NOT") AndAlso j + 2 < el.Count AndAlso el(j + 1).IsWord("FOR") Then
                 j += 3
             Else
                 r.Add(x) : j += 1
