@@ -675,11 +675,11 @@ Public Class Session
     ' ---- errors as SQL Server numbers them ----
     Function ToErr(ex As Exception) As SqlErr
         If TypeOf ex Is SqlErr Then Return CType(ex, SqlErr)
-        Dim me2 = TryCast(ex, MySqlException)
-        If me2 Is Nothing Then Return New SqlErr(50000, 16, ex.Message)
-        Dim m = me2.Message, q = Regex.Matches(m, "'([^']*)'").Cast(Of Match).Select(Function(x) x.Groups(1).Value).ToList
+        Dim mariaEx = TryCast(ex, MySqlException)
+        If mariaEx Is Nothing Then Return New SqlErr(50000, 16, ex.Message)
+        Dim m = mariaEx.Message, q = Regex.Matches(m, "'([^']*)'").Cast(Of Match).Select(Function(x) x.Groups(1).Value).ToList
         Dim q1 = If(q.Count > 0, q(0), ""), a1 = q1.Substring(q1.LastIndexOf("."c) + 1), tb = LastTable
-        Select Case me2.Number
+        Select Case mariaEx.Number
             Case 1146 : Return New SqlErr(208, 16, "Invalid object name '" & a1 & "'.")
             Case 1054 : Return New SqlErr(207, 16, "Invalid column name '" & a1 & "'.")
             Case 1062
