@@ -28,7 +28,7 @@ Module Main
         s.Exec1("CREATE DATABASE IF NOT EXISTS master CHARACTER SET latin1 COLLATE latin1_general_ci")
         s.Exec1("CREATE TABLE IF NOT EXISTS master.tds_files (name varchar(128) PRIMARY KEY, datafile varchar(1000), logfile varchar(1000))")
         If run Then Return RunScript(s, a(1), a(2))
-        s.My.Dispose()
+        s.Conn.Dispose()
         Dim l As New Sockets.TcpListener(IPAddress.Loopback, CInt(a(0)))
         l.Start()
         Console.WriteLine("SQL Server stand-in listening on 127.0.0.1," & a(0) & " (MariaDB back end, data folder " & DataDir & ")")

@@ -8,7 +8,7 @@ Imports MySqlConnector
 
 Public Class Session
     Public Spid As Integer, LoginName As String = "sa", Host As String = "", App As String = "", Db As String = "master"
-    Public My As MySqlConnection, W As New TdsWriter, LastErr As String
+    Public Conn As MySqlConnection, W As New TdsWriter, LastErr As String
     Dim S As Stream, Src As String, Ret As Boolean, RowCnt As Long, LastTable As String = "", LoginDb As String = "master"
     Shared ReadOnly Inv As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
 
@@ -28,7 +28,7 @@ Public Class Session
             Do
                 d = ReadMsg(typ, st)
                 If d Is Nothing Then Exit Do
-                If (st And 8) <> 0 AndAlso Db <> LoginDb Then My.ChangeDatabase(LoginDb) : Db = LoginDb   ' pooled connection reused
+                If (st And 8) <> 0 AndAlso Db <> LoginDb Then Conn.ChangeDatabase(LoginDb) : Db = LoginDb   ' pooled connection reused
                 Select Case typ
                     Case 1
                         Dim h = BitConverter.ToInt32(d, 0)
@@ -46,7 +46,7 @@ Public Class Session
             SyncLock Sessions
                 Sessions.Remove(Spid)
             End SyncLock
-            If My IsNot Nothing Then My.Dispose()
+            If Conn IsNot Nothing Then Conn.Dispose()
             c.Close()
         End Try
     End Sub
@@ -92,7 +92,7 @@ Public Class Session
             W.Done(2, 0, 0) : W.Finish() : W.Send(S)
             Return False
         End If
-        My.ChangeDatabase(real) : Db = real : LoginDb = real
+        Conn.ChangeDatabase(real) : Db = real : LoginDb = real
         W.Env(1, real, "master")
         W.Tok(&HE3, Sub(w)
                         w.U8(7) : w.U8(5) : w.Raw(TdsWriter.Coll) : w.U8(0)
@@ -109,13 +109,13 @@ Public Class Session
     End Function
 
     Public Sub Connect(dbName As String)
-        My = New MySqlConnection(CnStr & If(dbName = "", "", ";Database=" & dbName))
-        My.Open()
+        Conn = New MySqlConnection(CnStr & If(dbName = "", "", ";Database=" & dbName))
+        Conn.Open()
         Exec1("SET SESSION sql_mode='" & SqlMode & "'")
     End Sub
 
     Function ResolveDb(name As String) As String
-        Using c As New MySqlCommand("SELECT SCHEMA_NAME FROM information_schema.SCHEMATA WHERE SCHEMA_NAME = @n", My)
+        Using c As New MySqlCommand("SELECT SCHEMA_NAME FROM information_schema.SCHEMATA WHERE SCHEMA_NAME = @n", Conn)
             c.Parameters.AddWithValue("@n", name)
             Return TryCast(c.ExecuteScalar(), String)
         End Using
@@ -127,7 +127,7 @@ Public Class Session
             Dim h As Dictionary(Of String, Boolean) = Nothing
             If StrColCache.TryGetValue(Db, h) Then Return h
             h = New Dictionary(Of String, Boolean)(StringComparer.OrdinalIgnoreCase)
-            Using c As New MySqlCommand("SELECT COLUMN_NAME, MAX(DATA_TYPE IN ('char','varchar','text','tinytext','mediumtext','longtext')) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() GROUP BY COLUMN_NAME", My), r = c.ExecuteReader()
+            Using c As New MySqlCommand("SELECT COLUMN_NAME, MAX(DATA_TYPE IN ('char','varchar','text','tinytext','mediumtext','longtext')) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() GROUP BY COLUMN_NAME", Conn), r = c.ExecuteReader()
                 While r.Read() : h(r.GetString(0)) = Convert.ToInt32(r.GetValue(1)) = 1 : End While
             End Using
             StrColCache(Db) = h
@@ -136,14 +136,14 @@ Public Class Session
     End Function
 
     Function Exec1(sql As String, ParamArray p() As Object) As Integer
-        Using c As New MySqlCommand(sql, My) With {.CommandTimeout = 0}
+        Using c As New MySqlCommand(sql, Conn) With {.CommandTimeout = 0}
             For k = 0 To p.Length - 1 : c.Parameters.AddWithValue("@p" & k, If(p(k), DBNull.Value)) : Next
             Return c.ExecuteNonQuery()
         End Using
     End Function
 
     Function Cmd(sql As String, prm As Dictionary(Of String, Object)) As MySqlCommand
-        Dim c As New MySqlCommand(sql, My) With {.CommandTimeout = 0}
+        Dim c As New MySqlCommand(sql, Conn) With {.CommandTimeout = 0}
         For Each kv In prm
             If kv.Key.StartsWith("@") AndAlso sql.IndexOf(kv.Key, StringComparison.OrdinalIgnoreCase) >= 0 Then c.Parameters.AddWithValue(kv.Key, If(TypeOf kv.Value Is String, TSql.DateLit(CStr(kv.Value)), If(kv.Value, DBNull.Value)))
         Next
@@ -354,7 +354,7 @@ Public Class Session
         Dim n = If(t.Count > 1 AndAlso t(1).IsWord("INTO"), 2, 1)
         While n + 2 < t.Count AndAlso t(n + 1).T = "." : n += If(t(n + 2).T = ".", 3, 2) : End While
         If n + 1 >= t.Count OrElse Not (t(n + 1).IsWord("VALUES") OrElse t(n + 1).IsWord("SELECT")) Then Return t
-        Using c As New MySqlCommand("SELECT IF(MAX(EXTRA LIKE '%auto_increment%'), GROUP_CONCAT(IF(EXTRA LIKE '%auto_increment%', NULL, CONCAT('`', COLUMN_NAME, '`')) ORDER BY ORDINAL_POSITION), NULL) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @n", My)
+        Using c As New MySqlCommand("SELECT IF(MAX(EXTRA LIKE '%auto_increment%'), GROUP_CONCAT(IF(EXTRA LIKE '%auto_increment%', NULL, CONCAT('`', COLUMN_NAME, '`')) ORDER BY ORDINAL_POSITION), NULL) FROM information_schema.COLUMNS WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = @n", Conn)
             c.Parameters.AddWithValue("@n", t(n).T)
             Dim cols = TryCast(c.ExecuteScalar(), String)
             If cols IsNot Nothing Then t = t.ToList : t.InsertRange(n + 1, TSql.Tokenize("(" & cols & ")"))
@@ -480,7 +480,7 @@ Public Class Session
         End Select
         Dim hdr As String = Nothing, text As String = Nothing
         Try
-            Using c As New MySqlCommand("SELECT header, body FROM tds_procedures WHERE name = @n", My)
+            Using c As New MySqlCommand("SELECT header, body FROM tds_procedures WHERE name = @n", Conn)
                 c.Parameters.AddWithValue("@n", name)
                 Using r = c.ExecuteReader()
                     If r.Read() Then hdr = r.GetString(0) : text = r.GetString(1)
@@ -526,7 +526,7 @@ Public Class Session
         If a + 1 >= t.Count Then Throw New SqlErr(102, 15, "Incorrect syntax near '" & name & "'.")
         Dim hdr = If(a > i, Src.Substring(t(i).P, t(a - 1).E - t(i).P), "")
         Exec1("CREATE TABLE IF NOT EXISTS tds_procedures (name varchar(128) CHARACTER SET utf8mb4 PRIMARY KEY, header text CHARACTER SET utf8mb4, body longtext CHARACTER SET utf8mb4)")
-        Using c As New MySqlCommand("SELECT COUNT(*) FROM tds_procedures WHERE name = @n", My)
+        Using c As New MySqlCommand("SELECT COUNT(*) FROM tds_procedures WHERE name = @n", Conn)
             c.Parameters.AddWithValue("@n", name)
             Dim exists = Convert.ToInt32(c.ExecuteScalar()) > 0
             If k = "CREATE" AndAlso Not t(1).IsWord("OR") AndAlso exists Then Throw New SqlErr(2714, 16, "There is already an object named '" & name & "' in the database.")
@@ -554,7 +554,7 @@ Public Class Session
     Sub UseDb(name As String)
         Dim real = ResolveDb(name)
         If real Is Nothing Then Throw New SqlErr(911, 16, "Database '" & name & "' does not exist. Make sure that the name is entered correctly.")
-        My.ChangeDatabase(real)
+        Conn.ChangeDatabase(real)
         Dim old = Db
         Db = real
         W.Env(1, real, old)
@@ -589,7 +589,7 @@ Public Class Session
 
     ' Data and log file of a database: those it was attached from, else <data folder>/<db>_Data.MDF and _Log.LDF
     Function Files(real As String) As String()
-        Using c As New MySqlCommand("SELECT datafile, logfile FROM master.tds_files WHERE name = @n", My)
+        Using c As New MySqlCommand("SELECT datafile, logfile FROM master.tds_files WHERE name = @n", Conn)
             c.Parameters.AddWithValue("@n", real)
             Using r = c.ExecuteReader()
                 If r.Read() Then Return {r.GetString(0), r.GetString(1)}
