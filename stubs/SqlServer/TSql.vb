@@ -249,7 +249,7 @@ Public Module TSql
                 If t(p).T <> "+" Then Continue For
                 Dim l = PrimStart(t, p - 1), r = PrimEnd(t, p + 1)
                 If l < 0 OrElse r < 0 Then Continue For
-                Dim sl = Stry(t, l, p - 1, isStr), sr = Stry(t, p + 1, r, isStr)
+                Dim sl = StrKind(t, l, p - 1, isStr), sr = StrKind(t, p + 1, r, isStr)
                 If Math.Max(sl, sr) < 1 OrElse Math.Min(sl, sr) = 0 Then Continue For
                 Dim c As New List(Of Tok) From {New Tok("W"c, "CONCAT"), New Tok("P"c, "(")}
                 c.AddRange(t.GetRange(l, p - l)) : c.Add(New Tok("P"c, ",")) : c.AddRange(t.GetRange(p + 1, r - p)) : c.Add(New Tok("P"c, ")"))
@@ -281,15 +281,15 @@ Public Module TSql
     End Function
 
     ' 1 string, 0 other type, -1 unknown
-    Function Stry(t As List(Of Tok), a As Integer, b As Integer, isStr As Func(Of Tok, Integer)) As Integer
+    Function StrKind(t As List(Of Tok), a As Integer, b As Integer, isStr As Func(Of Tok, Integer)) As Integer
         Dim x = t(a)
         If x.K = "S"c Then Return 1
         If x.K = "N"c Then Return 0
-        If x.T = "(" Then Return If(a + 1 < b, Stry(t, a + 1, PrimEnd(t, a + 1), isStr), -1)
+        If x.T = "(" Then Return If(a + 1 < b, StrKind(t, a + 1, PrimEnd(t, a + 1), isStr), -1)
         If x.K = "W"c AndAlso a + 1 <= b AndAlso t(a + 1).T = "(" Then
             If StrFns.Contains(x.T) Then Return 1
             If x.IsWord("CAST") Then Return If(t.Skip(a).Take(b - a).Any(Function(z) z.IsWord("CHAR")), 1, 0)
-            If x.IsWord("IFNULL") OrElse x.IsWord("COALESCE") OrElse x.IsWord("NULLIF") Then Return If(a + 2 < b, Stry(t, a + 2, PrimEnd(t, a + 2), isStr), -1)
+            If x.IsWord("IFNULL") OrElse x.IsWord("COALESCE") OrElse x.IsWord("NULLIF") Then Return If(a + 2 < b, StrKind(t, a + 2, PrimEnd(t, a + 2), isStr), -1)
             Return If(NumFns.Contains(x.T), 0, -1)
         End If
         Return isStr(t(b))
