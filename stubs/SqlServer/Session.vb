@@ -294,7 +294,7 @@ Public Class Session
         End Select
     End Sub
 
-    Function Pre(t As List(Of Tok)) As List(Of Tok)
+    Function ReplaceSysVars(t As List(Of Tok)) As List(Of Tok)
         Dim r As New List(Of Tok)
         For Each x In t
             If x.K = "V"c AndAlso x.T.StartsWith("@@") Then
@@ -312,7 +312,7 @@ Public Class Session
 
     Function Tr(t As List(Of Tok), prm As Dictionary(Of String, Object)) As String
         Dim ck = ColKinds()
-        Return TSql.Translate(Pre(t), Function(x)
+        Return TSql.Translate(ReplaceSysVars(t), Function(x)
                                           If x.K = "V"c AndAlso prm.ContainsKey("#" & x.T) Then Return If(Regex.IsMatch(CStr(prm("#" & x.T)), "char|text|sysname", RegexOptions.IgnoreCase), 1, 0)
                                           If x.K = "V"c Then Return If(Not prm.ContainsKey(x.T) OrElse IsDBNull(prm(x.T)), -1, If(TypeOf prm(x.T) Is String, 1, 0))
                                           Return If(ck.ContainsKey(x.T), If(ck(x.T), 1, 0), -1)
