@@ -35,7 +35,7 @@ Public Class frmCnt_AltaSatBan
 
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_AltaSatBan_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo()
         modClaveCat = ""
@@ -45,7 +45,7 @@ Public Class frmCnt_AltaSatBan
         Call ActivarInactivar_campos(False)
         txtCve.Focus()
     End Sub
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCnt_AltaSatBan_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Call Inicializar_camposTxt()
         txtCve.Focus()
     End Sub

@@ -77,7 +77,7 @@ Public Class frmAnf_AltaCtas2
     End Sub
 
 #Region " Inicio - Form_load"
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAnf_AltaCtas2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
@@ -97,7 +97,7 @@ Public Class frmAnf_AltaCtas2
 
 #Region " Fin - Form_closed"
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmAnf_AltaCtas2_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         lblCve.Focus()
     End Sub

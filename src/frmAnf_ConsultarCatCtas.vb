@@ -48,7 +48,7 @@ Public Class frmAnf_ConsultarCatCtas
 
 #End Region
 
-    Private Sub frmCnt_ConsultaCuentas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAnf_ConsultarCatCtas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 

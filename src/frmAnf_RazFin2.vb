@@ -95,7 +95,7 @@ Public Class frmAnf_RazFin2
     '--------------------------------------------------------------------------------
     'LO QUE SUCEDE EN LA FORMA
     '--------------------------------------------------------------------------------
-    Private Sub frmAnf_Info_01_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAnf_RazFin2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo
 

@@ -6,7 +6,7 @@ Namespace TeldeLio
 Partial Public Class frmCnt_AltaPresup
     Inherits System.Windows.Forms.Form
 #Region "Load y Closed"
-    Private Sub frmCnt_AltaCtaContab_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_AltaPresup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call claExhibeLogo.clase_ExhibeLogo()
         strPF = Environment.GetEnvironmentVariable("processor_architecture")
         ' A 64-bit process picks the x86 Program Files folder. strPF is later the prefix of the
@@ -54,7 +54,7 @@ Partial Public Class frmCnt_AltaPresup
         txtCc1.Focus()
     End Sub
 
-    Private Sub frmCnt_AltaCtaContab_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub frmCnt_AltaPresup_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
         Call Inicializar_camposTxt()
         txtCc1.Focus()
     End Sub

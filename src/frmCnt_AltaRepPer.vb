@@ -37,7 +37,7 @@ Public Class frmCnt_AltaRepPer
 
     Dim claRegSeg As New claseRegistraSeguridad  'Crea clase de Registro de seguridad
 
-    Private Sub frmCnt_AltaTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_AltaRepPer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()    'Despliega logo
         PicLogo.Image = claExhibeLogo.clase_imgLogo

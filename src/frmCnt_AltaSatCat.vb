@@ -43,7 +43,7 @@ Public Class frmCnt_AltaSatCat
     '*******************************************************************************************************************
     'Exhibe imagen
     '*******************************************************************************************************************
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_AltaSatCat_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '-------------------------------------
         'Inicia exhibicion del logo de la empresa
@@ -66,7 +66,7 @@ Public Class frmCnt_AltaSatCat
 
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCnt_AltaSatCat_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
         'Limpia variables
         Inicializar_camposTxt()

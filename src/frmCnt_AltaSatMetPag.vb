@@ -53,7 +53,7 @@ Partial Public Class frmCnt_AltaSatMetPag
     ''' selection. Msg_Error must run before ValidaDesc reads MsgErr(0). Editing fields stay
     ''' disabled until a key is entered.
     ''' </summary>
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_AltaSatMetPag_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         '----------------------------------------------------------------------
@@ -67,7 +67,7 @@ Partial Public Class frmCnt_AltaSatMetPag
         ActivarInactivar_campos(False)                      'Inactiva los campos necesarios del formulario
         txtCve.Focus()
     End Sub
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCnt_AltaSatMetPag_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()                             'Inicializa los campos del formulario de captura
         txtCve.Focus()
     End Sub

@@ -38,7 +38,7 @@ Public Class frmCnt_AltaSatMon
 
     End Sub
 
-    Private Sub frmPru_AltaGrupo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_AltaSatMon_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
@@ -49,7 +49,7 @@ Public Class frmCnt_AltaSatMon
         Call ActivarInactivar_campos(False)
         Me.txtCve.Focus()
     End Sub
-    Private Sub frmPru_AltaGrupo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCnt_AltaSatMon_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         Me.txtCve.Focus()
     End Sub

@@ -64,7 +64,7 @@ Public Class frmCnt_BalAnual
     Private ZipForge As New ComponentAce.Compression.ZipForge.ZipForge
     Private claRegSeg As New claseRegistraSeguridad()
 
-    Private Sub frmCnt_RelAuxUno_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_BalAnual_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClaveCnt = "" : strCuenta = ""
@@ -109,7 +109,7 @@ Public Class frmCnt_BalAnual
         grdCta.Focus()
     End Sub
 
-    Private Sub frmCnt_RelAuxTodo2_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCnt_BalAnual_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Me.Close()
     End Sub
 

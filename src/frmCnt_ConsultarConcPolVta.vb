@@ -31,7 +31,7 @@ Partial Public Class frmCnt_ConsultarConcPolVta
     Dim bLoad As Boolean = True
     Dim intI As Integer
 
-    Private Sub frmCnt_ConsultaConc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ConsultarConcPolVta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Exhibe logo
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo

@@ -29,7 +29,7 @@ Public Class frmCnt_ConsultarCtasDiot
     Dim dr2 As DataRow
     Dim intI As Int32
 
-    Private Sub frmCnt_ConsultarCatCtaDesMay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ConsultarCtasDiot_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Exhibe logo de la empresa
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo

@@ -49,7 +49,7 @@ Public Class frmCnt_ConsultarFolFisNom
     ''' Load order matters. The folders must exist before Iniciar_Forma lists them, because GetFiles
     ''' throws on a missing folder. The archive step also needs the grid already loaded.
     ''' </summary>
-    Private Sub frmCnt_ConsultarFolFis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ConsultarFolFisNom_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Either branch gives the 32-bit Program Files folder. In a 32-bit process on 64-bit
         ' Windows the variable reads x86, and programfiles already points to the (x86) folder. The
         ' notepad path of the utilities is built from it.

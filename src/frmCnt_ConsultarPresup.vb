@@ -86,7 +86,7 @@ Public Class frmCnt_ConsultarPresup
     Dim bLoad As Boolean = True
     Dim Respuesta
 
-    Private Sub frmCnt_ConsultaCuentas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ConsultarPresup_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'Inicia clase
         claExhibeLogo.clase_ExhibeLogo()

@@ -90,7 +90,7 @@ Public Class frmCnt_ConsultarPresupAnual
     Dim bLoad As Boolean = True
     Dim Respuesta As Object
 
-    Private Sub frmCnt_ConsultaCuentas_Load(ByVal sender As Object, _
+    Private Sub frmCnt_ConsultarPresupAnual_Load(ByVal sender As Object, _
         ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()

@@ -170,7 +170,7 @@ Public Class frmCnt_CrearRepPer
     Dim intAut As Integer
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmCnt_CrearEdoResC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_CrearRepPer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 

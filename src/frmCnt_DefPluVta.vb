@@ -31,7 +31,7 @@ Public Class frmCnt_DefPluVta
     Dim intI, intJ As Integer
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmCnt_AltaTipo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_DefPluVta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
@@ -44,7 +44,7 @@ Public Class frmCnt_DefPluVta
         txtNum.Focus()
     End Sub
 
-    Private Sub frmCnt_AltaTipo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCnt_DefPluVta_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Inicializar_camposTxt()
         txtNum.Focus()
     End Sub

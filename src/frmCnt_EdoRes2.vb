@@ -143,7 +143,7 @@ Partial Public Class frmCnt_EdoRes2
     Private decFac As Decimal
     Private Respuesta As Object
     'Parametros
-    Private Sub frmCnt_EdoRes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_EdoRes2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modCtaContab = ""

@@ -92,7 +92,7 @@ Public Class frmCnt_EdoResAnu2
         'Add any initialization after the InitializeComponent() call
     End Sub
 
-    Private Sub frmCnt_EdoRes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_EdoResAnu2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Primeramente for3 la imagen dentro del Pictu3 para poder visualizarla ya que si se visuali3 directamente en el form
         'Al querer recorrer los controles con un loop for automáticamente te marca un error ya que como es imagen
         'cargada automáticamente empieza a tener problemas y no puedes reco3er los controles solo accesando uno por uno

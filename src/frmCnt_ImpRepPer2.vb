@@ -129,7 +129,7 @@ Public Class frmCnt_ImpRepPer2
     Private strNomMesA As String
     Private strAnoA As String
 
-    Private Sub frmCnt_ConsultaRepPer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ImpRepPer2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' **** Fijar el Logo en la barra diagonal  ******************************
         ' *************************************************************************

@@ -137,7 +137,7 @@ Partial Public Class frmCnt_IntCom
     Dim decSub As Decimal
     Dim intAlm As Integer
 
-    Private Sub frmCnt_ManCarVta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_IntCom_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         Call Msg_Error()

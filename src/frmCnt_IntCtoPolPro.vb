@@ -96,7 +96,7 @@ Public Class frmCnt_IntCtoPolPro
 
     End Sub
 
-    Private Sub frmCnt_ManCarVta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_IntCtoPolPro_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         Msg_Error()

@@ -7,7 +7,7 @@ Namespace TeldeLio
 Partial Public Class frmCnt_IntVta
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmCnt_ManCarVta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_IntVta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '-- Exhibe logo
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo

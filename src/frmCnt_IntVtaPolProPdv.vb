@@ -181,7 +181,7 @@ Public Class frmCnt_IntVtaPolProPdv
         'Add any initialization after the InitializeComponent() call
     End Sub
 
-    Private Sub frmCnt_ManCarVta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_IntVtaPolProPdv_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim E1 As Exception
 
         claExhibeLogo.clase_ExhibeLogo()

@@ -78,7 +78,7 @@ Partial Public Class frmCnt_LibroMayor
     Dim bLoad As Boolean = True
     Dim Respuesta As Object
 
-    Private Sub frmCnt_BalCom_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_LibroMayor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cursor.Current = Cursors.WaitCursor
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo

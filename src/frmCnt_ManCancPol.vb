@@ -51,7 +51,7 @@ Public Class frmCnt_ManCancPol
     Dim bLoad As Boolean = True
     Dim intMes As Integer
 
-    Private Sub frmCnt_BorPol_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ManCancPol_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         Me.PicLogo.Image = claExhibeLogo.clase_imgLogo
         modClavePol = ""

@@ -87,7 +87,7 @@ Public Class frmCnt_ManCtaAju2
     'Clase para accesar a seguridad de usuarios
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmCnt_ManCtaIva_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ManCtaAju2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo

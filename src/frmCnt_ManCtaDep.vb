@@ -101,7 +101,7 @@ Public Class frmCnt_ManCtaDep
         InitializeComponent()
     End Sub
 
-    Private Sub frmCnt_ManCtaIva_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ManCtaDep_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 

@@ -92,7 +92,7 @@ Public Class frmCnt_ManCtaDiot
     Dim strTip As String
     Dim claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmCnt_ManCtaIva_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ManCtaDiot_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 

@@ -93,7 +93,7 @@ Public Class frmCnt_ManCtaRes2
     Dim claRegSeg As New claseRegistraSeguridad
 #End Region
 
-    Private Sub frmCnt_ManCtaIva_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ManCtaRes2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modCtaContab = ""

@@ -179,7 +179,7 @@ Public Class frmCnt_ManPolSalIni
 
     End Sub
 
-    Private Sub frmCnt_CierreAnual_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ManPolSalIni_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Carga_ParametrosImagenes()
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo

@@ -229,7 +229,7 @@ Partial Public Class frmCnt_ManRevisar
 #Region "Variables de Form"
 
 
-    Private Sub frmCnt_MenuPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_ManRevisar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Variables para obtener directorios del API de Windows
 
         strSqlServer = Mid(CurDir(), 1, 2) & "\NorteDocs\SqlServer.txt"
@@ -268,7 +268,7 @@ Partial Public Class frmCnt_ManRevisar
 
 #End Region
 
-    Private Sub frmCnt_MenuPrincipal_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmCnt_ManRevisar_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
     End Sub
 

@@ -129,7 +129,7 @@ Partial Public Class frmCnt_RelAuxTodo2
         InitializeComponent()
     End Sub
 
-    Private Sub frmCnt_RelAuxUno_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_RelAuxTodo2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo

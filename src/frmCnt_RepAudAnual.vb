@@ -184,7 +184,7 @@ Public Class frmCnt_RepAudAnual
     Private BolAnoActual As Boolean
     Private claRegSeg As New claseRegistraSeguridad
 
-    Private Sub frmCnt_EdoRes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_RepAudAnual_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 

@@ -213,7 +213,7 @@ Public Class frmCnt_RepCompAnual
     ''' bLoad stays True until the end of Load, so the change handlers fired while the combos are
     ''' set here do not reload the grid.
     ''' </summary>
-    Private Sub frmCnt_EdoRes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_RepCompAnual_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
         modCtaContab = ""

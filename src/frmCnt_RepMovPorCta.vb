@@ -50,7 +50,7 @@ Public Class frmCnt_RepMovPorCta
     Dim Respuesta As Object
     Dim bolFil As Boolean
 
-    Private Sub frmCnt_DiarioGrl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_RepMovPorCta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Cursor.Current = Cursors.WaitCursor
 
         claExhibeLogo.clase_ExhibeLogo()

@@ -36,7 +36,7 @@ Public Class frmCnt_Tc
 
     Private bolErrorNum As Boolean
 
-    Private Sub frmCnt_MesAud_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCnt_Tc_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         claExhibeLogo.clase_ExhibeLogo()
         PicLogo.Image = claExhibeLogo.clase_imgLogo
 
