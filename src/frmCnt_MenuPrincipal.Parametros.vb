@@ -566,18 +566,18 @@ Partial Public Class frmCnt_MenuPrincipal
 
 
 
-        Dim ZZZsrcBmp As New Bitmap(PicLogoF.Image)
-        Dim zzzdestPoints() As Point
+        Dim srcBmp As New Bitmap(PicLogoF.Image)
+        Dim destPoints() As Point
 
         Dim destWid As Single
         Dim destHt As Single
-        Dim ZZZhalfWid As Single
-        Dim ZZZhalfHt As Single
+        Dim halfWid As Single
+        Dim halfHt As Single
 
-        destWid = ZZZsrcBmp.Width
-        destHt = ZZZsrcBmp.Height
+        destWid = srcBmp.Width
+        destHt = srcBmp.Height
 
-        zzzdestPoints = New Point() {New Point(0, 0), _
+        destPoints = New Point() {New Point(0, 0), _
             New Point(CInt(destWid), 0), _
             New Point(0, CInt(destHt)), _
             New Point(CInt(destWid), _
@@ -586,58 +586,58 @@ Partial Public Class frmCnt_MenuPrincipal
         Dim xx_i As Long
 
         ' Translate so the center of the image is at the origin.
-        ZZZhalfWid = destWid / 2
-        ZZZhalfHt = destHt / 2
+        halfWid = destWid / 2
+        halfHt = destHt / 2
         For xx_i = 0 To 3
-            zzzdestPoints(xx_i).X = zzzdestPoints(xx_i).X - ZZZhalfWid
-            zzzdestPoints(xx_i).Y = zzzdestPoints(xx_i).Y - ZZZhalfHt
+            destPoints(xx_i).X = destPoints(xx_i).X - halfWid
+            destPoints(xx_i).Y = destPoints(xx_i).Y - halfHt
         Next xx_i
 
         ' Rotate.
-        Dim ZZZtheta As Single
-        Dim ZZZsinTheta As Single
-        Dim ZZZcosTheta As Single
+        Dim theta As Single
+        Dim sinTheta As Single
+        Dim cosTheta As Single
         Dim X As Single
         Dim Y As Single
 
-        ZZZtheta = (Single.Parse(strRota) * Math.PI / 180)
-        ZZZsinTheta = CSng(Math.Sin(ZZZtheta))
-        ZZZcosTheta = CSng(Math.Cos(ZZZtheta))
+        theta = (Single.Parse(strRota) * Math.PI / 180)
+        sinTheta = CSng(Math.Sin(theta))
+        cosTheta = CSng(Math.Cos(theta))
 
         For xx_i = 0 To 3
-            X = CSng(zzzdestPoints(xx_i).X)
-            Y = CSng(zzzdestPoints(xx_i).Y)
+            X = CSng(destPoints(xx_i).X)
+            Y = CSng(destPoints(xx_i).Y)
             ' The angle grows by one degree per tick. The first tick uses the starting value of
             ' intIr.
-            zzzdestPoints(xx_i).X = CInt(X * ZZZcosTheta + Y * ZZZsinTheta)
-            zzzdestPoints(xx_i).Y = CInt(-X * ZZZsinTheta + Y * ZZZcosTheta)
+            destPoints(xx_i).X = CInt(X * cosTheta + Y * sinTheta)
+            destPoints(xx_i).Y = CInt(-X * sinTheta + Y * cosTheta)
         Next xx_i
 
         ' Translate so X >= 0 and Y >= 0 for all corners.
-        Dim ZZZxmin, ZZZymin As Single
-        ZZZxmin = zzzdestPoints(0).X
-        ZZZymin = zzzdestPoints(0).Y
+        Dim xmin, ymin As Single
+        xmin = destPoints(0).X
+        ymin = destPoints(0).Y
         For xx_i = 1 To 3
-            If ZZZxmin > zzzdestPoints(xx_i).X Then _
-                ZZZxmin = zzzdestPoints(xx_i).X
-            If ZZZymin > zzzdestPoints(xx_i).Y Then _
-                ZZZymin = zzzdestPoints(xx_i).Y
+            If xmin > destPoints(xx_i).X Then _
+                xmin = destPoints(xx_i).X
+            If ymin > destPoints(xx_i).Y Then _
+                ymin = destPoints(xx_i).Y
         Next xx_i
         For xx_i = 0 To 3
-            zzzdestPoints(xx_i).X = zzzdestPoints(xx_i).X - ZZZxmin
-            zzzdestPoints(xx_i).Y = zzzdestPoints(xx_i).Y - ZZZymin
+            destPoints(xx_i).X = destPoints(xx_i).X - xmin
+            destPoints(xx_i).Y = destPoints(xx_i).Y - ymin
         Next xx_i
 
         ' Create the result Bitmap and Graphics objects.
-        newBmp = New Bitmap(CInt(-2 * ZZZxmin), CInt(-2 * ZZZymin))
+        newBmp = New Bitmap(CInt(-2 * xmin), CInt(-2 * ymin))
         newGraphics = Graphics.FromImage(newBmp)
         ' DrawImage with a Point array takes exactly three corners: upper-left, upper-right and
         ' lower-left. The fourth is implied, so the array is cut to those three after it has been
         ' used to find the bounds.
-        ReDim Preserve zzzdestPoints(2)
-        newGraphics.DrawImage(ZZZsrcBmp, zzzdestPoints)
+        ReDim Preserve destPoints(2)
+        newGraphics.DrawImage(srcBmp, destPoints)
         newGraphics.Dispose()
-        ZZZsrcBmp.Dispose()
+        srcBmp.Dispose()
 
         Dim oldImg As Image = PicLogo.Image
         PicLogo.Image = newBmp
