@@ -260,8 +260,8 @@ Public Class frmCnt_IntVtaPolProPdv
 
 
         Dim cbol As Boolean = True
-        Dim dblIvaVenta As Decimal
-        Dim dblBasePdv As Decimal
+        Dim decIvaVenta As Decimal
+        Dim decBasePdv As Decimal
 
 
         'DETERMINA LA RUTA DE DONDE TRAER LA VENTA
@@ -383,14 +383,14 @@ Public Class frmCnt_IntVtaPolProPdv
             Me.decTotal = Math.Round(Me.decTotal, 2)
             dec943 = Math.Round(dec943, 2)
 
-            dblIvaVenta = dec943 / (1 + decIvaPor)
-            dblIvaVenta = Math.Round(dblIvaVenta, 2)
+            decIvaVenta = dec943 / (1 + decIvaPor)
+            decIvaVenta = Math.Round(decIvaVenta, 2)
 
-            ' Adding dblIvaVenta and then subtracting slot 55 leaves slot 9 equal to decTotal
+            ' Adding decIvaVenta and then subtracting slot 55 leaves slot 9 equal to decTotal
             ' rounded to two places.
-            dblBasePdv = decTotal + dblIvaVenta
-            modImpIntVta(55) = dblIvaVenta
-            modImpIntVta(9) = dblBasePdv
+            decBasePdv = decTotal + decIvaVenta
+            modImpIntVta(55) = decIvaVenta
+            modImpIntVta(9) = decBasePdv
             modImpIntVta(9) -= modImpIntVta(55)
 
         End If

@@ -123,25 +123,25 @@ Partial Public Class frmCnt_ManModPol
         Dim pnts() As Point
         Dim coseno, pfx, pfy As Single
         Dim g As Graphics
-        Dim intAltoPiclogo As Single
+        Dim sngAltoPiclogo As Single
         Dim lonNumPoi As Long
         Dim seno, angulorad As Single
-        Dim intAnchoPiclogo As Single = bImagenOriginal.Width
-        intAltoPiclogo = bImagenOriginal.Height
+        Dim sngAnchoPiclogo As Single = bImagenOriginal.Width
+        sngAltoPiclogo = bImagenOriginal.Height
         Dim xx, minx, yy, miny As Single
 
         Dim arrPt(3) As Point
         arrPt(0) = New Point(0, 0)
-        arrPt(1) = New Point(CInt(intAnchoPiclogo), 0)
+        arrPt(1) = New Point(CInt(sngAnchoPiclogo), 0)
 
-        arrPt(2) = New Point(0, CInt(intAltoPiclogo))
+        arrPt(2) = New Point(0, CInt(sngAltoPiclogo))
 
-        arrPt(3) = New Point(CInt(intAnchoPiclogo), CInt(intAltoPiclogo))
+        arrPt(3) = New Point(CInt(sngAnchoPiclogo), CInt(sngAltoPiclogo))
 
         pnts = arrPt
         ' ROTAMOS LAS IMAGENES ESTABLECIDAS CON EL ANGULO DE ROTACION
-        pfx = intAnchoPiclogo / 2
-        pfy = intAltoPiclogo / 2
+        pfx = sngAnchoPiclogo / 2
+        pfy = sngAltoPiclogo / 2
         For lonNumPoi = 0 To 3
             ' Moves the origin to the image centre so the logo turns about its middle rather than
             ' its top-left corner.
