@@ -56,8 +56,8 @@ Public Class frmCnt_ImpRepPer2
     Private decHaber As Decimal
 
     Private strI As String
-    Private intP As String
-    Private intK As String
+    Private intP As Integer
+    Private intK As Integer
     Private decTot As Decimal
     Private decRes As Decimal
     Private decDeb As Decimal
