@@ -80,7 +80,7 @@ Public Class frmCnt_CrearEdoResC
     Dim strCtaContab As String                      'Guarda cuenta contable
     Dim bolExisteMay, bolExisteSubCta As Boolean    'indica si existe o no el registro
     Dim decDebe, decHaber As Decimal
-    Dim strI, intP, intK As String
+    Dim strI As String, intP, intK As Integer
     Private decTot, decRes As Decimal
     Private intJ, intM, intL, intLen, intPos As Integer
     Private dr1, dr2 As DataRow

@@ -114,7 +114,7 @@ Public Class frmCnt_CrearRepPer
     Dim decDebe As Decimal
     Dim decHaber As Decimal
     '*****
-    Dim strI, intP, intK As String
+    Dim strI As String, intP, intK As Integer
     Dim decTot As Decimal
     Dim decRes As Decimal
     Dim intJ As Integer
