@@ -100,11 +100,11 @@ Public Class frmCnt_IntCtoVta
 
                 Cursor.Current = Cursors.WaitCursor
 
-                Dim fas_fcnids As New frmCnt_AsigCtoVta()
-                fas_fcnids.ShowDialog()
+                Dim frmAsigCtoVta As New frmCnt_AsigCtoVta()
+                frmAsigCtoVta.ShowDialog()
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
                 ' here.
-                fas_fcnids.Dispose()
+                frmAsigCtoVta.Dispose()
 
                 Cursor.Current = Cursors.Default
         End Select
