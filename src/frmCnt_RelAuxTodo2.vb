@@ -1135,14 +1135,14 @@ Partial Public Class frmCnt_RelAuxTodo2
         End While
     End Sub
     Private Sub Crear_Xml()
-        Dim Rglr1 As Boolean = True
+        Dim bTrue As Boolean = True
         ' The folder follows modAno, not the year chosen in cmbAno.
         strArchXml = mPathXml & modAno & "\Balanzas\" & txtXml.Text.Trim & ".xml"
         ' Checked BC gives "C" (complementary). Unchecked gives "N".
         Select Case chkBC.Checked
-            Case Not Rglr1
+            Case Not bTrue
                 strTipEnv = "N"
-            Case Rglr1
+            Case bTrue
                 strTipEnv = "C"
         End Select
         Try
