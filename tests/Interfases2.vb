@@ -166,7 +166,7 @@ Public Class Desatendidos
 End Class
 
 ' Reglas y errores de la interfase de ventas y de la contabilidad electrónica.
-Public Class ReglasInterfases2
+Public Class ReglasVentasYContabilidadElectronica
     Public Sub New()
         Preparar()
     End Sub

@@ -71,7 +71,7 @@ Public Module AyudasReportes
     End Function
 End Module
 
-Public Class Reportes2
+Public Class ReportesDiversos
     Private ReadOnly bd As String
 
     Public Sub New()
@@ -233,7 +233,7 @@ Public Class Reportes2
 End Class
 
 ' Las reglas y los errores de estos reportes.
-Public Class Reportes2Reglas
+Public Class ReportesDiversosReglas
     Public Sub New()
         Preparar()
         Datos_Reportes()

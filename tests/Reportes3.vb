@@ -16,7 +16,7 @@ Public Module AyudasPresupuestos
 End Module
 
 ' Presupuesto contra lo ejercido, sobre los datos de Datos_Reportes (ventas 1,460 y papelería 250 en enero).
-Public Class Reportes3
+Public Class Presupuestos
     Private ReadOnly bd As String
 
     Public Sub New()
@@ -71,7 +71,7 @@ End Class
 
 ' Comparativo anual entre dos años: 2025 con las pólizas de Alta_Polizas (ventas 1,160, papelería 250) y 2026
 ' con las de Datos_Reportes (ventas 1,460, papelería 250) y el reporte personalizado 001 (4101 y 5101).
-Public Class Reportes3Anual
+Public Class ComparativoAnual
     Public Sub New()
         Preparar("000001", "2025")
         Borrar_Bases("BDCnt_000001_2022", "BDCnt_000001_2023", "BDCnt_000001_2024")
@@ -109,7 +109,7 @@ End Class
 ' J33a: el reporte de auditoría anual (frmCnt_RepAudAnual, que el botón 8 del comparativo abre con ShowDialog; la
 ' barra del comparativo no tiene ese botón): cinco años, los que no tienen base (2022 a 2024) se avisan y se saltan;
 ' 2025 y 2026 en sus columnas (Abr y May, bajo los encabezados 2025 y 2026).
-Public Class Reportes3Auditoria
+Public Class AuditoriaAnual
     Public Sub New()
         Preparar("000001", "2025")
         Borrar_Bases("BDCnt_000001_2022", "BDCnt_000001_2023", "BDCnt_000001_2024")
@@ -165,7 +165,7 @@ End Class
 
 ' Las reglas de estos reportes: reporte inexistente o vacío, años sin base, centro de costo inexistente e
 ' impresión antes de calcular.
-Public Class Reportes3Reglas
+Public Class ReglasPresupuestosYComparativos
     Public Sub New()
         Preparar()
         Borrar_Bases("BDCnt_000001_2022", "BDCnt_000001_2023", "BDCnt_000001_2024")
