@@ -147,7 +147,7 @@ Public Class Desatendidos
             Llamar(frmMenu.picNet, "OnClick", EventArgs.Empty)
         End Using
         falla()
-        Assert.Contains("Acceso no autorizado." & Chr(13) & "Comuniquese a Contoso...", Mensajes)
+        Assert.Contains("Acceso no autorizado." & vbCr & "Comuniquese a Contoso...", Mensajes)
         Assert.False(modPassword)
     End Sub
 
