@@ -242,8 +242,7 @@ Public Class Polizas
                 f.txtCc1.Text = "5101" : f.txtCc2.Text = "0009"
                 Assert.False(f.txtConc.Enabled)
             End Sub)
-        Dim strTxt = Archivo("P|15012026|DI", "M|1101 0009|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
-        Importar_Polizas(strTxt)
+        Importar_Polizas(Archivo("P|15012026|DI", "M|1101 0009|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA"))
         Assert.Equal({"No existe la cuenta contable 1101 9999", "No se permiten movimientos a nivel cuenta de mayor. " & vbCr & "La cuenta 1101 CAJA" & vbCr & "es una cuenta de mayor. ", "No existe la cuenta contable 5101 0009"},
                      Mensajes.Take(3))
         Assert.Contains("Las pólizas del archivo seleccionado no fueron registradas." & vbCr & "El archivo contiene 1 registros con error.", Mensajes)
@@ -277,8 +276,7 @@ Public Class Polizas
     ' Con la opción 25 de modVecCnt el archivo se registra con la otra variante: cada renglón con sus dos importes.
     <Fact> Public Sub Importar_polizas_con_importes_por_renglon()
         Mid(modVecCnt, 25, 1) = "1"
-        Dim strTxt = Archivo("P|15012026|DI", "M|1101 0001|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA")
-        Importar_Polizas(strTxt)
+        Importar_Polizas(Archivo("P|15012026|DI", "M|1101 0001|500.00|0|COBRO", "M|4101 0001|0|500.00|VENTA"))
         Assert.Contains("Fueron registradas 1 pólizas.", Mensajes)
         Assert.Equal({"1101 0001|500.00|0.00", "4101 0001|0.00|500.00"}, Renglones("DI01000001"))
     End Sub
