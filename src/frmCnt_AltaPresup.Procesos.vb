@@ -566,7 +566,7 @@ Partial Public Class frmCnt_AltaPresup
         Calcular_PorEjercerMes()
 
         'Calcula presupuesto anual
-        strFilMes = "(aMes >= " & PreparaStr(CInt(1)) & " AND aMes <= " & PreparaStr(CInt(modMesOpe)) & ")" & _
+        strFilMes = "(aMes >= " & PreparaStr(1) & " AND aMes <= " & PreparaStr(CInt(modMesOpe)) & ")" & _
             " AND NOT SUBSTRING(aCve,1,2) = " & PreparaStr("PA")
         Calcular_DecSal()
         strFiltro = strFilMes

@@ -499,7 +499,7 @@ Public Class frmCnt_CierreAnual
         Calcular_DecSum()
         decHab = decSum
 
-        decResEje = CDec(decDeb) - CDec(decHab)
+        decResEje = decDeb - decHab
 
         cnnBDCntSum.Close()
         cnnBDCntSum.Dispose()
@@ -776,7 +776,7 @@ Public Class frmCnt_CierreAnual
             If darTipPol.HasRows Then
                 If darTipPol.Read Then
                     Try
-                        strDescPol = CStr(darTipPol.GetString(1)).Trim
+                        strDescPol = darTipPol.GetString(1).Trim
                     Catch oErr As System.Exception
                         strDescPol = "SALDOS INICIALES"
                     End Try
@@ -1632,12 +1632,12 @@ Public Class frmCnt_CierreAnual
             If darPol.HasRows Then
                 If darPol.Read Then
                     Try
-                        strTipPol = CStr(darPol.GetString(1)).Trim
+                        strTipPol = darPol.GetString(1).Trim
                     Catch oErr As System.Exception
                         strTipPol = ""
                     End Try
                     Try
-                        strMesPol = CStr(darPol.GetString(2)).Trim
+                        strMesPol = darPol.GetString(2).Trim
                     Catch oErr As System.Exception
                         strMesPol = ""
                     End Try
@@ -1651,7 +1651,7 @@ Public Class frmCnt_CierreAnual
                     End Try
 
                     Try
-                        strErpPol = CStr(darPol.GetString(5)).Trim
+                        strErpPol = darPol.GetString(5).Trim
                     Catch oErr As System.Exception
                         strErpPol = ""
                     End Try

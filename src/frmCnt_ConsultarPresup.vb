@@ -665,7 +665,7 @@ Public Class frmCnt_ConsultarPresup
     Private Sub Calcular_SaldoAnu()
         Carga_grdCdx()
 
-        strFilMes = "(aMes >= " & PreparaStr(CInt(1)) & " AND aMes <= " & PreparaStr(CInt(modMesOpe)) & ")"
+        strFilMes = "(aMes >= " & PreparaStr(1) & " AND aMes <= " & PreparaStr(CInt(modMesOpe)) & ")"
 
         Calcular_DecSal()
 

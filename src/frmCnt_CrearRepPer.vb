@@ -938,7 +938,7 @@ Public Class frmCnt_CrearRepPer
                 dr.BeginEdit()
                 dr.Item("aRep") = txtRep.Text
                 dr.Item("aOrd") = cmbOrd.SelectedItem
-                dr.Item("aReg1") = CInt(cmbReg1.SelectedIndex)
+                dr.Item("aReg1") = cmbReg1.SelectedIndex
                 dr.Item("aCta1") = strCtaContab
                 dr.Item("aNom1") = txtDes1.Text.TrimEnd
                 dr.Item("aNum1") = cmbNum1.SelectedItem
@@ -955,7 +955,7 @@ Public Class frmCnt_CrearRepPer
             Try
                 davCdx.Item(grdCdx.CurrentRowIndex)("aRep") = txtRep.Text
                 davCdx.Item(grdCdx.CurrentRowIndex)("aOrd") = cmbOrd.SelectedItem
-                davCdx.Item(grdCdx.CurrentRowIndex)("aReg1") = CInt(cmbReg1.SelectedIndex)
+                davCdx.Item(grdCdx.CurrentRowIndex)("aReg1") = cmbReg1.SelectedIndex
                 davCdx.Item(grdCdx.CurrentRowIndex)("aCta1") = strCtaContab
                 davCdx.Item(grdCdx.CurrentRowIndex)("aNom1") = txtDes1.Text.TrimEnd
                 davCdx.Item(grdCdx.CurrentRowIndex)("aNum1") = cmbNum1.SelectedItem
@@ -1414,13 +1414,13 @@ Public Class frmCnt_CrearRepPer
             ' Dispatch on the line type stored in aReg1: 0 account, 1 subtotal, 2 total, 3 blank
             ' line, 4 percentage. These match the item order of cmbReg1, which is saved as its
             ' SelectedIndex.
-            Select Case CDbl(Val(strReg1))
+            Select Case Val(strReg1)
                 '*****************************************************************************
                 Case 0  '***** Saldo Cuenta de Mayor y Subcta
                     ' The sign depends on the first digit of the account. For 1 and 5 the balance
                     ' is debits minus credits. For 2, 3 and 4 it is credits minus debits. Any
                     ' other first digit leaves aTot1 and aTot2 as they came from vwRep.
-                    Select Case CDbl(Val(Mid(strCta1, 1, 1)))
+                    Select Case Val(Mid(strCta1, 1, 1))
                         Case 2, 3, 4
                             intM = -1
                             strCtaX = strCta1.Trim
@@ -1490,11 +1490,11 @@ Public Class frmCnt_CrearRepPer
                     For intJ = 1 To intL
                         ' Number j starts at 3(j - 1) + 1: positions 1, 4, 7. Its sign sits just
                         ' before it, at 3(j - 1): positions 3 and 6.
-                        strNumX = Mid(strFor1, CInt(3 * (intJ - 1) + 1), 2)    '***** Número de renglón
+                        strNumX = Mid(strFor1, 3 * (intJ - 1) + 1, 2)    '***** Número de renglón
                         If intJ = 1 Then
                             strSig = "+"
                         Else
-                            strSig = Mid(strFor1, CInt(3 * (intJ - 1)), 1)    '***** Signo de renglón
+                            strSig = Mid(strFor1, 3 * (intJ - 1), 1)    '***** Signo de renglón
                         End If
                         ' A term that fails to convert is skipped, and the sum goes on with the
                         ' remaining terms.
@@ -1612,7 +1612,7 @@ Public Class frmCnt_CrearRepPer
         decHab = decSum2
 
         ' Example with intM = -1, debits 1500 and credits 400: -1 * (1500 - 400) = -1100.
-        decTot = CDec(intM * (decDeb - decHab))
+        decTot = intM * (decDeb - decHab)
     End Sub
 
     Private Sub Calcular_SaldosAcum()
@@ -1636,7 +1636,7 @@ Public Class frmCnt_CrearRepPer
         End Try
         decHab = decSum2
 
-        decTot = CDec(intM * (decDeb - decHab))
+        decTot = intM * (decDeb - decHab)
     End Sub
 
     Private Sub Bw1_ProgressChanged(ByVal sender As Object, _

@@ -826,10 +826,10 @@ Public Class frmCnt_IntVtaPolProPdv
     ''' </summary>
     Private Sub Convertir_Base40_a_Base10()
 
-        decP4 = CInt(Asc(Mid(strB40, 1, 1))) - 48
-        decP3 = CInt(Asc(Mid(strB40, 2, 1))) - 48
-        decP2 = CInt(Asc(Mid(strB40, 3, 1))) - 48
-        decP1 = CInt(Asc(Mid(strB40, 4, 1))) - 48
+        decP4 = Asc(Mid(strB40, 1, 1)) - 48
+        decP3 = Asc(Mid(strB40, 2, 1)) - 48
+        decP2 = Asc(Mid(strB40, 3, 1)) - 48
+        decP1 = Asc(Mid(strB40, 4, 1)) - 48
 
         decB10 = decP1 * 1 + decP2 * 40 + decP3 * 1600 + decP4 * 64000
         strB10 = decB10

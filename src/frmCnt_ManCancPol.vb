@@ -145,7 +145,7 @@ Public Class frmCnt_ManCancPol
                         modFecImp = dtpFecImp.Value.ToShortDateString
                         ' Short date strings are compared, so the time of day is ignored. Any date
                         ' other than today sets modFecSta to "f".
-                        If CType(dtpFecImp.Value.ToShortDateString, String) = CType(Today.Date.ToShortDateString, String) Then
+                        If dtpFecImp.Value.ToShortDateString = Today.Date.ToShortDateString Then
                             modFecSta = " "
                         Else
                             modFecSta = "f"

@@ -382,7 +382,7 @@ Partial Public Class frmCnt_ManRevisar
                                     Leer_Pol()
                                     ' Pads the month to two digits, e.g. month 3 gives "03" and
                                     ' month 12 stays "12", the same form Aud2 compares against.
-                                    strMesPol = StrDup(2 - Len(CType(datFecPol.Month.ToString, String).Trim), "0") & CType(datFecPol.Month.ToString, String).Trim
+                                    strMesPol = StrDup(2 - Len(datFecPol.Month.ToString.Trim), "0") & datFecPol.Month.ToString.Trim
                                     strPol = "UPDATE CntPol SET CntPol_Mes = " & PreparaStr(strMesPol) & " WHERE CntPol_Clave = " & PreparaStr(strCvePol)
                                     dapPol.UpdateCommand = New SqlCommand(strPol, cnnBDCntPol)
                                     strDatos = strPol
@@ -693,7 +693,7 @@ Partial Public Class frmCnt_ManRevisar
         If bolPol = True Then
             ' When the voucher date cannot be read, Leer_Pol sets datFecPol to today, so the
             ' stored month is then compared with the current month.
-            If Not (strMesPol = (StrDup(2 - Len(CType(datFecPol.Month.ToString, String).Trim), "0") & CType(datFecPol.Month.ToString, String).Trim)) Then
+            If Not (strMesPol = (StrDup(2 - Len(datFecPol.Month.ToString.Trim), "0") & datFecPol.Month.ToString.Trim)) Then
                 strAud = "Pol MesD"
                 Registrar_EnGrid()
             End If
@@ -776,24 +776,24 @@ Partial Public Class frmCnt_ManRevisar
                     Try
                         ' Columns are read by position (1 type, 2 month, 4 date, 5 the Erp value)
                         ' from SELECT *, so the column order of CntPol must stay as it is.
-                        strTipPol = CType(darPol.GetString(1).Trim, String)
+                        strTipPol = darPol.GetString(1).Trim
                     Catch ex As Exception
                         strTipPol = ""
                     End Try
                     Try
-                        strMesPol = CType(darPol.GetString(2).Trim, String)
+                        strMesPol = darPol.GetString(2).Trim
                     Catch ex As Exception
                         strMesPol = ""
                     End Try
                     Try
-                        datFecPol = CType(darPol.GetDateTime(4), Date)
+                        datFecPol = darPol.GetDateTime(4)
                         strFecPol = datFecPol.ToShortDateString
                     Catch ex As Exception
                         datFecPol = Today
                         strFecPol = ""
                     End Try
                     Try
-                        strErpPol = CType(darPol.GetString(5).Trim, String)
+                        strErpPol = darPol.GetString(5).Trim
                     Catch ex As Exception
                         strErpPol = ""
                     End Try

@@ -203,7 +203,7 @@ Partial Public Class frmCnt_MenuPrincipal
 
                 dapRfc.SelectCommand = New SqlClient.SqlCommand(strRfcx, cnnBDRfc)
                 dapRfc.SelectCommand.Parameters.AddWithValue("@FechaVenta", strFechag)
-                dapRfc.SelectCommand.Parameters.AddWithValue("@Cajero", CStr(mEmpX))
+                dapRfc.SelectCommand.Parameters.AddWithValue("@Cajero", mEmpX)
                 dapRfc.SelectCommand.Parameters.AddWithValue("@MetodoPago", CStr(mintMP))
                 dasRfc = New DataSet()
                 dapRfc.Fill(dasRfc, "tabRfc")

@@ -454,12 +454,12 @@ Partial Public Class frmCnt_Poliza
                         decDif = decDeb - decHab
                         txtDebe.Text = "0"
                         txtDebe.Text = Format(CDec(txtDebe.Text), "#,##0.00")
-                        txtHaber.Text = Format(CDec(decDif), "#,##0.00")
+                        txtHaber.Text = Format(decDif, "#,##0.00")
                     Else
                         decDif = decHab - decDeb
                         txtHaber.Text = "0"
                         txtHaber.Text = Format(CDec(txtHaber.Text), "#,##0.00")
-                        txtDebe.Text = Format(CDec(decDif), "#,##0.00")
+                        txtDebe.Text = Format(decDif, "#,##0.00")
                     End If
                     Proceso_BorraModifica()
                 Else

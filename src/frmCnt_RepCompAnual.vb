@@ -458,9 +458,9 @@ Public Class frmCnt_RepCompAnual
                         ' catalog.
                         Exhibe_Grid()
                     End If
-                    intMesSel = CInt(cmbMes.SelectedIndex) + 1
-                    intMax = (CInt(cmbMes.SelectedIndex) + 2) * (davCdx.Count)
-                    intMaxMes = CInt(cmbMes.SelectedIndex) + 1
+                    intMesSel = cmbMes.SelectedIndex + 1
+                    intMax = (cmbMes.SelectedIndex + 2) * (davCdx.Count)
+                    intMaxMes = cmbMes.SelectedIndex + 1
                     If Today.Year.ToString = cmbAno.SelectedItem.ToString Then
                         BolAnoActual = True
                     Else
@@ -1370,7 +1370,7 @@ Public Class frmCnt_RepCompAnual
     End Sub
     Private Sub Crear_EdoRes()
         strMesOpeAnt = StrDup(2 - Len(modMesOpe), "0") & modMesOpe
-        intMax = (CInt(cmbMes.SelectedIndex) + 2) * (davCdx.Count)
+        intMax = (cmbMes.SelectedIndex + 2) * (davCdx.Count)
         Call Parametros_ProgressBar()
         intPer = 1
         cnnBDCntTot.ConnectionString = modstrcnnBDCnt
