@@ -202,8 +202,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Activo circulante / Pasivo circulante"
-                Me.lblRes.Text = Format(mRes, "#0.00").ToString
-                Me.lblMsg.Text = "El activo circulante es  " + Format(mRes, "#0.00").ToString + "  veces, el pasivo circulante"
+                Me.lblRes.Text = Format(mRes, "#0.00")
+                Me.lblMsg.Text = "El activo circulante es  " + Format(mRes, "#0.00") + "  veces, el pasivo circulante"
 
             Case 2                  'RAZON DE ACIDO O PAGO INMEDIATO
                 mInfoTit = "RAZON DE ACIDO O PAGO INMEDIATO"
@@ -298,8 +298,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Activos disponibles / Pasivo circulante"
-                Me.lblRes.Text = Format(mRes, "#0.00").ToString
-                Me.lblMsg.Text = "El activo disponible es  " + Format(mRes, "#0.00").ToString + "  veces, el pasivo circulante"
+                Me.lblRes.Text = Format(mRes, "#0.00")
+                Me.lblMsg.Text = "El activo disponible es  " + Format(mRes, "#0.00") + "  veces, el pasivo circulante"
 
             Case 3                  'CUENTAS POR COBRAR A VENTAS
                 mInfoTit = "CUENTAS POR COBRAR A VENTAS"
@@ -318,8 +318,8 @@ Public Class frmAnf_RazFin2
                 Me.lblFor.Text = "Cuentas por cobrar / Ventas netas"
                 ' mRes is a fraction, so it is multiplied by 100 for display. Example: 0.1234
                 ' shows as "12.3%".
-                Me.lblRes.Text = Format(mRes * 100, "#0.0").ToString + "%"
-                Me.lblMsg.Text = "Las cuentas por cobrar representan el  " + Format(mRes * 100, "#0.0").ToString + "%, de las ventas netas"
+                Me.lblRes.Text = Format(mRes * 100, "#0.0") + "%"
+                Me.lblMsg.Text = "Las cuentas por cobrar representan el  " + Format(mRes * 100, "#0.0") + "%, de las ventas netas"
 
             Case 4                  'Rotación de Cuentas por Cobrar
                 mInfoTit = "ROTACION DE CUENTAS POR COBRAR"
@@ -332,8 +332,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "(Cuentas por cobrar / Ventas netas) * 365"
-                Me.lblRes.Text = Format(mRes, "#0").ToString
-                Me.lblMsg.Text = "La rotación de cuentas por cobrar es  " + Format(mRes, "#0").ToString + "  días, cartera"
+                Me.lblRes.Text = Format(mRes, "#0")
+                Me.lblMsg.Text = "La rotación de cuentas por cobrar es  " + Format(mRes, "#0") + "  días, cartera"
 
             Case 5                  'ROTACION DE INVENTARIOS
                 mInfoTit = "ROTACION DE INVENTARIOS"
@@ -403,8 +403,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Inventarios netos / Costo de ventas"
-                Me.lblRes.Text = Format(mRes, "#0").ToString
-                Me.lblMsg.Text = "La rotación de inventarios es  " + Format(mRes, "#0").ToString + "  días."
+                Me.lblRes.Text = Format(mRes, "#0")
+                Me.lblMsg.Text = "La rotación de inventarios es  " + Format(mRes, "#0") + "  días."
 
             Case 6                  'CUENTAS POR COBRAR A CAPITAL DE TRABAJO
                 mInfoTit = "CUENTAS POR COBRAR A CAPITAL DE TRABAJO"
@@ -465,7 +465,7 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Cuentas por cobrar / Capital de trabajo"
-                Me.lblRes.Text = Format(mRes * 100, "#0.0").ToString + "%"
+                Me.lblRes.Text = Format(mRes * 100, "#0.0") + "%"
                 ' With no positive working capital, mRes was left at 0, so the percentage reads
                 ' 0.0% and this message replaces the usual one.
                 If decTot <= 0 Then
@@ -473,7 +473,7 @@ Public Class frmAnf_RazFin2
                     Me.lblMsg.Text = "No hay capital de trabajo"
                     Me.lblRes.ForeColor = Color.Red
                 Else
-                    Me.lblMsg.Text = "Las cuentas por cobrar representan el  " + Format(mRes * 100, "#0.0").ToString + "%, del capital de trabajo"
+                    Me.lblMsg.Text = "Las cuentas por cobrar representan el  " + Format(mRes * 100, "#0.0") + "%, del capital de trabajo"
                 End If
 
             Case 7                  'INVENTARIOS A CAPITAL DE TRABAJO
@@ -532,13 +532,13 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Inventarios / Capital de trabajo"
-                Me.lblRes.Text = Format(mRes * 100, "#0.0").ToString + "%"
+                Me.lblRes.Text = Format(mRes * 100, "#0.0") + "%"
                 If decTot <= 0 Then
                     Me.lblMsg.ForeColor = Color.Red
                     Me.lblRes.ForeColor = Color.Red
                     Me.lblMsg.Text = "No hay capital de trabajo"
                 Else
-                    Me.lblMsg.Text = "Los inventarios representgan el  " + Format(mRes * 100, "#0.0").ToString + "%, del capital de trabajo"
+                    Me.lblMsg.Text = "Los inventarios representgan el  " + Format(mRes * 100, "#0.0") + "%, del capital de trabajo"
                 End If
 
             Case 8                  'Pasivo Total a capital Contable
@@ -587,8 +587,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Pasivo total / Capital contable"
-                Me.lblRes.Text = Format(mRes * 100, "#0.0").ToString + "%"
-                Me.lblMsg.Text = "El pasivo total representa el " + Format(mRes * 100, "#0.0").ToString + "%, del capital contable"
+                Me.lblRes.Text = Format(mRes * 100, "#0.0") + "%"
+                Me.lblMsg.Text = "El pasivo total representa el " + Format(mRes * 100, "#0.0") + "%, del capital contable"
 
             Case 9                  'Pasivo Circulante a capital Contable
                 mInfoTit = "PASIVO CIRCULANTE A CAPITAL CONTABLE"
@@ -634,8 +634,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Pasivo circulante / Capital contable"
-                Me.lblRes.Text = Format(mRes * 100, "#0.0").ToString + "%"
-                Me.lblMsg.Text = "El pasivo circulante representa el  " + Format(mRes * 100, "#0.0").ToString + "%, del capital contable"
+                Me.lblRes.Text = Format(mRes * 100, "#0.0") + "%"
+                Me.lblMsg.Text = "El pasivo circulante representa el  " + Format(mRes * 100, "#0.0") + "%, del capital contable"
 
             Case 10                  'PASIVO A LARGO PLAZO A CAPITAL CONTABLE
                 mInfoTit = "PASIVO A LARGO PLAZO A CAPITAL CONTABLE"
@@ -701,8 +701,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Pasivos a largo plazo / Capital contable"
-                Me.lblRes.Text = Format(mRes * 100, "#0.0").ToString + "%"
-                Me.lblMsg.Text = "El pasivo a largo plazo representa el  " + Format(mRes * 100, "#0.0").ToString + "%, del capital contable"
+                Me.lblRes.Text = Format(mRes * 100, "#0.0") + "%"
+                Me.lblMsg.Text = "El pasivo a largo plazo representa el  " + Format(mRes * 100, "#0.0") + "%, del capital contable"
 
             Case 11                  'CAPITAL CONTABLE A ACTIVOS TOTALES
                 mInfoTit = "CAPITAL CONTABLE A ACTIVOS TOTALES"
@@ -742,8 +742,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Capital contable / Activos totales"
-                Me.lblRes.Text = Format(mRes * 100, "#0.0").ToString + "%"
-                Me.lblMsg.Text = "El capital contable representa el  " + Format(mRes * 100, "#0.0").ToString + "%, de los activos totales"
+                Me.lblRes.Text = Format(mRes * 100, "#0.0") + "%"
+                Me.lblMsg.Text = "El capital contable representa el  " + Format(mRes * 100, "#0.0") + "%, de los activos totales"
 
             Case 12                  'ACTIVOS TOTALES A CAPITAL CONTABLE
                 mInfoTit = "ACTIVOS TOTALES A CAPITAL CONTABLE"
@@ -783,8 +783,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Activos totales / Capital contable"
-                Me.lblRes.Text = Format(mRes, "#0.00").ToString
-                Me.lblMsg.Text = "Los activos totales son  " + Format(mRes, "#0.00").ToString + "  veces, el capital contable"
+                Me.lblRes.Text = Format(mRes, "#0.00")
+                Me.lblMsg.Text = "Los activos totales son  " + Format(mRes, "#0.00") + "  veces, el capital contable"
 
             Case 13                 'ACTIVOS CIRCULANTES A CAPITAL CONTABLE
                 mInfoTit = "ACTIVOS CIRCULANTES A CAPITAL CONTABLE"
@@ -824,8 +824,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Activos circulantes / Capital contable"
-                Me.lblRes.Text = Format(mRes, "#0.00").ToString
-                Me.lblMsg.Text = "Los activos circulantes son  " + Format(mRes, "#0.00").ToString + "  veces, el capital contable"
+                Me.lblRes.Text = Format(mRes, "#0.00")
+                Me.lblMsg.Text = "Los activos circulantes son  " + Format(mRes, "#0.00") + "  veces, el capital contable"
 
             Case 14                 'ACTIVOS FIJOS NETOS A CAPITAL CONTABLE
                 mInfoTit = "ACTIVOS FIJOS A CAPITAL CONTABLE"
@@ -865,8 +865,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Activos fijos / Capital contable"
-                Me.lblRes.Text = Format(mRes, "#0.00").ToString
-                Me.lblMsg.Text = "Los activos fijos son  " + Format(mRes, "#0.00").ToString + "  veces, el capital contable"
+                Me.lblRes.Text = Format(mRes, "#0.00")
+                Me.lblMsg.Text = "Los activos fijos son  " + Format(mRes, "#0.00") + "  veces, el capital contable"
 
             Case 15                  'PASIVO A LARGO PLAZO A CAPITAL DE TRABAJO
                 mInfoTit = "PASIVO A LARGO PLAZO A CAPITAL DE TRABAJO"
@@ -957,13 +957,13 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Pasivos a largo plazo / Capital de trabajo"
-                Me.lblRes.Text = Format(mRes * 100, "#0.0").ToString + "%"
+                Me.lblRes.Text = Format(mRes * 100, "#0.0") + "%"
                 If decTot2 <= 0 Then
                     Me.lblMsg.ForeColor = Color.Red
                     Me.lblRes.ForeColor = Color.Red
                     Me.lblMsg.Text = "No hay capital de trabajo"
                 Else
-                    Me.lblMsg.Text = "El pasivo a largo plazo representa el  " + Format(mRes * 100, "#0.0").ToString + "%, del capital de trabajo"
+                    Me.lblMsg.Text = "El pasivo a largo plazo representa el  " + Format(mRes * 100, "#0.0") + "%, del capital de trabajo"
                 End If
 
             Case 16                  'CAPITAL DE TRABAJO A CAPITAL CONTABLE
@@ -1028,13 +1028,13 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Capital de trabajo / Capital contable"
-                Me.lblRes.Text = Format(mRes * 100, "#0.0").ToString + "%"
+                Me.lblRes.Text = Format(mRes * 100, "#0.0") + "%"
                 If decTot <= 0 Then
                     Me.lblMsg.ForeColor = Color.Red
                     Me.lblRes.ForeColor = Color.Red
                     Me.lblMsg.Text = "No hay capital de trabajo"
                 Else
-                    Me.lblMsg.Text = "El capital de trabajo representa el  " + Format(mRes * 100, "#0.0").ToString + "%, del capital contable"
+                    Me.lblMsg.Text = "El capital de trabajo representa el  " + Format(mRes * 100, "#0.0") + "%, del capital contable"
                 End If
 
             Case 17                  'ACTIVO TOTAL A PASIVO TOTAL
@@ -1083,8 +1083,8 @@ Public Class frmAnf_RazFin2
                 Call Asignar_ColorImagen()
                 Me.lblTit.Text = mInfoTit
                 Me.lblFor.Text = "Activos Totales / Pasivos Totales"
-                Me.lblRes.Text = Format(mRes, "#0.00").ToString
-                Me.lblMsg.Text = "Los activos totales son  " + Format(mRes, "#0.00").ToString + "  veces, los pasivos totales"
+                Me.lblRes.Text = Format(mRes, "#0.00")
+                Me.lblMsg.Text = "Los activos totales son  " + Format(mRes, "#0.00") + "  veces, los pasivos totales"
 
         End Select
         'Borrar la información original del grid

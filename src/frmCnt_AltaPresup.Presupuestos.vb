@@ -195,7 +195,7 @@ Partial Public Class frmCnt_AltaPresup
                 Call Actualizar_Presupuestos()
                 If bolExisteCnt = True Then intK = intK + 1
             Else
-                strPreAnual = Format(decPreAnu, "#,##0.00").ToString
+                strPreAnual = Format(decPreAnu, "#,##0.00")
 
                 Try
                     ' Right-aligns the amount in 15 columns, so "1,234.50" gets 7 leading spaces.

@@ -328,11 +328,11 @@ Partial Public Class frmCnt_AuxUno
         End Select
 
         ' ** Exhibe saldos y totales de cargo y abono
-        lblIni.Text = Format(decI, "#,##0.00").ToString
+        lblIni.Text = Format(decI, "#,##0.00")
         ' "#,##0.00" groups thousands, so 1234.5 shows as "1,234.50".
-        lblDeb.Text = Format(decDeb, "#,##0.00").ToString
-        lblHab.Text = Format(decHab, "#,##0.00").ToString
-        lblFin.Text = Format(decF, "#,##0.00").ToString
+        lblDeb.Text = Format(decDeb, "#,##0.00")
+        lblHab.Text = Format(decHab, "#,##0.00")
+        lblFin.Text = Format(decF, "#,##0.00")
 
         ' ** Selecciona primer registro
         If grdCdx.DataSource.Count > 0 Then
@@ -733,7 +733,7 @@ Partial Public Class frmCnt_AuxUno
                 xmlArc.WriteStartAttribute("Fecha")
                 ' Dates are written as year-month-day, with four-digit year and two-digit month
                 ' and day.
-                xmlArc.WriteValue(Format(datFec, "yyyy-MM-dd").ToString)
+                xmlArc.WriteValue(Format(datFec, "yyyy-MM-dd"))
                 xmlArc.WriteEndAttribute()
 
                 ' ** | Numero de la Unidad Identificadora (Número de Póliza) |

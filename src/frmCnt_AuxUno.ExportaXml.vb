@@ -81,7 +81,7 @@ Namespace TeldeLio
             xtwXml.WriteEndAttribute()
             xtwXml.WriteStartAttribute("Fecha")
             ' When aFec cannot be converted, Asignar_VariablesPol has put today's date here.
-            xtwXml.WriteValue(Format(datFec, "yyyy-MM-dd").ToString)
+            xtwXml.WriteValue(Format(datFec, "yyyy-MM-dd"))
             xtwXml.WriteEndAttribute()
 
             ' Leer_Movs filters by strNumPol, so it must follow Asignar_VariablesPol. It also

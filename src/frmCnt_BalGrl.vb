@@ -395,7 +395,7 @@ Public Class frmCnt_BalGrl
         Next
 
         decAct = decTot
-        lblAct.Text = Format(decTot, "#,##0.00").ToString
+        lblAct.Text = Format(decTot, "#,##0.00")
 
         ' After the loop the current row is the last one. This moves the highlight back to the
         ' first row, and the check skips that when the grid reports no current row.
@@ -441,7 +441,7 @@ Public Class frmCnt_BalGrl
         Next
 
         decPas = decTot
-        lblPas.Text = Format(decPas, "#,##0.00").ToString
+        lblPas.Text = Format(decPas, "#,##0.00")
 
         If grdPas.CurrentRowIndex <> -1 Then
             grdPas.CurrentRowIndex = 0
@@ -484,7 +484,7 @@ Public Class frmCnt_BalGrl
         Next
 
         decCap = decTot
-        lblCap.Text = Format(decCap, "#,##0.00").ToString
+        lblCap.Text = Format(decCap, "#,##0.00")
 
         If grdCap.CurrentRowIndex <> -1 Then
             grdCap.CurrentRowIndex = 0
@@ -1509,14 +1509,14 @@ Public Class frmCnt_BalGrl
         Exhibe_Pasivo()
         Exhibe_Capital()
         decRes = decAct - (decPas + decCap)
-        lblRes.Text = Format(decRes, "#,##0.00").ToString
+        lblRes.Text = Format(decRes, "#,##0.00")
         ' From here on decCap includes the result. Anything that reads decCap after this point
         ' sees 400 in the example above, not 300.
         decCap = decCap + decRes
 
-        lblCap.Text = Format(decCap, "#,##0.00").ToString
-        lblPasCap.Text = Format(decAct, "#,##0.00").ToString
-        lblActTot.Text = Format(decAct, "#,##0.00").ToString
+        lblCap.Text = Format(decCap, "#,##0.00")
+        lblPasCap.Text = Format(decAct, "#,##0.00")
+        lblActTot.Text = Format(decAct, "#,##0.00")
 
         ' The print date resets to today on every refresh, so modFecSta stays " " unless the user
         ' picks another date afterwards.

@@ -341,7 +341,7 @@ Public Class frmCnt_CierreAnual
         strPath = modPathBD + "\Cnt"
 
         pbar1.PerformStep()
-        strNuevoAno = Format(Val(modAno) + 1, "0000").ToString
+        strNuevoAno = Format(Val(modAno) + 1, "0000")
         strBDNva = Mid(modstrBDCnt, 1, 13) + strNuevoAno
         Select Case modCnx
             Case Is = 0
@@ -601,7 +601,7 @@ Public Class frmCnt_CierreAnual
         strMes = "01"
         strFolio = "000001"
         datFecha = DateSerial(Val(strNuevoAno), 1, 1)
-        strFechaG = Format(datFecha, "yyyyMMdd").ToString
+        strFechaG = Format(datFecha, "yyyyMMdd")
         strDes = "Saldo inicial"
         strRef = ""
     End Sub
@@ -979,7 +979,7 @@ Public Class frmCnt_CierreAnual
     Private Sub Copiar_BaseDatos()
 
         strBDAnt = modstrBDCnt
-        strNuevoAno = Format(Val(modAno) + 1, "0000").ToString
+        strNuevoAno = Format(Val(modAno) + 1, "0000")
         strBDNva = Mid(modstrBDCnt, 1, 13) + strNuevoAno
         Select Case modCnx
             Case Is = 0

@@ -503,7 +503,7 @@ Public Class frmCnt_ConsultarFolFis
                     strFol = ""
                 End Try
                 Try
-                    strFec = Format(CDate(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("fecha").Value), "dd/MM/yyyy").ToString
+                    strFec = Format(CDate(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("fecha").Value), "dd/MM/yyyy")
                 Catch ex As Exception
                     strFec = ""
                 End Try
@@ -539,18 +539,18 @@ Public Class frmCnt_ConsultarFolFis
                     strUuid = ""
                 End Try
                 Try
-                    strSub = Format(CDec(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("subTotal").Value), "#,##0.00").ToString
+                    strSub = Format(CDec(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("subTotal").Value), "#,##0.00")
                 Catch ex As Exception
                     strSub = "0.00"
                 End Try
                 Try
                     ' Only the first cfdi:Traslado in document order is taken as IVA.
-                    strIva = Format(CDec(Doc.GetElementsByTagName("cfdi:Traslado")(0).Attributes.GetNamedItem("importe").Value), "#,##0.00").ToString
+                    strIva = Format(CDec(Doc.GetElementsByTagName("cfdi:Traslado")(0).Attributes.GetNamedItem("importe").Value), "#,##0.00")
                 Catch ex As Exception
                     strIva = "0.00"
                 End Try
                 Try
-                    strTot = Format(CDec(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("total").Value), "#,##0.00").ToString
+                    strTot = Format(CDec(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("total").Value), "#,##0.00")
                 Catch ex As Exception
                     strTot = "0.00"
                 End Try
@@ -563,23 +563,23 @@ Public Class frmCnt_ConsultarFolFis
                 ' second is ISR, otherwise the reverse. A missing one shows "0.00".
                 If strNomImp = "IVA" Then
                     Try
-                        strIvaRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(0).Attributes.GetNamedItem("importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(0).Attributes.GetNamedItem("importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try
                     Try
-                        strIsrRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(1).Attributes.GetNamedItem("importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(1).Attributes.GetNamedItem("importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                 Else
                     Try
-                        strIsrRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(0).Attributes.GetNamedItem("importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(0).Attributes.GetNamedItem("importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                     Try
-                        strIvaRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(1).Attributes.GetNamedItem("importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(Doc.GetElementsByTagName("cfdi:Retencion")(1).Attributes.GetNamedItem("importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try
@@ -596,7 +596,7 @@ Public Class frmCnt_ConsultarFolFis
                     strFol = ""
                 End Try
                 Try
-                    strFec = Format(CDate(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("Fecha").Value), "dd/MM/yyyy").ToString
+                    strFec = Format(CDate(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("Fecha").Value), "dd/MM/yyyy")
                 Catch ex As Exception
                     strFec = ""
                 End Try
@@ -630,7 +630,7 @@ Public Class frmCnt_ConsultarFolFis
                     strUuid = ""
                 End Try
                 Try
-                    strSub = Format(CDec(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("SubTotal").Value), "#,##0.00").ToString
+                    strSub = Format(CDec(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("SubTotal").Value), "#,##0.00")
                 Catch ex As Exception
                     strSub = "0.00"
                 End Try
@@ -659,12 +659,12 @@ Public Class frmCnt_ConsultarFolFis
                 Try
                     ' "#,##0.00" groups thousands and keeps two decimals, so 1234.5 shows as
                     ' "1,234.50".
-                    strIva = Format(decImp, "#,##0.00").ToString
+                    strIva = Format(decImp, "#,##0.00")
                 Catch ex As Exception
                     strIva = "0.00"
                 End Try
                 Try
-                    strTot = Format(CDec(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("Total").Value), "#,##0.00").ToString
+                    strTot = Format(CDec(Doc.GetElementsByTagName("cfdi:Comprobante")(0).Attributes.GetNamedItem("Total").Value), "#,##0.00")
                 Catch ex As Exception
                     strTot = "0.00"
                 End Try
@@ -678,23 +678,23 @@ Public Class frmCnt_ConsultarFolFis
                 ' not "002" (IVA), it is read as ISR and the second one as IVA.
                 If strNomImp = "002" Then
                     Try
-                        strIvaRet = Format(CDec(Nds(0).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(Nds(0).Attributes.GetNamedItem("Importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try
                     Try
-                        strIsrRet = Format(CDec(Nds(1).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(Nds(1).Attributes.GetNamedItem("Importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                 Else
                     Try
-                        strIsrRet = Format(CDec(Nds(0).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(Nds(0).Attributes.GetNamedItem("Importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                     Try
-                        strIvaRet = Format(CDec(Nds(1).Attributes.GetNamedItem("Importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(Nds(1).Attributes.GetNamedItem("Importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try

@@ -465,7 +465,7 @@ Public Class frmCnt_ConsultarFolFisNom
                 Try
                     ' For example, 2014-03-28T10:15:00 becomes 28/03/2014. The grid and the
                     ' filters see this text, not a date.
-                    strFec = Format(CDate(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("fecha").Value), "dd/MM/yyyy").ToString
+                    strFec = Format(CDate(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("fecha").Value), "dd/MM/yyyy")
                 Catch ex As Exception
                     strFec = ""
                 End Try
@@ -502,18 +502,18 @@ Public Class frmCnt_ConsultarFolFisNom
                 Try
                     ' Amounts are kept as display text, so 1234.5 becomes 1,234.50. A missing or
                     ' non-numeric value shows 0.00.
-                    strSub = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("subTotal").Value), "#,##0.00").ToString
+                    strSub = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("subTotal").Value), "#,##0.00")
                 Catch ex As Exception
                     strSub = "0.00"
                 End Try
                 Try
                     ' Only the first cfdi:Traslado in document order is read.
-                    strIva = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Traslado").Item(0).Attributes("importe").Value), "#,##0.00").ToString
+                    strIva = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Traslado").Item(0).Attributes("importe").Value), "#,##0.00")
                 Catch ex As Exception
                     strIva = "0.00"
                 End Try
                 Try
-                    strTot = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("total").Value), "#,##0.00").ToString
+                    strTot = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("total").Value), "#,##0.00")
                 Catch ex As Exception
                     strTot = "0.00"
                 End Try
@@ -527,23 +527,23 @@ Public Class frmCnt_ConsultarFolFisNom
                 ' as IVA. A missing second item gives 0.00.
                 If strNomImp = "IVA" Then
                     Try
-                        strIvaRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(0).Attributes("importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(0).Attributes("importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try
                     Try
-                        strIsrRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(1).Attributes("importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(1).Attributes("importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                 Else
                     Try
-                        strIsrRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(0).Attributes("importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(0).Attributes("importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                     Try
-                        strIvaRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(1).Attributes("importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(1).Attributes("importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try
@@ -560,7 +560,7 @@ Public Class frmCnt_ConsultarFolFisNom
                     strFol = ""
                 End Try
                 Try
-                    strFec = Format(CDate(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("Fecha").Value), "dd/MM/yyyy").ToString
+                    strFec = Format(CDate(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("Fecha").Value), "dd/MM/yyyy")
                 Catch ex As Exception
                     strFec = ""
                 End Try
@@ -594,17 +594,17 @@ Public Class frmCnt_ConsultarFolFisNom
                     strUuid = ""
                 End Try
                 Try
-                    strSub = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("SubTotal").Value), "#,##0.00").ToString
+                    strSub = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("SubTotal").Value), "#,##0.00")
                 Catch ex As Exception
                     strSub = "0.00"
                 End Try
                 Try
-                    strIva = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Traslado").Item(0).Attributes("Importe").Value), "#,##0.00").ToString
+                    strIva = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Traslado").Item(0).Attributes("Importe").Value), "#,##0.00")
                 Catch ex As Exception
                     strIva = "0.00"
                 End Try
                 Try
-                    strTot = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("Total").Value), "#,##0.00").ToString
+                    strTot = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Comprobante").Item(0).Attributes("Total").Value), "#,##0.00")
                 Catch ex As Exception
                     strTot = "0.00"
                 End Try
@@ -616,23 +616,23 @@ Public Class frmCnt_ConsultarFolFisNom
                 ' Same rule as for 3.2, using the Impuesto and Importe names.
                 If strNomImp = "IVA" Then
                     Try
-                        strIvaRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(0).Attributes("Importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(0).Attributes("Importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try
                     Try
-                        strIsrRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(1).Attributes("Importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(1).Attributes("Importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                 Else
                     Try
-                        strIsrRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(0).Attributes("Importe").Value), "#,##0.00").ToString
+                        strIsrRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(0).Attributes("Importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIsrRet = "0.00"
                     End Try
                     Try
-                        strIvaRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(1).Attributes("Importe").Value), "#,##0.00").ToString
+                        strIvaRet = Format(CDec(documentoXML.GetElementsByTagName("cfdi:Retencion").Item(1).Attributes("Importe").Value), "#,##0.00")
                     Catch ex As Exception
                         strIvaRet = "0.00"
                     End Try

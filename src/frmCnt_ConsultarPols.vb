@@ -258,8 +258,8 @@ Public Class frmCnt_ConsultarPols
             decDeb = decDeb + CDec(davCdx(grdCdx.CurrentRowIndex)("aDeb"))
             decHab = decHab + CDec(davCdx(grdCdx.CurrentRowIndex)("aHab"))
         Next
-        lblDeb.Text = Format(decDeb, "#,##0.00").ToString
-        lblHab.Text = Format(decHab, "#,##0.00").ToString
+        lblDeb.Text = Format(decDeb, "#,##0.00")
+        lblHab.Text = Format(decHab, "#,##0.00")
         ' Moves back to the first row after the loop has moved the current row through every row.
         If grdCdx.CurrentRowIndex <> -1 Then
             grdCdx.CurrentRowIndex = 0

@@ -54,9 +54,9 @@ Partial Public Class frmCnt_ConsultarPolsRes
             End Try
 
             Try
-                strFecPol = Format(datFecPol.Date, "dd/MM/yyyy").ToString
+                strFecPol = Format(datFecPol.Date, "dd/MM/yyyy")
             Catch ex As Exception
-                strFecPol = Format(Now, "dd/MM/yyyy").ToString
+                strFecPol = Format(Now, "dd/MM/yyyy")
             End Try
 
             Try
@@ -105,7 +105,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             End Try
 
             ' The exchange rate gets five decimals and is right-aligned to 15 characters.
-            strTipCamPol = Format(decTcPol, "###0.00000").ToString.Trim
+            strTipCamPol = Format(decTcPol, "###0.00000").Trim
             Try
                 strTipCamPol = StrDup(15 - Len(strTipCamPol), " ") & strTipCamPol
             Catch ex As Exception

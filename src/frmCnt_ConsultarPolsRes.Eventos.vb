@@ -419,8 +419,8 @@ Partial Public Class frmCnt_ConsultarPolsRes
             decHab = decHab + decHabx
 
         Next
-        lblDeb.Text = Strings.Format$(decDeb, "#,##0.00").ToString
-        lblHab.Text = Strings.Format$(decHab, "#,##0.00").ToString
+        lblDeb.Text = Strings.Format$(decDeb, "#,##0.00")
+        lblHab.Text = Strings.Format$(decHab, "#,##0.00")
         ' Leaves the cursor on the first row after walking the whole view.
         If grdPol.DataSource.Count > 0 Then
             grdPol.CurrentRowIndex = 0
@@ -462,7 +462,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
         strFilNombre = "(aPol LIKE " & PreparaStr(System.Text.RegularExpressions.Regex.Replace(txtNombre.Text, "[\[\]]|(?<!^)[*%](?!$)", "[$0]") + "*") & ")"
         strFilMes = "(aMes = " & PreparaStr(modMesOpe) & ")"
         ' The picker date becomes yyyyMMdd, so 15 March 2024 gives "20240315".
-        strFechaG = Strings.Format(CDate(dtpFecImp.Text), "yyyyMMdd").ToString
+        strFechaG = Strings.Format(CDate(dtpFecImp.Text), "yyyyMMdd")
 
         strFilDia = "(aFec = " & PreparaStr(dtpFecImp.Value.ToShortDateString) & ")"
 

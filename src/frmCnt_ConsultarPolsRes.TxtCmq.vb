@@ -86,9 +86,9 @@ Partial Public Class frmCnt_ConsultarPolsRes
             strTipPolXX = strTipPol
 
             Try
-                strFecPol = Format(datFecPol.Date, "yyyyMMdd").ToString
+                strFecPol = Format(datFecPol.Date, "yyyyMMdd")
             Catch ex As Exception
-                strFecPol = Format(Now, "yyyyMMdd").ToString
+                strFecPol = Format(Now, "yyyyMMdd")
             End Try
 
             Try
@@ -137,7 +137,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             End Try
 
             ' Five decimals, no grouping: 18.5 gives "18.50000".
-            strTipCamPol = Format(decTcPol, "###0.00000").ToString.Trim
+            strTipCamPol = Format(decTcPol, "###0.00000").Trim
             Try
                 strTipCamPol = StrDup(15 - Len(strTipCamPol), " ") & strTipCamPol
             Catch ex As Exception
@@ -229,13 +229,13 @@ Partial Public Class frmCnt_ConsultarPolsRes
                     strCtaCdx = StrDup(30, " ")
                 End Try
 
-                strDebCdx = Format(decDebe, "###0.00000").ToString.Trim
+                strDebCdx = Format(decDebe, "###0.00000").Trim
                 Try
                     strDebCdx = StrDup(15 - Len(strDebCdx), " ") & strDebCdx
                 Catch ex As Exception
                     strDebCdx = StrDup(15, " ")
                 End Try
-                strHabCdx = Format(decHaber, "###0.00000").ToString.Trim
+                strHabCdx = Format(decHaber, "###0.00000").Trim
                 Try
                     strHabCdx = StrDup(15 - Len(strHabCdx), " ") & strHabCdx
                 Catch ex As Exception
@@ -291,7 +291,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                     strUuidCdx = StrDup(36, " ")
                 End If
 
-                strTipCamCdx = Format(decTc, "###0.00000").ToString.Trim
+                strTipCamCdx = Format(decTc, "###0.00000").Trim
                 Try
                     strTipCamCdx = StrDup(15 - Len(strTipCamCdx), " ") & strTipCamCdx
                 Catch ex As Exception

@@ -419,9 +419,9 @@ Partial Public Class frmCnt_ConsultarPolsRes
             Try
                 ' "ddMMyyyy" gives eight digits with no separators. If formatting fails, today's
                 ' date is written instead of the entry date.
-                strFecPol = Format(datFecPol.Date, "ddMMyyyy").ToString
+                strFecPol = Format(datFecPol.Date, "ddMMyyyy")
             Catch ex As Exception
-                strFecPol = Format(Now, "ddMMyyyy").ToString
+                strFecPol = Format(Now, "ddMMyyyy")
             End Try
 
             Try
@@ -477,7 +477,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             ' "###0.00000" gives five decimals and no thousands separator. For example, 1234.5
             ' becomes "1234.50000" (10 characters), and the next step right-aligns it with 5
             ' leading spaces.
-            strTipCamPol = Format(decTcPol, "###0.00000").ToString.Trim
+            strTipCamPol = Format(decTcPol, "###0.00000").Trim
 
             Try
                 strTipCamPol = StrDup(15 - Len(strTipCamPol), " ") + strTipCamPol
@@ -520,7 +520,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                     strCtaCdx = StrDup(19, " ")
                 End Try
 
-                strDebCdx = Format(decDebe, "###0.00000").ToString.Trim
+                strDebCdx = Format(decDebe, "###0.00000").Trim
 
                 Try
                     strDebCdx = StrDup(15 - Len(strDebCdx), " ") + strDebCdx
@@ -528,7 +528,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                     strDebCdx = StrDup(15, " ")
                 End Try
 
-                strHabCdx = Format(decHaber, "###0.00000").ToString.Trim
+                strHabCdx = Format(decHaber, "###0.00000").Trim
 
                 Try
                     strHabCdx = StrDup(15 - Len(strHabCdx), " ") + strHabCdx
@@ -560,7 +560,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                     strUuidCdx = StrDup(36, " ")
                 End Try
 
-                strTipCamCdx = Format(decTc, "###0.00000").ToString.Trim
+                strTipCamCdx = Format(decTc, "###0.00000").Trim
 
                 Try
                     strTipCamCdx = StrDup(15 - Len(strTipCamCdx), " ") + strTipCamCdx

@@ -141,7 +141,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
             Xnewxmlw.WriteEndAttribute()
 
             Xnewxmlw.WriteStartAttribute("Fecha")
-            Xnewxmlw.WriteValue(Format(datFecPol, "yyyy-MM-dd").ToString)
+            Xnewxmlw.WriteValue(Format(datFecPol, "yyyy-MM-dd"))
             Xnewxmlw.WriteEndAttribute()
 
             Xnewxmlw.WriteStartAttribute("Concepto")
@@ -210,7 +210,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                         Xnewxmlw.WriteEndAttribute()
 
                         Xnewxmlw.WriteStartAttribute("Fecha")
-                        Xnewxmlw.WriteValue(Format(datFec, "yyyy-MM-dd").ToString)
+                        Xnewxmlw.WriteValue(Format(datFec, "yyyy-MM-dd"))
                         Xnewxmlw.WriteEndAttribute()
 
                         Xnewxmlw.WriteStartAttribute("Benef")
@@ -269,7 +269,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                         End Select
 
                         Xnewxmlw.WriteStartAttribute("Fecha")
-                        Xnewxmlw.WriteValue(Format(datFec, "yyyy-MM-dd").ToString)
+                        Xnewxmlw.WriteValue(Format(datFec, "yyyy-MM-dd"))
                         Xnewxmlw.WriteEndAttribute()
 
                         Xnewxmlw.WriteStartAttribute("Benef")
@@ -298,7 +298,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                         Xnewxmlw.WriteEndAttribute()
 
                         Xnewxmlw.WriteStartAttribute("Fecha")
-                        Xnewxmlw.WriteValue(Format(datFec, "yyyy-MM-dd").ToString)
+                        Xnewxmlw.WriteValue(Format(datFec, "yyyy-MM-dd"))
                         Xnewxmlw.WriteEndAttribute()
 
                         Xnewxmlw.WriteStartAttribute("Benef")

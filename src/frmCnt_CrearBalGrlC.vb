@@ -1419,11 +1419,11 @@ Public Class frmCnt_CrearBalGrlC
         ' Order codes run "000" to "999" and subtotal numbers "00" to "99". Both are chosen by
         ' index elsewhere, so an item's index equals its numeric value.
         For intI = 0 To 999
-            strI = Format(intI, "000").ToString
+            strI = Format(intI, "000")
             cmbOrd.Items.Add(strI)
         Next
         For intI = 0 To 99
-            strI = Format(intI, "00").ToString
+            strI = Format(intI, "00")
             cmbNum1.Items.Add(strI)
             cmbNum2.Items.Add(strI)
         Next

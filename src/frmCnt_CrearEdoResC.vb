@@ -1406,7 +1406,7 @@ Public Class frmCnt_CrearEdoResC
         '*********************************************
         'Llena orden
         For intI = 0 To 999
-            strI = Format(intI, "000").ToString
+            strI = Format(intI, "000")
             cmbOrd.Items.Add(strI)
             cmbIng.Items.Add(strI)
             cmbCto.Items.Add(strI)
@@ -1415,7 +1415,7 @@ Public Class frmCnt_CrearEdoResC
         Next
         'Llena número de subtotales
         For intI = 0 To 99
-            strI = Format(intI, "00").ToString
+            strI = Format(intI, "00")
             cmbNum1.Items.Add(strI)
         Next
     End Sub

@@ -1269,11 +1269,11 @@ Public Class frmCnt_CrearRepPer
     ''' </summary>
     Private Sub Cargar_Combos()
         For intI = 0 To 999
-            strI = Format(intI, "000").ToString
+            strI = Format(intI, "000")
             cmbOrd.Items.Add(strI)
         Next
         For intI = 0 To 99
-            strI = Format(intI, "00").ToString
+            strI = Format(intI, "00")
             cmbNum1.Items.Add(strI)
         Next
     End Sub

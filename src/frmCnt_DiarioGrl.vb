@@ -242,8 +242,8 @@ Public Class frmCnt_DiarioGrl
             decDeb = decDeb + davCdx.Item(grdCdx.CurrentRowIndex)("aDeb")
             decHab = decHab + davCdx.Item(grdCdx.CurrentRowIndex)("aHab")
         Next
-        lblDeb.Text = Format(decDeb, "#,##0.00").ToString
-        lblHab.Text = Format(decHab, "#,##0.00").ToString
+        lblDeb.Text = Format(decDeb, "#,##0.00")
+        lblHab.Text = Format(decHab, "#,##0.00")
         If grdCdx.CurrentRowIndex <> -1 Then
             grdCdx.CurrentRowIndex = 0
             grdCdx.Select(grdCdx.CurrentRowIndex)

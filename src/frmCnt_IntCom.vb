@@ -328,7 +328,7 @@ Partial Public Class frmCnt_IntCom
         modAlm = txtAlo.Text
         modNomAlm = lblAlm.Text
         modFecCom = dtpFecha.Value.ToShortDateString
-        strFecha = Format(dtpFecha.Value, "yyyyMMdd").ToString
+        strFecha = Format(dtpFecha.Value, "yyyyMMdd")
 
         'Carga documentos
         cnnBDOpeDoc.ConnectionString = modstrcnnBDOpe
@@ -357,7 +357,7 @@ Partial Public Class frmCnt_IntCom
                 For intAlm = 1 To 100
                     ' Builds the three-digit warehouse key that txtAlo uses: 7 becomes "007", 42
                     ' becomes "042", 100 stays "100".
-                    strCveAlm = (StrDup(3 - Len(intAlm.ToString.Trim), "0") & intAlm.ToString.Trim).ToString
+                    strCveAlm = StrDup(3 - Len(intAlm.ToString.Trim), "0") & intAlm.ToString.Trim
                     Call Leer_Docs()
                     If davDoc.Count > 0 Then
                         ' Carga_Subtotal must run before the slot is filled, because the slot
@@ -466,7 +466,7 @@ Partial Public Class frmCnt_IntCom
         Try
             ' The date is sent as eight digits, year then month then day, with no separators, and
             ' is compared as text with aFec.
-            strFecha = Format(dtpFecha.Value, "yyyyMMdd").ToString
+            strFecha = Format(dtpFecha.Value, "yyyyMMdd")
             strDoc = "SELECT * FROM vwDoc WHERE aTip = @Tip AND aAlo = @Alo AND aFec = @Fec ORDER BY aNum, aFac"
             dapDoc.SelectCommand = New SqlCommand(strDoc, cnnBDOpeDoc)
             dapDoc.SelectCommand.Parameters.AddWithValue("@Tip", PreparaStr(strTip))
@@ -487,7 +487,7 @@ Partial Public Class frmCnt_IntCom
     End Sub
     Private Sub Leer_DocsTodo()
         Try
-            strFecha = Format(dtpFecha.Value, "yyyyMMdd").ToString
+            strFecha = Format(dtpFecha.Value, "yyyyMMdd")
             strDoc = "SELECT * FROM vwDoc WHERE aTip = @Tip AND aFec = @Fec ORDER BY aNum, aFac"
             dapDoc.SelectCommand = New SqlCommand(strDoc, cnnBDOpeDoc)
             dapDoc.SelectCommand.Parameters.AddWithValue("@Tip", PreparaStr(strTip))
@@ -508,7 +508,7 @@ Partial Public Class frmCnt_IntCom
 
     Private Sub Leer_DocsCli()
         Try
-            strFecha = Format(dtpFecha.Value, "yyyyMMdd").ToString
+            strFecha = Format(dtpFecha.Value, "yyyyMMdd")
             dapDoc.SelectCommand = New SqlCommand(strDoc, cnnBDOpeDoc)
             dapDoc.SelectCommand.Parameters.AddWithValue("@Tip", PreparaStr(strTip))
             dapDoc.SelectCommand.Parameters.AddWithValue("@Alo", PreparaStr(txtAlo.Text))

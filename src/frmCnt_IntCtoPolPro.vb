@@ -571,8 +571,8 @@ Public Class frmCnt_IntCtoPolPro
         datFecha1 = DateSerial(CInt(modAno), CInt(strMes), CInt("01"))
         Calcular_UltDia()
         datFecha2 = DateSerial(CInt(modAno), CInt(strMes), CInt(modDia))
-        strFec1 = Format(datFecha1.Date, "yyyyMMdd").ToString
-        strFec2 = Format(datFecha2.Date, "yyyyMMdd").ToString
+        strFec1 = Format(datFecha1.Date, "yyyyMMdd")
+        strFec2 = Format(datFecha2.Date, "yyyyMMdd")
         If strClave <> Nothing Then
             strMov2 = "EXEC sp_ComCanCto " & PreparaStr(strFec1) & ", " & PreparaStr(strFec2) & ", " & PreparaStr(strClave) & ", " & PreparaStr("C") & ", " & PreparaStr(Me.txtAlo.Text)
             Carga_Movs2()

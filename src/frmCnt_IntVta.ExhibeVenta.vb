@@ -150,39 +150,39 @@ Partial Public Class frmCnt_IntVta
                 If decTotalSup(intI) <> 0 Then
                     ' Amounts are shown net of tax. For example, with decIvaPor 0.16, 116 shows as
                     ' 100.00.
-                    lblImp(intI).Text = Format(decTotalSup(intI) / (1 + decIvaPor), "#,##0.00").ToString
+                    lblImp(intI).Text = Format(decTotalSup(intI) / (1 + decIvaPor), "#,##0.00")
                 Else
                     lblImp(intI).Text = ""
                 End If
             Next intI
             'Exhibicion de totales
             If decTotal <> 0 Then
-                lblImp(9).Text = Format(decTotal / (1 + decIvaPor), "#,##0.00").ToString
+                lblImp(9).Text = Format(decTotal / (1 + decIvaPor), "#,##0.00")
             Else
                 lblImp(9).Text = ""
             End If
             If decTip(1) <> 0 Then
-                lblImp(10).Text = Format(decTip(1) / (1 + decIvaPor), "#,##0.00").ToString
+                lblImp(10).Text = Format(decTip(1) / (1 + decIvaPor), "#,##0.00")
             Else
                 lblImp(10).Text = ""
             End If
             If decTip(2) <> 0 Then
-                lblImp(11).Text = Format(decTip(2) / (1 + decIvaPor), "#,##0.00").ToString
+                lblImp(11).Text = Format(decTip(2) / (1 + decIvaPor), "#,##0.00")
             Else
                 lblImp(11).Text = ""
             End If
             If decTip(3) <> 0 Then
-                lblImp(12).Text = Format(decTip(3) / (1 + decIvaPor), "#,##0.00").ToString
+                lblImp(12).Text = Format(decTip(3) / (1 + decIvaPor), "#,##0.00")
             Else
                 lblImp(12).Text = ""
             End If
             If decTip(4) <> 0 Then
-                lblImp(13).Text = Format(decTip(4) / (1 + decIvaPor), "#,##0.00").ToString
+                lblImp(13).Text = Format(decTip(4) / (1 + decIvaPor), "#,##0.00")
             Else
                 lblImp(13).Text = ""
             End If
             If decTip(5) <> 0 Then
-                lblImp(14).Text = Format(decTip(5) / (1 + decIvaPor), "#,##0.00").ToString
+                lblImp(14).Text = Format(decTip(5) / (1 + decIvaPor), "#,##0.00")
             Else
                 lblImp(14).Text = ""
             End If
@@ -197,7 +197,7 @@ Partial Public Class frmCnt_IntVta
             End If
 
             If decIva <> 0 Then
-                lblImp(15).Text = Format(decIva, "#,##0.00").ToString
+                lblImp(15).Text = Format(decIva, "#,##0.00")
             Else
                 lblImp(15).Text = ""
             End If
@@ -221,7 +221,7 @@ Partial Public Class frmCnt_IntVta
             decTem = decTem + decTem2
 
             If decTem <> 0 Then
-                lblImp(16).Text = Format(decTem, "#,##0.00").ToString
+                lblImp(16).Text = Format(decTem, "#,##0.00")
             Else
                 lblImp(16).Text = ""
             End If
@@ -229,12 +229,12 @@ Partial Public Class frmCnt_IntVta
             For intI = 1 To 9
                 intJ = intI + 16
                 If decTotalPago(intI) <> 0 Then
-                    lblImp(intJ).Text = Format(decTotalPago(intI), "#,##0.00").ToString
+                    lblImp(intJ).Text = Format(decTotalPago(intI), "#,##0.00")
                     ' Payment type 7 (slot 23) is shown net of tax, and its tax goes to decIva97,
                     ' which is shown in slot 27. For example, 116 at a rate of 0.16 shows 100.00
                     ' and 16.00.
                     If intJ = 23 Then
-                        lblImp(intJ).Text = Format(Math.Abs(decTotalPago(intI) / (1 + decIvaPor)), "#,##0.00").ToString
+                        lblImp(intJ).Text = Format(Math.Abs(decTotalPago(intI) / (1 + decIvaPor)), "#,##0.00")
                         decIva97 = Math.Abs(decTotalPago(intI) - (decTotalPago(intI) / (1 + decIvaPor)))
                     End If
                 Else
@@ -245,30 +245,30 @@ Partial Public Class frmCnt_IntVta
                 decPagos = decPagos + decTotalPago(intI)
             Next intI
             If decPropina <> 0 Then
-                lblImp(26).Text = Format(decPropina, "#,##0.00").ToString
+                lblImp(26).Text = Format(decPropina, "#,##0.00")
             Else
                 lblImp(26).Text = ""
             End If
-            lblImp(27).Text = Format(decIva97, "#,##0.00").ToString
+            lblImp(27).Text = Format(decIva97, "#,##0.00")
             ' Net cash is payment type 1 plus change, minus tips.
             If (decTotalPago(1) + decCambio) - decPropina <> 0 Then
-                lblImp(28).Text = Format((decTotalPago(1) + decCambio) - decPropina, "#,##0.00").ToString
+                lblImp(28).Text = Format((decTotalPago(1) + decCambio) - decPropina, "#,##0.00")
             Else
                 lblImp(28).Text = ""
             End If
             ' This is net cash plus payment types 2 and 8.
             If ((decTotalPago(1) + decCambio) + decTotalPago(2) - decPropina) + decTotalPago(8) <> 0 Then
-                lblImp(29).Text = Format(((decTotalPago(1) + decCambio) + decTotalPago(2) - decPropina) + decTotalPago(8), "#,##0.00").ToString
+                lblImp(29).Text = Format(((decTotalPago(1) + decCambio) + decTotalPago(2) - decPropina) + decTotalPago(8), "#,##0.00")
             Else
                 lblImp(29).Text = ""
             End If
             If decTotalPago(4) <> 0 Then
                 If modIva = "1" Then
-                    lblImp(30).Text = Format(decTotalPago(4) / (1 + decIvaPor), "#,##0.00").ToString
+                    lblImp(30).Text = Format(decTotalPago(4) / (1 + decIvaPor), "#,##0.00")
                 Else
                     ' Outside mode "1", the rate is modDecIva as a percent. For example, 16
                     ' divides by 1.16.
-                    lblImp(30).Text = Format((decTotalPago(4) / (1 + (modDecIva / 100))), "#,##0.00").ToString
+                    lblImp(30).Text = Format((decTotalPago(4) / (1 + (modDecIva / 100))), "#,##0.00")
                 End If
             Else
                 lblImp(30).Text = ""
@@ -281,7 +281,7 @@ Partial Public Class frmCnt_IntVta
             End If
 
             If decTem <> 0 Then
-                lblImp(31).Text = Format(decTem, "#,##0.00").ToString
+                lblImp(31).Text = Format(decTem, "#,##0.00")
             Else
                 lblImp(31).Text = ""
             End If
@@ -289,12 +289,12 @@ Partial Public Class frmCnt_IntVta
             ' Slots 32 and 33 split the total into the part not paid by payment type 3 and the
             ' part paid by it.
             If decTotal - decTotalPago(3) <> 0 Then
-                lblImp(32).Text = Format(decTotal - decTotalPago(3), "#,##0.00").ToString
+                lblImp(32).Text = Format(decTotal - decTotalPago(3), "#,##0.00")
             Else
                 lblImp(32).Text = ""
             End If
             If decTotalPago(3) <> 0 Then
-                lblImp(33).Text = Format(decTotalPago(3), "#,##0.00").ToString
+                lblImp(33).Text = Format(decTotalPago(3), "#,##0.00")
             Else
                 lblImp(33).Text = ""
             End If
@@ -317,7 +317,7 @@ Partial Public Class frmCnt_IntVta
             End If
 
             If decTem <> 0 Then
-                lblImp(34).Text = Format(decTem, "#,##0.00").ToString
+                lblImp(34).Text = Format(decTem, "#,##0.00")
             Else
                 lblImp(34).Text = ""
             End If
@@ -336,7 +336,7 @@ Partial Public Class frmCnt_IntVta
             End If
 
             If decTem <> 0 Then
-                lblImp(35).Text = Format(decTem, "#,##0.00").ToString
+                lblImp(35).Text = Format(decTem, "#,##0.00")
             Else
                 lblImp(35).Text = ""
             End If

@@ -71,7 +71,7 @@ Partial Public Class frmCnt_IntVta
 
                 lblTit(intI).Text = strSupT(intI).ToString
                 If Not decTotalSup(intI) = 0 Then
-                    lblImp(intI).Text = Format(decTotalSup(intI) / (1 + decIvaPor), "#,##0.00").ToString
+                    lblImp(intI).Text = Format(decTotalSup(intI) / (1 + decIvaPor), "#,##0.00")
                 Else
                     lblImp(intI).Text = ""
                 End If
@@ -80,7 +80,7 @@ Partial Public Class frmCnt_IntVta
 
             If Not decTotal = 0 Then
                 ' This row shows the pending subtotal itself, not the sum of the category labels.
-                lblImp(9).Text = Format(decTotal, "#,##0.00").ToString
+                lblImp(9).Text = Format(decTotal, "#,##0.00")
             Else
                 lblImp(9).Text = ""
             End If
@@ -104,7 +104,7 @@ Partial Public Class frmCnt_IntVta
             Do While intI <= 4
                 If Not decTip(intI) = 0 Then
                     ' Groups 0 to 4 go to labels 10 to 14.
-                    lblImp(intI + 10).Text = Format(decTip(intI) / (1 + decIvaPor), "#,##0.00").ToString
+                    lblImp(intI + 10).Text = Format(decTip(intI) / (1 + decIvaPor), "#,##0.00")
                 Else
                     lblImp(intI + 10).Text = ""
                 End If
@@ -113,7 +113,7 @@ Partial Public Class frmCnt_IntVta
 
             'Total IVA
             If Not decIva = 0 Then
-                lblImp(15).Text = Format(decIva, "#,##0.00").ToString
+                lblImp(15).Text = Format(decIva, "#,##0.00")
             Else
                 lblImp(15).Text = ""
             End If
@@ -132,7 +132,7 @@ Partial Public Class frmCnt_IntVta
             End Try
             decTem = decTem + decTem2
             If Not decTem = 0 Then
-                lblImp(16).Text = Format(decTem, "#,##0.00").ToString
+                lblImp(16).Text = Format(decTem, "#,##0.00")
             Else
                 lblImp(16).Text = ""
             End If
@@ -193,7 +193,7 @@ Partial Public Class frmCnt_IntVta
                     End Select
 
                     If Not decTotalPago(intI) = 0 Then
-                        lblImp(intI + 16).Text = Format(decTotalPago(intI), "#,##0.00").ToString
+                        lblImp(intI + 16).Text = Format(decTotalPago(intI), "#,##0.00")
                     Else
                         lblImp(intI + 16).Text = ""
                     End If
@@ -205,26 +205,26 @@ Partial Public Class frmCnt_IntVta
 
             'Propina
             If Not decPropina = 0 Then
-                lblImp(26).Text = Format(decPropina, "#,##0.00").ToString
+                lblImp(26).Text = Format(decPropina, "#,##0.00")
             Else
                 lblImp(26).Text = ""
             End If
             '97
             If Not decIva97 = 0 Then
-                lblImp(27).Text = Format(decIva97, "#,##0.00").ToString
+                lblImp(27).Text = Format(decIva97, "#,##0.00")
             Else
                 lblImp(27).Text = ""
             End If
 
             'Efectivo Neto
             If Not decEfeNet = 0 Then
-                lblImp(28).Text = Format(decEfeNet, "#,##0.00").ToString
+                lblImp(28).Text = Format(decEfeNet, "#,##0.00")
             Else
                 lblImp(28).Text = ""
             End If
             'Tarjeta de Credito
             If Not decTarCre = 0 Then
-                lblImp(29).Text = Format(decTarCre, "#,##0.00").ToString
+                lblImp(29).Text = Format(decTarCre, "#,##0.00")
             Else
                 lblImp(29).Text = ""
             End If
@@ -233,9 +233,9 @@ Partial Public Class frmCnt_IntVta
                 ' With modIva "1" the rate is the fraction decIvaPor. Otherwise modDecIva is a
                 ' percentage, so 16 divides by 1.16 and 116 becomes 100.
                 If modIva = "1" Then
-                    lblImp(30).Text = Format(decCorDsc / (1 + decIvaPor), "#,##0.00").ToString
+                    lblImp(30).Text = Format(decCorDsc / (1 + decIvaPor), "#,##0.00")
                 Else
-                    lblImp(30).Text = Format(decCorDsc / (1 + (modDecIva / 100)), "#,##0.00").ToString
+                    lblImp(30).Text = Format(decCorDsc / (1 + (modDecIva / 100)), "#,##0.00")
                 End If
             Else
                 lblImp(30).Text = ""
@@ -249,21 +249,21 @@ Partial Public Class frmCnt_IntVta
                 decTem = decCorDsc - (decCorDsc / (1 + (modDecIva / 100)))
             End If
             If Not decTem = 0 Then
-                lblImp(31).Text = Format(decTem, "#,##0.00").ToString
+                lblImp(31).Text = Format(decTem, "#,##0.00")
             Else
                 lblImp(31).Text = ""
             End If
 
             'Ingresos por Vta. Sin Credito
             If Not decEfeNet + decTarCre = 0 Then
-                lblImp(32).Text = Format(decEfeNet + decTarCre, "#,##0.00").ToString
+                lblImp(32).Text = Format(decEfeNet + decTarCre, "#,##0.00")
             Else
                 lblImp(32).Text = ""
             End If
 
             'Vta. de Credito
             If Not decCre = 0 Then
-                lblImp(33).Text = Format(decCre, "#,##0.00").ToString
+                lblImp(33).Text = Format(decCre, "#,##0.00")
             Else
                 lblImp(33).Text = ""
             End If
@@ -285,7 +285,7 @@ Partial Public Class frmCnt_IntVta
                 End Try
             End If
             If Not decTem = 0 Then
-                lblImp(34).Text = Format((decEfeNet + decTarCre) - decTem, "#,##0.00").ToString
+                lblImp(34).Text = Format((decEfeNet + decTarCre) - decTem, "#,##0.00")
             Else
                 lblImp(34).Text = ""
             End If
@@ -305,7 +305,7 @@ Partial Public Class frmCnt_IntVta
                 End Try
             End If
             If Not decTem = 0 Then
-                lblImp(35).Text = Format(decCre - decTem, "#,##0.00").ToString
+                lblImp(35).Text = Format(decCre - decTem, "#,##0.00")
             Else
                 lblImp(35).Text = ""
             End If

@@ -80,13 +80,13 @@ Partial Public Class frmCnt_IntVta
             '-- Acumula importe de gran venta
             For intI = 36 To 55
                 If Not PluI(intI) = 0 Then
-                    lblImp(intI).Text = Format(PluI(intI), "#,##0.00").ToString
+                    lblImp(intI).Text = Format(PluI(intI), "#,##0.00")
                     If intI = 54 Then
                         ' Slot 54 is shown without IVA, and its tax goes into label 55. For
                         ' example, 116.00 with decIvaPor 0.16 shows 100.00 and 16.00.
-                        lblImp(intI).Text = Format(PluI(intI) / (1 + decIvaPor), "#,##0.00").ToString
+                        lblImp(intI).Text = Format(PluI(intI) / (1 + decIvaPor), "#,##0.00")
                         decIvaAnt = PluI(intI) - (PluI(intI) / (1 + decIvaPor))
-                        lblImp(intI + 1).Text = Format(decIvaAnt, "#,##0.00").ToString
+                        lblImp(intI + 1).Text = Format(decIvaAnt, "#,##0.00")
                     Else
                         decIvaAnt = 0
                     End If

@@ -240,7 +240,7 @@ Partial Public Class frmCnt_IntVta
                                             If lblPlu(intI).Text = "91101" Then
                                                 decSum = decSum + decCambio
                                             End If
-                                            lblImp(intI).Text = Format(decSum, "#,##0.00").ToString
+                                            lblImp(intI).Text = Format(decSum, "#,##0.00")
                                         Case False
                                             lblImp(intI).Text = ""
                                     End Select
@@ -270,8 +270,8 @@ Partial Public Class frmCnt_IntVta
                         decAux = dec943 / (1 + decIvaPor)
                         decAux = System.Math.Round(decAux, 2)
                         decAux1 = decTotal + decAux
-                        lblImp(55).Text = Format(decAux, "#,##0.00").ToString
-                        lblImp(9).Text = Format(decAux1, "#,##0.00").ToString
+                        lblImp(55).Text = Format(decAux, "#,##0.00")
+                        lblImp(9).Text = Format(decAux1, "#,##0.00")
                     Case False
                 End Select
             ' blnForzar is always True, so this branch is the failed-transfer case.

@@ -299,12 +299,12 @@ Partial Public Class frmCnt_LibroMayor
             decDeb3 += CType(davCdx(grdCdx.CurrentRowIndex).Item("aDeb3"), Decimal)
             decHab3 += CType(davCdx(grdCdx.CurrentRowIndex).Item("aHab3"), Decimal)
         Next intI
-        lblDeb1.Text = Format(decDeb1, "#,##0.00").ToString
-        lblHab1.Text = Format(decHab1, "#,##0.00").ToString
-        lblDeb2.Text = Format(decDeb2, "#,##0.00").ToString
-        lblHab2.Text = Format(decHab2, "#,##0.00").ToString
-        lblDeb3.Text = Format(decDeb3, "#,##0.00").ToString
-        lblHab3.Text = Format(decHab3, "#,##0.00").ToString
+        lblDeb1.Text = Format(decDeb1, "#,##0.00")
+        lblHab1.Text = Format(decHab1, "#,##0.00")
+        lblDeb2.Text = Format(decDeb2, "#,##0.00")
+        lblHab2.Text = Format(decHab2, "#,##0.00")
+        lblDeb3.Text = Format(decDeb3, "#,##0.00")
+        lblHab3.Text = Format(decHab3, "#,##0.00")
         If Not grdCdx.CurrentRowIndex = -1 Then
             grdCdx.CurrentRowIndex = 0
             grdCdx.Select(grdCdx.CurrentRowIndex)

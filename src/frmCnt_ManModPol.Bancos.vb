@@ -37,7 +37,7 @@ Partial Public Class frmCnt_ManModPol
         chkPoliza.Checked = False
         ' Parses the picker's displayed text with the current culture. For example, 15 March 2024
         ' gives "20240315".
-        strFechaG = Format(CDate(dtpFecha.Text), "yyyyMMdd").ToString
+        strFechaG = Format(CDate(dtpFecha.Text), "yyyyMMdd")
         ' Two-digit month label. modMesOpe must hold at most two characters, or StrDup throws.
         lblMes.Text = StrDup(2 - Len(modMesOpe), "0") + modMesOpe
         lblNomMes.Text = modNomMes

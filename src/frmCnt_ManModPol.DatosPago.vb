@@ -374,8 +374,8 @@ Partial Public Class frmCnt_ManModPol
         If decTotFac <> mdecTot Then
             Beep()
             grdCdx.CurrentRowIndex = 0
-            MessageBox.Show("No coincide el importe de la póliza  " & Format(decTotFac, "#,##0.00").ToString _
-                            & "," & vbCr & "con el del folio fiscal XML UUID_CFDI  " & Format(mdecTot, "#,##0.00").ToString & "", "No autorizado...", _
+            MessageBox.Show("No coincide el importe de la póliza  " & Format(decTotFac, "#,##0.00") _
+                            & "," & vbCr & "con el del folio fiscal XML UUID_CFDI  " & Format(mdecTot, "#,##0.00") & "", "No autorizado...", _
                              MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtUuid.Focus()
             Return False

@@ -33,7 +33,7 @@ Partial Public Class frmCnt_ManModPol
         ' For example, "3" becomes "03". Without the padding, "3" would never equal "03".
         modMesOpe = StrDup(2 - Len(modMesOpe.Trim()), "0") & modMesOpe.Trim()
         ' The date picker's month must match the operating month, or the form is closed.
-        If modMesOpe <> Format(dtpFecha.Value.Month, "00").ToString Then
+        If modMesOpe <> Format(dtpFecha.Value.Month, "00") Then
             MessageBox.Show("Mes fuera del período de captura" & Chr(13) & "El mes actual de captura es " & modMesOpe & Chr(13) & "Modifique el período.", "Alta de pólizas no autorizado ", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Close()
             Exit Sub
@@ -396,7 +396,7 @@ Partial Public Class frmCnt_ManModPol
                         txtMon.Text = "MXN"
                         txtTc.Enabled = False
                         ' Gives "1.00000", with the decimal separator of the current culture.
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                         txtMetPag.Enabled = False
                         txtMetPag.Text = "02"
                         txtUuid.Enabled = False
@@ -413,7 +413,7 @@ Partial Public Class frmCnt_ManModPol
                         txtMon.Enabled = False
                         txtMon.Text = "MXN"
                         txtTc.Enabled = False
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                         txtMetPag.Enabled = False
                         txtMetPag.Text = "03"
                         txtUuid.Enabled = False
@@ -430,7 +430,7 @@ Partial Public Class frmCnt_ManModPol
                         txtMon.Enabled = False
                         txtMon.Text = "MXN"
                         txtTc.Enabled = False
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                         txtMetPag.Enabled = True
                         txtMetPag.Text = "01"
                         txtUuid.Enabled = False
@@ -447,7 +447,7 @@ Partial Public Class frmCnt_ManModPol
                         txtMon.Enabled = False
                         txtMon.Text = "MXN"
                         txtTc.Enabled = False
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                         txtMetPag.Enabled = False
                         txtMetPag.Text = ""
                         txtUuid.Enabled = True
@@ -467,7 +467,7 @@ Partial Public Class frmCnt_ManModPol
                         txtMon.Enabled = False
                         txtMon.Text = "USD"
                         txtTc.Enabled = False
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                         txtMetPag.Enabled = False
                         txtMetPag.Text = ""
                         txtUuid.Enabled = False
@@ -484,7 +484,7 @@ Partial Public Class frmCnt_ManModPol
                         txtMon.Enabled = False
                         txtMon.Text = "MXN"
                         txtTc.Enabled = False
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                         txtMetPag.Enabled = False
                         txtMetPag.Text = ""
                         txtUuid.Enabled = False

@@ -91,9 +91,9 @@ Partial Public Class frmCnt_ManModPol
                     txtConcPol.Text = ""
                 End Try
                 Try
-                    txtTc.Text = Format(darPol.GetDecimal(14), "###0.00000").ToString
+                    txtTc.Text = Format(darPol.GetDecimal(14), "###0.00000")
                 Catch ex As Exception
-                    txtTc.Text = Format(1, "###0.00000").ToString
+                    txtTc.Text = Format(1, "###0.00000")
                 End Try
                 Try
                     txtMetPag.Text = darPol.GetString(15).Trim

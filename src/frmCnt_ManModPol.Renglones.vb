@@ -116,7 +116,7 @@ Partial Public Class frmCnt_ManModPol
         Inicializar_cuenta()
         Rango_Fecha()
         ' Eight-digit year-month-day text taken from the picker.
-        strFechaG = Format(CDate(dtpFecha.Text), "yyyyMMdd").ToString
+        strFechaG = Format(CDate(dtpFecha.Text), "yyyyMMdd")
         chkPoliza.CheckState = modExhibePoliza
         chkPoliza.Enabled = False
     End Sub
@@ -501,13 +501,13 @@ Partial Public Class frmCnt_ManModPol
             End Try
         Next
         lblReg.Text = davCdx.Count.ToString
-        lblDebe.Text = Format(decDebe, "#,##0.00").ToString
-        lblHaber.Text = Format(decHaber, "#,##0.00").ToString
+        lblDebe.Text = Format(decDebe, "#,##0.00")
+        lblHaber.Text = Format(decHaber, "#,##0.00")
 
         ' A negative difference means credits are more than debits, and it is shown in red.
         decDif = decDebe - decHaber
         If decDif < 0 Then : lblDif.ForeColor = Color.Red : Else : lblDif.ForeColor = Color.Black : End If
-        lblDif.Text = Format(decDif, "#,##0.00").ToString
+        lblDif.Text = Format(decDif, "#,##0.00")
 
         ' The voucher date can be changed again only once no lines remain.
         If Val(lblReg.Text) = 0 Then

@@ -235,7 +235,7 @@ Public Class frmCnt_ManPolSalIni
         strPath = modPathBD & "\Cnt"
 
         pbar1.PerformStep()
-        strAnoPasado = Format(Val(modAno) - 1, "0000").ToString
+        strAnoPasado = Format(Val(modAno) - 1, "0000")
         ' Example: modAno "2024" gives strAnoPasado "2023", and the name is the first 13
         ' characters of modstrBDCnt followed by "2023".
         strBDAnoPasado = Mid(modstrBDCnt, 1, 13) & strAnoPasado
@@ -637,7 +637,7 @@ Public Class frmCnt_ManPolSalIni
         strMes = "01"
         strFolio = "000001"
         datFecha = DateSerial(Val(modAno), 1, 1)
-        strFechaG = Format(datFecha, "yyyyMMdd").ToString
+        strFechaG = Format(datFecha, "yyyyMMdd")
         strDes = "Saldo inicial"
         strRef = ""
     End Sub
@@ -1088,7 +1088,7 @@ Public Class frmCnt_ManPolSalIni
     ''' </summary>
     Private Sub Copiar_BaseDatos()
         strBDactual = modstrBDCnt
-        strAnoPasado = Format(Val(modAno) - 1, "0000").ToString
+        strAnoPasado = Format(Val(modAno) - 1, "0000")
         strBDAnoPasado = Mid(modstrBDCnt, 1, 13) & strAnoPasado
         ChDir(modPathBD & "\Cnt")
         If Dir(strBDAnoPasado & "_Data.MDF") <> "" Then

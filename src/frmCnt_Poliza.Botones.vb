@@ -39,7 +39,7 @@ Partial Public Class frmCnt_Poliza
         ' The empty Case means the date's month matches the open month. Any other month shows the
         ' error, closes the form and leaves this handler, so the statements below do not run.
         Select Case modMesOpe
-            Case Format(dtpFecha.Value.Month, "00").ToString
+            Case Format(dtpFecha.Value.Month, "00")
             Case Else
                 MessageBox.Show("Mes fuera del período de captura" + Chr(13) + "El mes actual de captura es " + modMesOpe + Chr(13) + "Modifique el período.", "Alta de pólizas no autorizado ", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Me.Close()

@@ -186,7 +186,7 @@ Partial Public Class frmCnt_Poliza
                   txtMon.Enabled = False
                   txtMon.Text = "MXN"
                   txtTc.Enabled = False
-                  txtTc.Text = Format(1, "###0.00000").ToString
+                  txtTc.Text = Format(1, "###0.00000")
                   txtMetPag.Enabled = False
                   txtMetPag.Text = "02"
                   txtUuid.Enabled = False
@@ -205,7 +205,7 @@ Partial Public Class frmCnt_Poliza
                   txtMon.Enabled = False
                   txtMon.Text = "MXN"
                   txtTc.Enabled = False
-                  txtTc.Text = Format(1, "###0.00000").ToString
+                  txtTc.Text = Format(1, "###0.00000")
                   txtMetPag.Enabled = False
                   txtMetPag.Text = "03"
                   txtUuid.Enabled = False
@@ -222,7 +222,7 @@ Partial Public Class frmCnt_Poliza
                   txtMon.Enabled = False
                   txtMon.Text = "MXN"
                   txtTc.Enabled = False
-                  txtTc.Text = Format(1, "###0.00000").ToString
+                  txtTc.Text = Format(1, "###0.00000")
                   txtMetPag.Enabled = True
                   txtMetPag.Text = "01"
                   txtUuid.Enabled = False
@@ -239,7 +239,7 @@ Partial Public Class frmCnt_Poliza
                   txtMon.Enabled = False
                   txtMon.Text = "MXN"
                   txtTc.Enabled = False
-                  txtTc.Text = Format(1, "###0.00000").ToString
+                  txtTc.Text = Format(1, "###0.00000")
                   txtMetPag.Enabled = False
                   txtMetPag.Text = ""
                   txtUuid.Enabled = False
@@ -258,7 +258,7 @@ Partial Public Class frmCnt_Poliza
                   txtMon.Enabled = False
                   txtMon.Text = "USD"
                   txtTc.Enabled = False
-                  txtTc.Text = Format(1, "###0.00000").ToString
+                  txtTc.Text = Format(1, "###0.00000")
                   txtMetPag.Enabled = False
                   txtMetPag.Text = ""
                   txtUuid.Enabled = False
@@ -275,7 +275,7 @@ Partial Public Class frmCnt_Poliza
                   txtMon.Enabled = False
                   txtMon.Text = "MXN"
                   txtTc.Enabled = False
-                  txtTc.Text = Format(1, "###0.00000").ToString
+                  txtTc.Text = Format(1, "###0.00000")
                   txtMetPag.Enabled = False
                   txtMetPag.Text = ""
                   txtUuid.Enabled = False

@@ -84,7 +84,7 @@ Partial Public Class frmCnt_Poliza
         lblFolio.Text = ""
         txtConcPol.Text = ""
         ' CDate reads the picker text with the current culture.
-        strFechaG = Format(CDate(dtpFecha.Text), "yyyyMMdd").ToString
+        strFechaG = Format(CDate(dtpFecha.Text), "yyyyMMdd")
         ' The month is padded to two digits, so "3" becomes "03". A value longer than two
         ' characters gives StrDup a negative count, which raises an error.
         modMesOpe = StrDup(2 - Len(modMesOpe.Trim), "0") & modMesOpe.Trim

@@ -94,9 +94,9 @@ Partial Public Class frmCnt_Poliza
                     End Try
                     Try
                         ' An unreadable exchange rate becomes 1.00000.
-                        txtTc.Text = Format(CDec(Mid(strLinea, 163, 15)), "###0.00000").ToString
+                        txtTc.Text = Format(CDec(Mid(strLinea, 163, 15)), "###0.00000")
                     Catch ex As Exception
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                     End Try
 
 
@@ -138,8 +138,8 @@ Partial Public Class frmCnt_Poliza
                         txtRfcBenef.Text = "XXXX000000000"
                     End If
 
-                    txtDebe.Text = Format(decDeb, "#,##0.00").ToString
-                    txtHaber.Text = Format(decHab, "#,##0.00").ToString
+                    txtDebe.Text = Format(decDeb, "#,##0.00")
+                    txtHaber.Text = Format(decHab, "#,##0.00")
 
                     mStaUuid = 1
                     Try
@@ -156,9 +156,9 @@ Partial Public Class frmCnt_Poliza
                     Try
                         ' The movement's own exchange rate replaces the header's; an unreadable
                         ' value becomes 1.
-                        txtTc.Text = Format(CDec(Mid(strLinea, 266, 15)), "###0.00000").ToString
+                        txtTc.Text = Format(CDec(Mid(strLinea, 266, 15)), "###0.00000")
                     Catch ex As Exception
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                     End Try
 
 
@@ -261,8 +261,8 @@ Partial Public Class frmCnt_Poliza
                             intErr += 1
                             ' Each total is right-aligned in 15 characters. A formatted total must
                             ' fit in 15 characters, or StrDup's count goes negative.
-                            strMsgErr = StrDup(15 - Len(Format(decTotDeb, "##0.00").ToString.Trim), " ") & Format(decTotDeb, "##0.00").ToString.Trim & " Debe"
-                            strMsgErr = strMsgErr & "   " & StrDup(15 - Len(Format(decTotHab, "##0.00").ToString.Trim), " ") & Format(decTotHab, "##0.00").ToString.Trim & " Haber"
+                            strMsgErr = StrDup(15 - Len(Format(decTotDeb, "##0.00").Trim), " ") & Format(decTotDeb, "##0.00").Trim & " Debe"
+                            strMsgErr = strMsgErr & "   " & StrDup(15 - Len(Format(decTotHab, "##0.00").Trim), " ") & Format(decTotHab, "##0.00").Trim & " Haber"
                             strMsgErr = "La póliza esta descuadrada:" & strMsgErr
 
                             strMsgErr = StrDup(5 - Len(intRegPolAnt.ToString.Trim), "0") & intRegPolAnt.ToString.Trim & "  " & strMsgErr
@@ -392,8 +392,8 @@ Partial Public Class frmCnt_Poliza
         If decTotDeb <> decTotHab Then
             bolErr = True
             intErr += 1
-            strMsgErr = StrDup(15 - Len(Format(decTotDeb, "##0.00").ToString.Trim), " ") & Format(decTotDeb, "##0.00").ToString.Trim & " Debe"
-            strMsgErr = strMsgErr & "   " & StrDup(15 - Len(Format(decTotHab, "##0.00").ToString.Trim), " ") & Format(decTotHab, "##0.00").ToString.Trim & " Haber"
+            strMsgErr = StrDup(15 - Len(Format(decTotDeb, "##0.00").Trim), " ") & Format(decTotDeb, "##0.00").Trim & " Debe"
+            strMsgErr = strMsgErr & "   " & StrDup(15 - Len(Format(decTotHab, "##0.00").Trim), " ") & Format(decTotHab, "##0.00").Trim & " Haber"
             strMsgErr = "La póliza esta descuadrada:" & strMsgErr
             strMsgErr = StrDup(5 - Len(intRegPolAnt.ToString.Trim), "0") & intRegPolAnt.ToString.Trim & "  " & strMsgErr
 

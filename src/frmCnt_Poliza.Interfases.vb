@@ -490,7 +490,7 @@ Partial Public Class frmCnt_Poliza
                         'Al procesar Poliza cheques y transferencias no se
                         'quito la coma
                         decTem = Format(modImpIntVta(Val(strNum)), _
-                        "#,##0.00").ToString
+                        "#,##0.00")
                     Catch ex As Exception
                         decTem = 0
                     End Try

@@ -135,7 +135,7 @@ Partial Public Class frmCnt_Poliza
         Inicializar_cuenta()
         Rango_Fecha()
         ' yyyyMMdd gives eight digits with no separators, which sort in date order as text.
-        strFechaG = Format(CDate(dtpFecha.Text), "yyyyMMdd").ToString
+        strFechaG = Format(CDate(dtpFecha.Text), "yyyyMMdd")
     End Sub
 
     Private Sub Rango_Fecha()
@@ -592,8 +592,8 @@ Partial Public Class frmCnt_Poliza
             grdCdx.CurrentRowIndex = intI
         Next intI
         lblReg.Text = davCdx.Count.ToString
-        lblDebe.Text = Format(decDebe, "#,##0.00").ToString
-        lblHaber.Text = Format(decHaber, "#,##0.00").ToString
+        lblDebe.Text = Format(decDebe, "#,##0.00")
+        lblHaber.Text = Format(decHaber, "#,##0.00")
 
         ' The DIOT total is the debit sum only.
         modDecTotDiot = decDebe
@@ -605,7 +605,7 @@ Partial Public Class frmCnt_Poliza
         Else
             lblDif.ForeColor = Color.Black
         End If
-        lblDif.Text = Format(decDif, "#,##0.00").ToString
+        lblDif.Text = Format(decDif, "#,##0.00")
 
         ' Totals are compared as two-decimal text, so 100.004 and 100.00 both show "100.00" and
         ' count as balanced. Button 32 is enabled only when they differ.

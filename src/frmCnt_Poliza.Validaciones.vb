@@ -320,8 +320,8 @@ Partial Public Class frmCnt_Poliza
         mdecTot = Math.Round(mdecTot, 2)
         If decTotFac <> mdecTot Then
             Beep()
-            MessageBox.Show("No coincide el importe de la póliza  " & Format(decTotFac, "#,##0.00").ToString _
-                            & "," & vbCr & "con el del folio fiscal XML UUID_CFDI  " & Format(mdecTot, "#,##0.00").ToString & "", "No autorizado...", _
+            MessageBox.Show("No coincide el importe de la póliza  " & Format(decTotFac, "#,##0.00") _
+                            & "," & vbCr & "con el del folio fiscal XML UUID_CFDI  " & Format(mdecTot, "#,##0.00") & "", "No autorizado...", _
                              MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtUuid.Focus()
             Return False
@@ -593,9 +593,9 @@ Partial Public Class frmCnt_Poliza
                     txtNomBenef.Text = Mid(strLinea, 79, 80)
                     txtMetPag.Text = Mid(strLinea, 160, 2)
                     Try
-                        txtTc.Text = Format(CDec(Mid(strLinea, 163, 15)), "###0.00000").ToString
+                        txtTc.Text = Format(CDec(Mid(strLinea, 163, 15)), "###0.00000")
                     Catch ex As Exception
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                     End Try
 
                 Case "M"  'Movimiento
@@ -621,8 +621,8 @@ Partial Public Class frmCnt_Poliza
                     If txtRfcBenef.Text = "" Then
                         txtRfcBenef.Text = "XXXX000000000"
                     End If
-                    txtDebe.Text = Format(decDeb, "#,##0.00").ToString
-                    txtHaber.Text = Format(decHab, "#,##0.00").ToString
+                    txtDebe.Text = Format(decDeb, "#,##0.00")
+                    txtHaber.Text = Format(decHab, "#,##0.00")
                     mStaUuid = 1
                     txtUuid.Text = Mid(strLinea, 229, 36)
                     If txtUuid.Text = "" Or txtUuid.Text = StrDup(36, "0") Then
@@ -630,9 +630,9 @@ Partial Public Class frmCnt_Poliza
                     End If
                     mStaUuid = 0
                     Try
-                        txtTc.Text = Format(CDec(Mid(strLinea, 266, 15)), "###0.00000").ToString
+                        txtTc.Text = Format(CDec(Mid(strLinea, 266, 15)), "###0.00000")
                     Catch ex As Exception
-                        txtTc.Text = Format(1, "###0.00000").ToString
+                        txtTc.Text = Format(1, "###0.00000")
                     End Try
                     Registrar_Grid()
             End Select

@@ -1196,7 +1196,7 @@ Partial Public Class frmCnt_RelAuxTodo2
             ' Written only for complementary files, as yyyy-MM-dd from dtpFecMod. That picker is
             ' shown only while BC is checked.
             existXML.WriteStartAttribute("FechaModBal")
-            existXML.WriteValue(Format(dtpFecMod.Value.Date, "yyyy-MM-dd").ToString)
+            existXML.WriteValue(Format(dtpFecMod.Value.Date, "yyyy-MM-dd"))
             existXML.WriteEndAttribute()
         End If
 

@@ -340,10 +340,10 @@ Public Class frmCnt_RelAuxUno
             decFin = decFin + davCdx.Item(grdCdx.CurrentRowIndex).Item("aFin")
         Next
         ' "#,##0.00" turns 1234567.5 into 1,234,567.50.
-        lblIni.Text = Format(decIni, "#,##0.00").ToString
-        lblDeb.Text = Format(decDeb, "#,##0.00").ToString
-        lblHab.Text = Format(decHab, "#,##0.00").ToString
-        lblFin.Text = Format(decFin, "#,##0.00").ToString
+        lblIni.Text = Format(decIni, "#,##0.00")
+        lblDeb.Text = Format(decDeb, "#,##0.00")
+        lblHab.Text = Format(decHab, "#,##0.00")
+        lblFin.Text = Format(decFin, "#,##0.00")
         ' The loop leaves the last row current, so the selection goes back to the first row.
         If grdCdx.DataSource.Count > 0 Then
             grdCdx.CurrentRowIndex = 0

@@ -294,8 +294,8 @@ Public Class frmCnt_RepMovPorCta
             Catch ex As Exception
                 decHab = 0
             End Try
-            lblDeb.Text = Format(decDeb, "#,##0.00").ToString
-            lblHab.Text = Format(decHab, "#,##0.00").ToString
+            lblDeb.Text = Format(decDeb, "#,##0.00")
+            lblHab.Text = Format(decHab, "#,##0.00")
             cnnBDCntSum.Close()
             cnnBDCntSum.Dispose()
         Else
@@ -439,8 +439,8 @@ Public Class frmCnt_RepMovPorCta
             decDeb = decDeb + davCdx.Item(grdCdx.CurrentRowIndex)("aDeb")
             decHab = decHab + davCdx.Item(grdCdx.CurrentRowIndex)("aHab")
         Next
-        lblDeb.Text = Format(decDeb, "#,##0.00").ToString
-        lblHab.Text = Format(decHab, "#,##0.00").ToString
+        lblDeb.Text = Format(decDeb, "#,##0.00")
+        lblHab.Text = Format(decHab, "#,##0.00")
         If grdCdx.DataSource.Count > 0 Then
             grdCdx.CurrentRowIndex = 0
             grdCdx.Select(grdCdx.CurrentRowIndex)
