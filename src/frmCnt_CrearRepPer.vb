@@ -976,7 +976,7 @@ Public Class frmCnt_CrearRepPer
     Private Sub Calcula_total()
         decDebe = 0.0
         decHaber = 0.0
-        intReg = CInt(davCdx.Count.ToString)
+        intReg = davCdx.Count
         grdCdx.CurrentRowIndex = 0
         For intI = 1 To intReg
             decDebe = decDebe + CDec(davCdx.Item(grdCdx.CurrentRowIndex)("aTot1"))

@@ -119,7 +119,7 @@ Public Class frmCnt_IntVtaPolPro
                 ' Each month is given 31 slots in modVecDia whatever its length. For example, day
                 ' 5 of month 3 maps to 31*2 + 5 = 67. A "1" at that slot means the date was
                 ' already recorded, so a recalculation must be confirmed.
-                intVec = 31 * (CInt(dtpFecha.Value.Month.ToString) - 1) + CInt(dtpFecha.Value.Day.ToString)
+                intVec = 31 * (dtpFecha.Value.Month - 1) + dtpFecha.Value.Day
                 If Mid(modVecDia, intVec, 1) = "1" Then
                     intMensaje = 1
                     Exhibe_mensaje()

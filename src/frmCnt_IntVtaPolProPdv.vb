@@ -236,7 +236,7 @@ Public Class frmCnt_IntVtaPolProPdv
                 ' Each month takes 31 positions in modVecDia, so month 3 day 5 maps to 31*2+5 =
                 ' 67. A "1" there marks the day as already posted, and the user is asked before
                 ' recalculating.
-                intVec = (31 * (CInt(dtpFecha.Value.Month.ToString) - 1)) + CInt(dtpFecha.Value.Day.ToString)
+                intVec = (31 * (dtpFecha.Value.Month - 1)) + dtpFecha.Value.Day
 
                 If Mid(modVecDia, intVec, 1) = "1" Then
                     intMensaje = 1

@@ -65,8 +65,8 @@ Public Class frmCnt_ManFolios
                     ' Columns 3 and 4 are read by position from SELECT *, so changing the CntPrm
                     ' column order breaks this. A NULL or non-integer value throws and is reported
                     ' by the handler below.
-                    intFolDg = CInt(darCnt.GetInt32(3).ToString())
-                    intFolMa = CInt(darCnt.GetInt32(4).ToString())
+                    intFolDg = darCnt.GetInt32(3)
+                    intFolMa = darCnt.GetInt32(4)
                     txtFdg.Text = intFolDg.ToString
                     txtFma.Text = intFolMa.ToString
                     bolExisteRegistro = True

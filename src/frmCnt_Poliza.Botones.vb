@@ -163,7 +163,7 @@ Partial Public Class frmCnt_Poliza
                         ' the month's real length. For example, March 5 gives 31 * 2 + 5 = 67, and
                         ' December 31 gives 372. A "1" at that position makes Exhibe_mensaje ask
                         ' for confirmation before saving.
-                        intVec = 31 * (CInt(dtpFecha.Value.Month.ToString) - 1) + CInt(dtpFecha.Value.Day.ToString)
+                        intVec = 31 * (dtpFecha.Value.Month - 1) + dtpFecha.Value.Day
                         Select Case mMet
                             Case 0
                                 If Mid(modVecDia, intVec, 1) = "1" Then
@@ -371,7 +371,7 @@ Partial Public Class frmCnt_Poliza
                 ' the same format for equal amounts to match.
                 If lblDebe.Text = lblHaber.Text Then
                     If txtTip.Text = "PV" Then
-                        intVec = 31 * (CInt(dtpFecha.Value.Month.ToString) - 1) + CInt(dtpFecha.Value.Day.ToString)
+                        intVec = 31 * (dtpFecha.Value.Month - 1) + dtpFecha.Value.Day
                         If Mid(modVecDia, intVec, 1) = "1" Then
                             intMensaje = 1
                             Exhibe_mensaje()
@@ -571,7 +571,7 @@ Partial Public Class frmCnt_Poliza
                 Exit Sub
             Else
                 If txtTip.Text = "PV" Then
-                    intVec = 31 * (CInt(dtpFecha.Value.Month.ToString) - 1) + CInt(dtpFecha.Value.Day.ToString)
+                    intVec = 31 * (dtpFecha.Value.Month - 1) + dtpFecha.Value.Day
                     If Mid(modVecDia, intVec, 1) = "1" Then
                         intMensaje = 1
                         Exhibe_mensaje()

@@ -396,8 +396,8 @@ Partial Public Class frmCnt_Poliza
 
         ' Each day of the year gets one slot at 31 per month, so March 5 maps to 31*2+5 = 67 and
         ' December 31 to 372.
-        intVec = 31 * (CInt(dtpFecha.Value.Month.ToString) - 1) + _
-                 CInt(dtpFecha.Value.Day.ToString)
+        intVec = 31 * (dtpFecha.Value.Month - 1) + _
+                 dtpFecha.Value.Day
         intLen = Len(modVecDia)
         ' The vector is padded with "0" to 372 characters so that any day's slot exists before it
         ' is marked.
