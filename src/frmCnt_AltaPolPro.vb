@@ -545,7 +545,6 @@ Public Class frmCnt_AltaPolPro
     ''' doubled and the result is trimmed and wrapped in quotes, so " O'Neil " becomes 'O''Neil'.
     ''' </summary>
     Private Function PreparaStr(ByVal strValor As String) As String
-        Dim StrCadena As String
         Dim strQuote As String
 
         '---Prepara cadenas para insert, update, etc
@@ -557,8 +556,7 @@ Public Class frmCnt_AltaPolPro
         strValor = Replace(strValor, "'", "''") 'Inserting a single quote
 
         strQuote = "'"
-        StrCadena = strQuote & strValor.Trim & strQuote
-        Return StrCadena
+        Return strQuote & strValor.Trim & strQuote
     End Function
 
     Private Sub Exhibe_mensaje()

@@ -288,7 +288,6 @@ Partial Public Class frmCnt_BalCom
     Private Sub Calcular_Col1y2()
         bolExisteCtaAju = False
         For intI = 0 To davCdx.Count - 1
-            Dim intIx As String = intI.ToString
             Try
                 ' Rows are read from the table by position while counting the view, so the view
                 ' must still be unfiltered and unsorted here.

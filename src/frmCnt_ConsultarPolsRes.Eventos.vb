@@ -81,10 +81,6 @@ Partial Public Class frmCnt_ConsultarPolsRes
             tbaPrincipal.Buttons(8).Enabled = False
         End If
 
-        Dim strMes As String
-        Dim strAno As String
-        strMes = cmbMes.SelectedItem
-        strAno = cmbAno.SelectedItem
         ' Pads the month to two digits. Month "3" and year "2024" give "P032024". The month text
         ' must be at most two characters or StrDup gets a negative count.
         txtArch.Text = "P" & StrDup((2 - Len(cmbMes.SelectedItem)), "0") & cmbMes.SelectedItem & cmbAno.SelectedItem

@@ -227,11 +227,9 @@ Partial Public Class frmCnt_LibroMayor
     ''' keep both sides.
     ''' </summary>
     Private Sub Calcular_Col1y2()
-        Dim pos As String
         '**********************************
         bolExisteCtaAju = False
         For intI = 0 To davCdx.Count - 1
-            pos = intI.ToString
             Try
                 ' Reads the table by position while looping over the view's count. At this point
                 ' the view is the table's unfiltered default view.
