@@ -234,7 +234,7 @@ Public Class frmCnt_ConsultarPresupAnual
         End If
     End Sub
     Private Sub txtCc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc.KeyDown
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then
             If Len(txtCc.Text) <> 0 Then
                 ' Enter or Down pads the code with leading zeros, so "5" becomes "005". That fills
                 ' MaxLength and fires the lookup through TextChanged.

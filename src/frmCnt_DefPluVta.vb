@@ -133,7 +133,7 @@ Public Class frmCnt_DefPluVta
     Private Sub txtNum_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtNum.KeyDown
         ' Enter or Down pads a single digit so it reaches MaxLength and triggers the load, for
         ' example "5" becomes "05".
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then   'SI PRESIONÓ ENTER (13) Ó BAJO (40).
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then   'SI PRESIONÓ ENTER (13) Ó BAJO (40).
             If txtNum.Text.Trim <> "" Then
                 txtNum.Text = Format(CInt(txtNum.Text), "00")
             End If
@@ -159,7 +159,7 @@ Public Class frmCnt_DefPluVta
 
     Private Sub txtPlu_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPlu.KeyUp
         ' Up or Escape in the Plu field drops the edit and clears every field.
-        If e.KeyCode = 38 Or e.KeyCode = 27 Then   'SI PRESIONÓ (38) ARRIBA, ESCAPE.
+        If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then   'SI PRESIONÓ (38) ARRIBA, ESCAPE.
             Inicializar_camposTxt()
             ActivarInactivar_campos(False)
             txtNum.Enabled = True
@@ -168,7 +168,7 @@ Public Class frmCnt_DefPluVta
     End Sub
 
     Private Sub txtPlu_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPlu.KeyDown
-        If e.KeyCode = 13 Or e.KeyCode = 40 Then   'SI PRESIONÓ ENTER (13) Ó BAJO (40).
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Down Then   'SI PRESIONÓ ENTER (13) Ó BAJO (40).
             txtDesc.Focus()
         End If
     End Sub
@@ -184,7 +184,7 @@ Public Class frmCnt_DefPluVta
     End Sub
 
     Private Sub txtDesc_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDesc.KeyUp
-        If e.KeyCode = 38 Or e.KeyCode = 27 Then   'SI PRESIONÓ (38) ARRIBA, ESCAPE.
+        If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then   'SI PRESIONÓ (38) ARRIBA, ESCAPE.
             txtPlu.Focus()
         End If
     End Sub

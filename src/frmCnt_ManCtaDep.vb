@@ -363,7 +363,7 @@ Public Class frmCnt_ManCtaDep
 
     Private Sub txtCc1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc1.KeyDown
         ' KeyCode 13 is Enter and 40 is Down arrow.
-        If (e.KeyCode = 13) Or (e.KeyCode = 40) Then
+        If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Down) Then
             If Len(txtCc1.Text) = 4 Then
                 txtCc2.Focus()
             Else
@@ -403,7 +403,7 @@ Public Class frmCnt_ManCtaDep
     End Sub
 
     Private Sub txtCc2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc2.KeyDown
-        If (e.KeyCode = 13) Or (e.KeyCode = 40) Then
+        If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Down) Then
             Dim intL As Integer
             intL = Len(txtCc2.Text)
             ' An empty second level means only the major account was given, and posting to a major
@@ -442,7 +442,7 @@ Public Class frmCnt_ManCtaDep
 
     Private Sub txtCc2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc2.KeyUp
         ' Up arrow (38) or Escape (27) goes back one level.
-        If (e.KeyCode = 38) Or (e.KeyCode = 27) Then
+        If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Escape) Then
             txtCc1.Focus()
         End If
     End Sub
@@ -472,7 +472,7 @@ Public Class frmCnt_ManCtaDep
     End Sub
 
     Private Sub txtCc3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc3.KeyDown
-        If (e.KeyCode = 13) Or (e.KeyCode = 40) Then
+        If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Down) Then
             Dim intL As Integer
             intL = Len(txtCc3.Text)
             ' An empty third level leaves a two-level key; Verifica_Cc then checks whether any
@@ -520,7 +520,7 @@ Public Class frmCnt_ManCtaDep
     End Sub
 
     Private Sub txtCc3_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc3.KeyUp
-        If (e.KeyCode = 38) Or (e.KeyCode = 27) Then
+        If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Escape) Then
             txtCc2.Focus()
         End If
     End Sub
@@ -566,7 +566,7 @@ Public Class frmCnt_ManCtaDep
     End Sub
 
     Private Sub txtCc4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc4.KeyDown
-        If (e.KeyCode = 13) Or (e.KeyCode = 40) Then
+        If (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Down) Then
             Dim intL As Integer
             intL = Len(txtCc4.Text)
             ' An empty fourth level leaves a three-level key; Verifica_Cc then checks for
@@ -615,7 +615,7 @@ Public Class frmCnt_ManCtaDep
     End Sub
 
     Private Sub txtCc4_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCc4.KeyUp
-        If (e.KeyCode = 38) Or (e.KeyCode = 27) Then
+        If (e.KeyCode = Keys.Up) Or (e.KeyCode = Keys.Escape) Then
             txtCc3.Focus()
         End If
     End Sub
