@@ -1115,9 +1115,9 @@ Public Class frmCnt_CrearRepPer
         For intJ = 1 To intL
             If Mid(strFor1.Trim, intJ, 1) = "+" Or Mid(strFor1.Trim, intJ, 1) = "-" Or intJ = intL Then
                 If intJ = intL Then
-                    strCtaX = Mid(strFor1.Trim, CInt(intP), CInt(intJ - intP + 1)).Trim
+                    strCtaX = Mid(strFor1.Trim, intP, intJ - intP + 1).Trim
                 Else
-                    strCtaX = Mid(strFor1.Trim, CInt(intP), CInt(intJ - intP)).Trim
+                    strCtaX = Mid(strFor1.Trim, intP, intJ - intP).Trim
                 End If
                 intP = intJ + 1
                 ' Term length picks the catalog level: 4 for a major account, then 9, 14 and 19
@@ -1453,9 +1453,9 @@ Public Class frmCnt_CrearRepPer
                         If Mid(strFor1.Trim, intJ, 1) = "+" Or Mid(strFor1.Trim, intJ, 1) = "-" Or intJ = intL Then
                             strSigA = strSigS
                             If intJ = intL Then
-                                strCtaX = Mid(strFor1.Trim, CInt(intP), CInt(intJ - intP + 1)).Trim
+                                strCtaX = Mid(strFor1.Trim, intP, intJ - intP + 1).Trim
                             Else
-                                strCtaX = Mid(strFor1.Trim, CInt(intP), CInt(intJ - intP)).Trim
+                                strCtaX = Mid(strFor1.Trim, intP, intJ - intP).Trim
                                 strSigS = Mid(strFor1.Trim, intJ, 1)
                             End If
                             intLen = Len(strCtaX)
