@@ -1,35 +1,6 @@
 Imports System.IO
 Imports System.IO.Compression
 
-' J52 interfase de ventas (J52a-e).
-Public Class InterfaseVentas
-    Private ReadOnly bd As String
-
-    Public Sub New()
-        Preparar()
-        bd = modstrBDCnt
-    End Sub
-
-    ' El respaldo BK<mmddaaaa>.zip del punto de venta: una cuenta con dos artículos de la supercategoría 1
-    ' (116 y 58) pagada con la forma 92101.
-    Private Shared Sub Respaldo(ByVal strZip As String)
-        Dim lineas = {"ORDER1",
-            Renglon(9, "0", 28, "02", 46, "  174.00", 54, "   24.00", 70, "    0.00", 95, "0001"),
-            Renglon(5, "14", 9, "1", 29, "1", 31, "1", 70, "  116.00", 111, "1"),
-            Renglon(5, "14", 9, "1", 29, "1", 31, "1", 70, "   58.00", 111, "1"),
-            Renglon(9, "1", 31, "92101", 62, "    0.00", 70, "  174.00")}
-        If File.Exists(strZip) Then File.Delete(strZip)
-        Using z = ZipFile.Open(strZip, ZipArchiveMode.Create)
-            For Each n In {"order1.que", "pos-b", "pos-b.xxx"}
-                Using w As New StreamWriter(z.CreateEntry(n).Open)
-                    If n = "order1.que" Then w.Write(String.Join(vbCrLf, lineas) & vbCrLf) Else w.Write("POS")
-                End Using
-            Next
-        End Using
-    End Sub
-
-End Class
-
 ' Contabilidad electrónica (J57 a J60), cada una deja un zip con su XML.
 Public Class ContabilidadElectronica
     Public Sub New()
