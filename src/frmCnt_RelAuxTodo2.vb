@@ -1150,54 +1150,54 @@ Partial Public Class frmCnt_RelAuxTodo2
             Kill(strArchXml)             'Mata archivo anterior
         Catch ex As Exception
         End Try
-        Dim existXML As New XmlTextWriter(strArchXml, System.Text.Encoding.UTF8)
-        existXML.Formatting = Formatting.Indented                       'Identar
-        existXML.Indentation = 4                                        'Indentacion
+        Dim myXmlTextWriter As New XmlTextWriter(strArchXml, System.Text.Encoding.UTF8)
+        myXmlTextWriter.Formatting = Formatting.Indented                       'Identar
+        myXmlTextWriter.Indentation = 4                                        'Indentacion
 
 
-        existXML.WriteStartDocument()
-        existXML.WriteStartElement("BCE", "Balanza", "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion")
-        existXML.WriteAttributeString("xmlns", "xsi", Nothing, "http://www.w3.org/2001/XMLSchema-instance")
+        myXmlTextWriter.WriteStartDocument()
+        myXmlTextWriter.WriteStartElement("BCE", "Balanza", "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion")
+        myXmlTextWriter.WriteAttributeString("xmlns", "xsi", Nothing, "http://www.w3.org/2001/XMLSchema-instance")
 
-        existXML.WriteAttributeString("xsi", "schemaLocation", Nothing, "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion/BalanzaComprobacion_1_3.xsd")
+        myXmlTextWriter.WriteAttributeString("xsi", "schemaLocation", Nothing, "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion/BalanzaComprobacion_1_3.xsd")
 
         '--------------------------------------------------
         'Inicia atributos
         '--------------------------------------------------
         'Version
-        existXML.WriteStartAttribute("Version")
+        myXmlTextWriter.WriteStartAttribute("Version")
         ' "1.3" must agree with the 1_3 namespace and schema used for Balanza and Ctas.
-        existXML.WriteValue("1.3")
-        existXML.WriteEndAttribute()
+        myXmlTextWriter.WriteValue("1.3")
+        myXmlTextWriter.WriteEndAttribute()
 
         'RFC
-        existXML.WriteStartAttribute("RFC")
-        existXML.WriteValue(modRfc.Trim)
-        existXML.WriteEndAttribute()
+        myXmlTextWriter.WriteStartAttribute("RFC")
+        myXmlTextWriter.WriteValue(modRfc.Trim)
+        myXmlTextWriter.WriteEndAttribute()
 
         'Mes
-        existXML.WriteStartAttribute("Mes")
+        myXmlTextWriter.WriteStartAttribute("Mes")
         ' Mes is the two-digit item from cmbMes, and Anio the four-digit item from cmbAno.
-        existXML.WriteValue(cmbMes.SelectedItem.ToString)
-        existXML.WriteEndAttribute()
+        myXmlTextWriter.WriteValue(cmbMes.SelectedItem.ToString)
+        myXmlTextWriter.WriteEndAttribute()
 
         'Anio
-        existXML.WriteStartAttribute("Anio")
-        existXML.WriteValue(cmbAno.SelectedItem.ToString)
-        existXML.WriteEndAttribute()
+        myXmlTextWriter.WriteStartAttribute("Anio")
+        myXmlTextWriter.WriteValue(cmbAno.SelectedItem.ToString)
+        myXmlTextWriter.WriteEndAttribute()
 
         'TipoEnvio (N = Normal; C = Complementaria)
-        existXML.WriteStartAttribute("TipoEnvio")
-        existXML.WriteValue(strTipEnv)
-        existXML.WriteEndAttribute()
+        myXmlTextWriter.WriteStartAttribute("TipoEnvio")
+        myXmlTextWriter.WriteValue(strTipEnv)
+        myXmlTextWriter.WriteEndAttribute()
 
         'FechaModBal (Es obligatorio llenar la fecha de modificación cuando sea tipo de envío complementario)
         If strTipEnv = "C" Then
             ' Written only for complementary files, as yyyy-MM-dd from dtpFecMod. That picker is
             ' shown only while BC is checked.
-            existXML.WriteStartAttribute("FechaModBal")
-            existXML.WriteValue(Format(dtpFecMod.Value.Date, "yyyy-MM-dd"))
-            existXML.WriteEndAttribute()
+            myXmlTextWriter.WriteStartAttribute("FechaModBal")
+            myXmlTextWriter.WriteValue(Format(dtpFecMod.Value.Date, "yyyy-MM-dd"))
+            myXmlTextWriter.WriteEndAttribute()
         End If
 
         intMax = davCta.Count
@@ -1210,40 +1210,40 @@ Partial Public Class frmCnt_RelAuxTodo2
             grdCta.CurrentRowIndex = intJ
             grdCta.UnSelect(grdCta.CurrentRowIndex) 'Deselecciona el renglón 
 
-            existXML.WriteStartElement("BCE", "Ctas", "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion")
+            myXmlTextWriter.WriteStartElement("BCE", "Ctas", "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion")
 
             Asignar_Variables()
 
-            existXML.WriteStartAttribute("NumCta")                          'numeroCuenta (NVARCHAR (50))
-            existXML.WriteValue(strNumCta)
-            existXML.WriteEndAttribute()
+            myXmlTextWriter.WriteStartAttribute("NumCta")                          'numeroCuenta (NVARCHAR (50))
+            myXmlTextWriter.WriteValue(strNumCta)
+            myXmlTextWriter.WriteEndAttribute()
 
-            existXML.WriteStartAttribute("SaldoIni")                        'saldoIniciaPeriodo
+            myXmlTextWriter.WriteStartAttribute("SaldoIni")                        'saldoIniciaPeriodo
             ' "##0.00" gives two decimals and no thousands separator: 1234.5 becomes "1234.50",
             ' and -12 becomes "-12.00". The decimal mark follows the current culture.
-            existXML.WriteValue(Format(decSalIni, "##0.00"))
-            existXML.WriteEndAttribute()
+            myXmlTextWriter.WriteValue(Format(decSalIni, "##0.00"))
+            myXmlTextWriter.WriteEndAttribute()
 
-            existXML.WriteStartAttribute("Debe")                        'debe
-            existXML.WriteValue(Format(decDebe, "##0.00"))
-            existXML.WriteEndAttribute()
+            myXmlTextWriter.WriteStartAttribute("Debe")                        'debe
+            myXmlTextWriter.WriteValue(Format(decDebe, "##0.00"))
+            myXmlTextWriter.WriteEndAttribute()
 
-            existXML.WriteStartAttribute("Haber")                        'haber
-            existXML.WriteValue(Format(decHaber, "##0.00"))
-            existXML.WriteEndAttribute()
+            myXmlTextWriter.WriteStartAttribute("Haber")                        'haber
+            myXmlTextWriter.WriteValue(Format(decHaber, "##0.00"))
+            myXmlTextWriter.WriteEndAttribute()
 
-            existXML.WriteStartAttribute("SaldoFin")                        'saldoFinal
-            existXML.WriteValue(Format(decSalFin, "##0.00"))
-            existXML.WriteEndAttribute()
+            myXmlTextWriter.WriteStartAttribute("SaldoFin")                        'saldoFinal
+            myXmlTextWriter.WriteValue(Format(decSalFin, "##0.00"))
+            myXmlTextWriter.WriteEndAttribute()
 
-            existXML.WriteEndElement()
+            myXmlTextWriter.WriteEndElement()
         Next
 
-        existXML.WriteEndElement()
-        existXML.WriteEndDocument()
+        myXmlTextWriter.WriteEndElement()
+        myXmlTextWriter.WriteEndDocument()
         ' The file must be flushed and closed before Compacta_Arch reads it.
-        existXML.Flush()
-        existXML.Close()
+        myXmlTextWriter.Flush()
+        myXmlTextWriter.Close()
 
         If grdCta.CurrentRowIndex <> -1 Then
             grdCta.CurrentRowIndex = 0
