@@ -503,10 +503,10 @@ salpto:
             Case 0
             Case 1
                 mTit = 1
-                Dim frmLCxc As New frmCnt_ConsultarPolsRes
-                frmLCxc.WindowState = FormWindowState.Minimized
-                frmLCxc.ShowDialog()
-                frmLCxc.Dispose()
+                Dim frmConsultarPolsRes As New frmCnt_ConsultarPolsRes
+                frmConsultarPolsRes.WindowState = FormWindowState.Minimized
+                frmConsultarPolsRes.ShowDialog()
+                frmConsultarPolsRes.Dispose()
                 mTit = 0
                 Beep()
                 Me.Close()

@@ -491,9 +491,9 @@ Public Class frmCnt_RepCompAnual
                 End If
             Case 8
                 Cursor.Current = Cursors.WaitCursor
-                Dim frmGraficaCta As New frmCnt_RepAudAnual
-                frmGraficaCta.ShowDialog()
-                frmGraficaCta.Dispose()
+                Dim frmRepAudAnual As New frmCnt_RepAudAnual
+                frmRepAudAnual.ShowDialog()
+                frmRepAudAnual.Dispose()
                 Cursor.Current = Cursors.Default
         End Select
     End Sub

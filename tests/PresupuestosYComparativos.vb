@@ -130,8 +130,8 @@ Public Class AuditoriaAnual
                 Calcular(a, 4, "Bw1")
                 Boton(a, 2)
             End Sub)
-        Using frmGraficaCta As New frmCnt_RepAudAnual
-            frmGraficaCta.ShowDialog()
+        Using frmRepAudAnual As New frmCnt_RepAudAnual
+            frmRepAudAnual.ShowDialog()
         End Using
         falla()
         Assert.Contains("de Contabilidad de los años 2022, 2023, 2024", Assert.Single(Mensajes))
@@ -154,8 +154,8 @@ Public Class AuditoriaAnual
                 Contabilidad.Esperar(Function() Not a.btnCancelar.Visible)
                 Boton(a, 2)
             End Sub)
-        Using frmGraficaCta As New frmCnt_RepAudAnual
-            frmGraficaCta.ShowDialog()
+        Using frmRepAudAnual As New frmCnt_RepAudAnual
+            frmRepAudAnual.ShowDialog()
         End Using
         falla()
         Assert.Equal({1160D, 250D}, Numeros(rpt(), "Abr"))
@@ -199,8 +199,8 @@ Public Class ReglasPresupuestosYComparativos
                 a.txtRep.Text = "001" : a.txtRep.Text = ""
                 Boton(a, 4)
             End Sub)
-        Using frmGraficaCta As New frmCnt_RepAudAnual
-            frmGraficaCta.ShowDialog()
+        Using frmRepAudAnual As New frmCnt_RepAudAnual
+            frmRepAudAnual.ShowDialog()
         End Using
         falla()
         Assert.Equal("Debe seleccionar un reporte personalizado", Mensajes.Last)

@@ -95,10 +95,10 @@ Public Class Desatendidos
         mMet = 1
         Try
             mTit = 1   ' lo que hace frmCnt_MenuPrincipal_Load en Case 1
-            Dim frmLCxc As New frmCnt_ConsultarPolsRes
-            frmLCxc.WindowState = FormWindowState.Minimized
-            frmLCxc.ShowDialog()
-            frmLCxc.Dispose()
+            Dim frmConsultarPolsRes As New frmCnt_ConsultarPolsRes
+            frmConsultarPolsRes.WindowState = FormWindowState.Minimized
+            frmConsultarPolsRes.ShowDialog()
+            frmConsultarPolsRes.Dispose()
             mTit = 0
         Finally
             mMet = 0
