@@ -25,8 +25,8 @@ Module Main
         DataDir = Path.GetFullPath(If(a.Length > If(run, 3, 1), a(If(run, 3, 1)), "data"))
         Dim s As New Session
         s.Connect("")
-        s.Exec1("CREATE DATABASE IF NOT EXISTS master CHARACTER SET latin1 COLLATE latin1_general_ci")
-        s.Exec1("CREATE TABLE IF NOT EXISTS master.tds_files (name varchar(128) PRIMARY KEY, datafile varchar(1000), logfile varchar(1000))")
+        s.ExecSql("CREATE DATABASE IF NOT EXISTS master CHARACTER SET latin1 COLLATE latin1_general_ci")
+        s.ExecSql("CREATE TABLE IF NOT EXISTS master.tds_files (name varchar(128) PRIMARY KEY, datafile varchar(1000), logfile varchar(1000))")
         If run Then Return RunScript(s, a(1), a(2))
         s.Conn.Dispose()
         Dim l As New Sockets.TcpListener(IPAddress.Loopback, CInt(a(0)))

@@ -111,7 +111,7 @@ Public Class Session
     Public Sub Connect(dbName As String)
         Conn = New MySqlConnection(CnStr & If(dbName = "", "", ";Database=" & dbName))
         Conn.Open()
-        Exec1("SET SESSION sql_mode='" & SqlMode & "'")
+        ExecSql("SET SESSION sql_mode='" & SqlMode & "'")
     End Sub
 
     Function ResolveDb(name As String) As String
@@ -135,7 +135,7 @@ Public Class Session
         End SyncLock
     End Function
 
-    Function Exec1(sql As String, ParamArray p() As Object) As Integer
+    Function ExecSql(sql As String, ParamArray p() As Object) As Integer
         Using c As New MySqlCommand(sql, Conn) With {.CommandTimeout = 0}
             For k = 0 To p.Length - 1 : c.Parameters.AddWithValue("@p" & k, If(p(k), DBNull.Value)) : Next
             Return c.ExecuteNonQuery()
@@ -267,11 +267,11 @@ Public Class Session
                     If t(e).T = "+=" Then ex.InsertRange(0, {t(1), New Tok("P"c, "+")})
                     Assign(prm, t(1).T, Scalar(ex, prm))
                 End If
-            Case "BEGIN" : Exec1("START TRANSACTION")
-            Case "COMMIT", "ROLLBACK" : Exec1(k)
+            Case "BEGIN" : ExecSql("START TRANSACTION")
+            Case "COMMIT", "ROLLBACK" : ExecSql(k)
             Case "DBCC"
                 If k2 = "CHECKIDENT" AndAlso t.Count > 7 AndAlso t(5).IsWord("RESEED") Then
-                    Exec1("ALTER TABLE `" & If(t(3).K = "S"c, TSql.StrVal(t(3)), t(3).T) & "` AUTO_INCREMENT = " & (CLng(t(7).T) + 1))
+                    ExecSql("ALTER TABLE `" & If(t(3).K = "S"c, TSql.StrVal(t(3)), t(3).T) & "` AUTO_INCREMENT = " & (CLng(t(7).T) + 1))
                 End If
             Case "CREATE", "ALTER", "DROP"
                 Dim w = If(k2 = "OR", If(t.Count > 3, t(3).U, ""), k2)
@@ -280,7 +280,7 @@ Public Class Session
                 ElseIf w = "DATABASE" Then
                     If k = "CREATE" Then CreateDb(t(2).T) Else If k = "DROP" Then DropDb(t(2).T)
                 Else
-                    If k = "CREATE" AndAlso t(2).T.StartsWith("#") Then Exec1("DROP TEMPORARY TABLE IF EXISTS `" & t(2).T & "`")
+                    If k = "CREATE" AndAlso t(2).T.StartsWith("#") Then ExecSql("DROP TEMPORARY TABLE IF EXISTS `" & t(2).T & "`")
                     Run(t, prm)
                     SyncLock StrColCache
                         StrColCache.Clear()
@@ -288,7 +288,7 @@ Public Class Session
                 End If
             Case "SELECT"
                 Dim ii = t.FindIndex(Function(x) x.IsWord("INTO"))
-                If ii > 0 AndAlso ii + 1 < t.Count AndAlso t(ii + 1).T.StartsWith("#") Then Exec1("DROP TEMPORARY TABLE IF EXISTS `" & t(ii + 1).T & "`")
+                If ii > 0 AndAlso ii + 1 < t.Count AndAlso t(ii + 1).T.StartsWith("#") Then ExecSql("DROP TEMPORARY TABLE IF EXISTS `" & t(ii + 1).T & "`")
                 If k2.StartsWith("@") AndAlso t.Count > 2 AndAlso t(2).T = "=" Then SelAssign(t, prm) Else Run(t, prm)
             Case Else : Run(t, prm)
         End Select
@@ -310,7 +310,7 @@ Public Class Session
         Return r
     End Function
 
-    Function Tr(t As List(Of Tok), prm As Dictionary(Of String, Object)) As String
+    Function ToMariaSql(t As List(Of Tok), prm As Dictionary(Of String, Object)) As String
         Dim ck = ColKinds()
         Return TSql.Translate(ReplaceSysVars(t), Function(x)
                                           If x.K = "V"c AndAlso prm.ContainsKey("#" & x.T) Then Return If(Regex.IsMatch(CStr(prm("#" & x.T)), "char|text|sysname", RegexOptions.IgnoreCase), 1, 0)
@@ -321,7 +321,7 @@ Public Class Session
 
     Sub Run(t As List(Of Tok), prm As Dictionary(Of String, Object))
         If t(0).IsWord("INSERT") Then t = NoIdentity(t)
-        Dim sql = Tr(t, prm), k = t(0).U
+        Dim sql = ToMariaSql(t, prm), k = t(0).U
         Dim ti = t.FindIndex(Function(x) x.IsWord("INTO") OrElse x.IsWord("UPDATE") OrElse x.IsWord("INSERT"))
         LastTable = If(ti >= 0 AndAlso ti + 1 < t.Count, If(t(ti + 1).IsWord("INTO"), If(ti + 2 < t.Count, t(ti + 2).T, ""), t(ti + 1).T), "")
         If sql.IndexOf("sysprocesses", StringComparison.OrdinalIgnoreCase) >= 0 Then RefreshProcs()
@@ -364,7 +364,7 @@ Public Class Session
 
     Function Scalar(e As List(Of Tok), prm As Dictionary(Of String, Object)) As Object
         e = e.ToList : e.Insert(0, New Tok("W"c, "SELECT"))
-        Using c = Cmd(Tr(e, prm), prm), r = c.ExecuteReader()
+        Using c = Cmd(ToMariaSql(e, prm), prm), r = c.ExecuteReader()
             Return If(r.Read(), r.GetValue(0), DBNull.Value)
         End Using
     End Function
@@ -383,7 +383,7 @@ Public Class Session
         End While
         o.AddRange(t.Skip(i))
         RowCnt = 0
-        Using c = Cmd(Tr(o, prm), prm), r = c.ExecuteReader()
+        Using c = Cmd(ToMariaSql(o, prm), prm), r = c.ExecuteReader()
             While r.Read()
                 For k = 0 To vars.Count - 1 : Assign(prm, vars(k), r.GetValue(k)) : Next
                 RowCnt += 1
@@ -525,14 +525,14 @@ Public Class Session
         End While
         If a + 1 >= t.Count Then Throw New SqlErr(102, 15, "Incorrect syntax near '" & name & "'.")
         Dim hdr = If(a > i, Src.Substring(t(i).P, t(a - 1).E - t(i).P), "")
-        Exec1("CREATE TABLE IF NOT EXISTS tds_procedures (name varchar(128) CHARACTER SET utf8mb4 PRIMARY KEY, header text CHARACTER SET utf8mb4, body longtext CHARACTER SET utf8mb4)")
+        ExecSql("CREATE TABLE IF NOT EXISTS tds_procedures (name varchar(128) CHARACTER SET utf8mb4 PRIMARY KEY, header text CHARACTER SET utf8mb4, body longtext CHARACTER SET utf8mb4)")
         Using c As New MySqlCommand("SELECT COUNT(*) FROM tds_procedures WHERE name = @n", Conn)
             c.Parameters.AddWithValue("@n", name)
             Dim exists = Convert.ToInt32(c.ExecuteScalar()) > 0
             If k = "CREATE" AndAlso Not t(1).IsWord("OR") AndAlso exists Then Throw New SqlErr(2714, 16, "There is already an object named '" & name & "' in the database.")
             If k = "ALTER" AndAlso Not exists Then Throw New SqlErr(208, 16, "Invalid object name '" & name & "'.")
         End Using
-        Exec1("REPLACE INTO tds_procedures VALUES (@p0, @p1, @p2)", name, hdr, Src.Substring(t(a + 1).P))
+        ExecSql("REPLACE INTO tds_procedures VALUES (@p0, @p1, @p2)", name, hdr, Src.Substring(t(a + 1).P))
         W.Done(0, 0, 0)
     End Sub
 
@@ -542,7 +542,7 @@ Public Class Session
         For Each it In TSql.Commas(t, i, t.Count)
             Dim name = it(it.Count - 1).T, n = 0
             Try
-                n = Exec1("DELETE FROM tds_procedures WHERE name = @p0", name)
+                n = ExecSql("DELETE FROM tds_procedures WHERE name = @p0", name)
             Catch ex As MySqlException
             End Try
             If n = 0 AndAlso i = 2 Then Throw New SqlErr(3701, 11, "Cannot drop the procedure '" & name & "', because it does not exist or you do not have permission.")
@@ -563,7 +563,7 @@ Public Class Session
 
     Public Sub CreateDb(name As String)
         If ResolveDb(name) IsNot Nothing Then Throw New SqlErr(1801, 16, "Database '" & name & "' already exists. Choose a different database name.")
-        Exec1("CREATE DATABASE `" & name.Replace("`", "``") & "` CHARACTER SET latin1 COLLATE latin1_general_ci")
+        ExecSql("CREATE DATABASE `" & name.Replace("`", "``") & "` CHARACTER SET latin1 COLLATE latin1_general_ci")
         W.Done(0, 0, 0)
     End Sub
 
@@ -581,8 +581,8 @@ Public Class Session
         If real Is Nothing Then Throw New SqlErr(3701, 11, "Cannot drop the database '" & name & "', because it does not exist or you do not have permission.")
         If InUse(real, True) OrElse Db.Equals(real, StringComparison.OrdinalIgnoreCase) Then Throw New SqlErr(3702, 16, "Cannot drop database """ & real & """ because it is currently in use.")
         Dim f = Files(real)
-        Exec1("DROP DATABASE `" & real & "`")
-        Exec1("DELETE FROM master.tds_files WHERE name = @p0", real)
+        ExecSql("DROP DATABASE `" & real & "`")
+        ExecSql("DELETE FROM master.tds_files WHERE name = @p0", real)
         If f(0) IsNot Nothing Then File.Delete(f(0)) : File.Delete(f(1))
         W.Done(0, 0, 0)
     End Sub
@@ -614,8 +614,8 @@ Public Class Session
             File.Delete(f(0)) : Throw
         End Try
         File.WriteAllText(f(1), "-- log file of " & real & " (SQL Server stand-in: the data file holds the whole database)" & vbLf)
-        Exec1("DROP DATABASE `" & real & "`")
-        Exec1("DELETE FROM master.tds_files WHERE name = @p0", real)
+        ExecSql("DROP DATABASE `" & real & "`")
+        ExecSql("DELETE FROM master.tds_files WHERE name = @p0", real)
         W.Done(0, 0, 0)
     End Sub
 
@@ -626,14 +626,14 @@ Public Class Session
         If ResolveDb(name) IsNot Nothing Then Throw New SqlErr(1801, 16, "Database '" & name & "' already exists. Choose a different database name.")
         Dim f = LocalFile(fl(0)), lf = If(fl.Count > 1, LocalFile(fl(1)), Path.ChangeExtension(f, ".LDF"))
         If Not File.Exists(f) Then Throw New SqlErr(5120, 16, "Unable to open the physical file """ & fl(0) & """. Operating system error 2: ""2(The system cannot find the file specified.)"".")
-        Exec1("CREATE DATABASE `" & name.Replace("`", "``") & "` CHARACTER SET latin1 COLLATE latin1_general_ci")
+        ExecSql("CREATE DATABASE `" & name.Replace("`", "``") & "` CHARACTER SET latin1 COLLATE latin1_general_ci")
         Try
             Tool("mariadb", """" & name & """", f)
         Catch
-            Exec1("DROP DATABASE `" & name & "`")
+            ExecSql("DROP DATABASE `" & name & "`")
             Throw
         End Try
-        Exec1("REPLACE INTO master.tds_files VALUES (@p0, @p1, @p2)", name, f, lf)
+        ExecSql("REPLACE INTO master.tds_files VALUES (@p0, @p1, @p2)", name, f, lf)
         W.Done(0, 0, 0)
     End Sub
 
@@ -664,10 +664,10 @@ Public Class Session
 
     Sub RefreshProcs()
         SyncLock Sessions   ' a temporary table: this connection sees this stand-in's sessions only
-            Exec1("DROP TEMPORARY TABLE IF EXISTS master.sysprocesses")
-            Exec1("CREATE TEMPORARY TABLE master.sysprocesses (spid int, dbid smallint, dbname varchar(128), loginame char(128), hostname char(128), program_name char(128), cmd char(16), status char(30))")
+            ExecSql("DROP TEMPORARY TABLE IF EXISTS master.sysprocesses")
+            ExecSql("CREATE TEMPORARY TABLE master.sysprocesses (spid int, dbid smallint, dbname varchar(128), loginame char(128), hostname char(128), program_name char(128), cmd char(16), status char(30))")
             For Each x In Sessions.Values
-                Exec1("INSERT INTO master.sysprocesses VALUES (@p0, 0, @p1, @p2, @p3, @p4, @p5, 'sleeping')", x.Spid, x.Db, x.LoginName, x.Host, x.App, If(x Is Me, "SELECT", "AWAITING COMMAND"))
+                ExecSql("INSERT INTO master.sysprocesses VALUES (@p0, 0, @p1, @p2, @p3, @p4, @p5, 'sleeping')", x.Spid, x.Db, x.LoginName, x.Host, x.App, If(x Is Me, "SELECT", "AWAITING COMMAND"))
             Next
         End SyncLock
     End Sub

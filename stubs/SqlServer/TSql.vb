@@ -217,7 +217,7 @@ Public Module TSql
             t.InsertRange(0, {W("CREATE"), W("TABLE"), nm, W("AS")})
         End If
         If t.Count > 2 AndAlso t(0).IsWord("CREATE") AndAlso t(1).IsWord("TABLE") AndAlso t(2).T.StartsWith("#") Then t.Insert(1, W("TEMPORARY"))
-        t = Rw(t, 0, t.Count)
+        t = RewriteCalls(t, 0, t.Count)
         If t.Count > 2 AndAlso t(0).IsWord("CREATE") AndAlso (t(1).IsWord("TABLE") OrElse t(2).IsWord("TABLE")) AndAlso Not t.Any(Function(z) z.IsWord("SELECT")) Then t = TableDef(t)
         If t.Count > 1 AndAlso t(0).IsWord("CREATE") Then
             For i = t.Count - 1 To 0 Step -1
@@ -314,14 +314,14 @@ Public Module TSql
     End Function
 
     ' Rewrites the function calls of t(a..b-1), arguments first.
-    Function Rw(t As List(Of Tok), a As Integer, b As Integer) As List(Of Tok)
+    Function RewriteCalls(t As List(Of Tok), a As Integer, b As Integer) As List(Of Tok)
         Dim r As New List(Of Tok), i = a
         While i < b
             Dim x = t(i)
             If x.K = "W"c AndAlso i + 1 < b AndAlso t(i + 1).T = "(" Then
                 Dim c = Close(t, i + 1), ar As New List(Of List(Of Tok))
-                For Each g In Commas(t, i + 2, c) : ar.Add(Rw(g, 0, g.Count)) : Next
-                r.AddRange(Fn(x, ar))
+                For Each g In Commas(t, i + 2, c) : ar.Add(RewriteCalls(g, 0, g.Count)) : Next
+                r.AddRange(TranslateCall(x, ar))
                 i = c + 1
             Else
                 r.Add(x) : i += 1
@@ -338,7 +338,7 @@ Public Module TSql
         Return W(u.ToUpperInvariant())
     End Function
 
-    Function Fn(x As Tok, ar As List(Of List(Of Tok))) As List(Of Tok)
+    Function TranslateCall(x As Tok, ar As List(Of List(Of Tok))) As List(Of Tok)
         Select Case x.U
             Case "ISNULL" : Return CallF("IFNULL", ar)
             Case "LEN" : Return CallF("CHAR_LENGTH", New List(Of List(Of Tok)) From {CallF("RTRIM", ar)})
@@ -350,7 +350,7 @@ Public Module TSql
             Case "IIF" : Return CallF("IF", ar)
             Case "SCOPE_IDENTITY" : Return CallF("LAST_INSERT_ID", ar)
             Case "DB_NAME" : Return If(ar.Count = 0, CallF("DATABASE", ar), L(W("dbname")))
-            Case "DATEADD" : Return CallF("DATE_ADD", New List(Of List(Of Tok)) From {CallF("CAST", New List(Of List(Of Tok)) From {ar(2).Concat(Ty("AS DATETIME(3)")).ToList}), L(W("INTERVAL")).Concat(ar(1)).Concat({Unit(ar(0))}).ToList})
+            Case "DATEADD" : Return CallF("DATE_ADD", New List(Of List(Of Tok)) From {CallF("CAST", New List(Of List(Of Tok)) From {ar(2).Concat(Tokenize("AS DATETIME(3)")).ToList}), L(W("INTERVAL")).Concat(ar(1)).Concat({Unit(ar(0))}).ToList})
             Case "DATEDIFF" : Return CallF("TIMESTAMPDIFF", New List(Of List(Of Tok)) From {L(Unit(ar(0))), ar(1), ar(2)})
             Case "DATEPART" : Return CallF("EXTRACT", New List(Of List(Of Tok)) From {L(Unit(ar(0)), W("FROM")).Concat(ar(1)).ToList})
             Case "CAST"
@@ -390,22 +390,18 @@ Public Module TSql
         Return Nothing
     End Function
 
-    Function Ty(s As String) As List(Of Tok)
-        Return Tokenize(s)
-    End Function
-
     Function CastType(t As List(Of Tok)) As List(Of Tok)
         If t.Count = 0 Then Return t
         Dim n = If(t.Count > 2 AndAlso t(1).T = "(", t(2), Nothing)
         Select Case t(0).U
             Case "CHAR", "VARCHAR", "NCHAR", "NVARCHAR", "TEXT", "NTEXT", "SYSNAME"
-                Return Ty(If(n Is Nothing OrElse n.K <> "N"c, "CHAR", "CHAR(" & n.T & ")"))
-            Case "SMALLINT", "TINYINT", "BIGINT", "BIT" : Return Ty("SIGNED")
-            Case "MONEY" : Return Ty("DECIMAL(19,4)")
-            Case "SMALLMONEY" : Return Ty("DECIMAL(10,4)")
-            Case "FLOAT", "REAL" : Return Ty("DOUBLE")
-            Case "DATETIME", "SMALLDATETIME", "DATETIME2" : Return Ty("DATETIME(3)")
-            Case "DECIMAL", "NUMERIC" : If n Is Nothing Then Return Ty("DECIMAL(18,0)")
+                Return Tokenize(If(n Is Nothing OrElse n.K <> "N"c, "CHAR", "CHAR(" & n.T & ")"))
+            Case "SMALLINT", "TINYINT", "BIGINT", "BIT" : Return Tokenize("SIGNED")
+            Case "MONEY" : Return Tokenize("DECIMAL(19,4)")
+            Case "SMALLMONEY" : Return Tokenize("DECIMAL(10,4)")
+            Case "FLOAT", "REAL" : Return Tokenize("DOUBLE")
+            Case "DATETIME", "SMALLDATETIME", "DATETIME2" : Return Tokenize("DATETIME(3)")
+            Case "DECIMAL", "NUMERIC" : If n Is Nothing Then Return Tokenize("DECIMAL(18,0)")
         End Select
         Return t
     End Function
@@ -416,23 +412,23 @@ Public Module TSql
         Select Case t(0).U
             Case "CHAR", "NCHAR"
                 Dim len = If(n Is Nothing, 1, CInt(n.T))
-                Return Ty(If(len > 255, "VARCHAR(" & len & ")", "CHAR(" & len & ")") & If(t(0).U = "NCHAR", " CHARACTER SET utf8mb4", ""))
+                Return Tokenize(If(len > 255, "VARCHAR(" & len & ")", "CHAR(" & len & ")") & If(t(0).U = "NCHAR", " CHARACTER SET utf8mb4", ""))
             Case "VARCHAR", "NVARCHAR"
-                Return Ty(If(mx, "LONGTEXT", "VARCHAR(" & If(n Is Nothing, "1", n.T) & ")") & If(t(0).U = "NVARCHAR", " CHARACTER SET utf8mb4", ""))
-            Case "TEXT" : Return Ty("LONGTEXT")
-            Case "NTEXT" : Return Ty("LONGTEXT CHARACTER SET utf8mb4")
-            Case "SYSNAME" : Return Ty("VARCHAR(128) CHARACTER SET utf8mb4")
-            Case "DATETIME", "SMALLDATETIME", "DATETIME2" : Return Ty("DATETIME(3)")
-            Case "MONEY" : Return Ty("DECIMAL(19,4)")
-            Case "SMALLMONEY" : Return Ty("DECIMAL(10,4)")
-            Case "FLOAT" : Return Ty("DOUBLE")
-            Case "REAL" : Return Ty("FLOAT")
-            Case "BIT" : Return Ty("TINYINT(1)")
-            Case "TINYINT" : Return Ty("TINYINT UNSIGNED")
-            Case "UNIQUEIDENTIFIER" : Return Ty("CHAR(36)")
-            Case "IMAGE" : Return Ty("LONGBLOB")
-            Case "VARBINARY" : If mx Then Return Ty("LONGBLOB")
-            Case "DECIMAL", "NUMERIC" : If n Is Nothing Then Return Ty("DECIMAL(18,0)")
+                Return Tokenize(If(mx, "LONGTEXT", "VARCHAR(" & If(n Is Nothing, "1", n.T) & ")") & If(t(0).U = "NVARCHAR", " CHARACTER SET utf8mb4", ""))
+            Case "TEXT" : Return Tokenize("LONGTEXT")
+            Case "NTEXT" : Return Tokenize("LONGTEXT CHARACTER SET utf8mb4")
+            Case "SYSNAME" : Return Tokenize("VARCHAR(128) CHARACTER SET utf8mb4")
+            Case "DATETIME", "SMALLDATETIME", "DATETIME2" : Return Tokenize("DATETIME(3)")
+            Case "MONEY" : Return Tokenize("DECIMAL(19,4)")
+            Case "SMALLMONEY" : Return Tokenize("DECIMAL(10,4)")
+            Case "FLOAT" : Return Tokenize("DOUBLE")
+            Case "REAL" : Return Tokenize("FLOAT")
+            Case "BIT" : Return Tokenize("TINYINT(1)")
+            Case "TINYINT" : Return Tokenize("TINYINT UNSIGNED")
+            Case "UNIQUEIDENTIFIER" : Return Tokenize("CHAR(36)")
+            Case "IMAGE" : Return Tokenize("LONGBLOB")
+            Case "VARBINARY" : If mx Then Return Tokenize("LONGBLOB")
+            Case "DECIMAL", "NUMERIC" : If n Is Nothing Then Return Tokenize("DECIMAL(18,0)")
         End Select
         Return t
     End Function
