@@ -567,10 +567,16 @@ Public Class Session
         W.Done(0, 0, 0)
     End Sub
 
+    ' A client that has just closed its connection keeps its session here until that session's thread reads the
+    ' end of the stream, so a session on the database is given up to two seconds to end before it counts.
     Function InUse(real As String, withMe As Boolean) As Boolean
-        SyncLock Sessions
-            Return Sessions.Values.Any(Function(x) (withMe OrElse x IsNot Me) AndAlso String.Equals(x.Db, real, StringComparison.OrdinalIgnoreCase))
-        End SyncLock
+        For k = 1 To 20
+            SyncLock Sessions
+                If Not Sessions.Values.Any(Function(x) (withMe OrElse x IsNot Me) AndAlso String.Equals(x.Db, real, StringComparison.OrdinalIgnoreCase)) Then Return False
+            End SyncLock
+            Threading.Thread.Sleep(100)
+        Next
+        Return True
     End Function
 
     Sub DropDb(name As String)
