@@ -698,7 +698,7 @@ Public Class frmCnt_ManPolSalIni
                 End Try
 
                 ' Only keys of length 9, 14 or 19 get a line, each with the stored procedure for
-                ' its level. Keys of any other length get no line.
+                ' its level. Keys of any other length get no line and add nothing to the totals.
                 Select Case (Len(strCtaContab.Trim))
                     Case 9 'Subcuenta
                         strNomCta = "EXEC sp_NomSub " & PreparaStr(strCtaContab)
@@ -709,6 +709,9 @@ Public Class frmCnt_ManPolSalIni
                     Case 19 'SubSubSubCta
                         strNomCta = "EXEC sp_NomSubSubSub " & PreparaStr(strCtaContab)
                         Call Grabar_Movimiento()
+                    Case Else
+                        decDeb = 0
+                        decHab = 0
                 End Select
                 decTotDeb = decTotDeb + decDeb
                 decTotHab = decTotHab + decHab
