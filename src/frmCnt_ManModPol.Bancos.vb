@@ -510,24 +510,21 @@ Partial Public Class frmCnt_ManModPol
             strUuidAnt = mUuid
             mUuid = strUuid
             If strUuid <> StrDup(36, "0") Then
-                If strUuidAnt <> "" Then
-                    If strUuidAnt <> strUuid Then
-                        'Debemos validar que el uuid no esté ya asignado
-                        Leer_Asignacion()
-                        If bolAsig Then
-                            Beep()
-                            MessageBox.Show("El folio fiscal " & strUuid & "," & Chr(13) &
-                                            "ya está asignado a la póliza " & strCvePol & ".", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                            txtUuid.Text = ""
-                            txtUuid.Focus()
-                        ElseIf Mid(modVecCnt, 15, 1) <> "1" Then
-                            If Not Validar_InfoUuid() Then
-                                Exit Sub
-                            End If
-                            Registrar_Movimiento()
-                        Else
-                            Registrar_Movimiento()
+                If strUuidAnt <> strUuid Then
+                    'Debemos validar que el uuid no esté ya asignado
+                    Leer_Asignacion()
+                    If bolAsig Then
+                        Beep()
+                        MessageBox.Show("El folio fiscal " & strUuid & "," & Chr(13) &
+                                        "ya está asignado a la póliza " & strCvePol & ".", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        mUuid = strUuidAnt
+                        txtUuid.Text = ""
+                        txtUuid.Focus()
+                    ElseIf Mid(modVecCnt, 15, 1) <> "1" Then
+                        If Not Validar_InfoUuid() Then
+                            Exit Sub
                         End If
+                        Registrar_Movimiento()
                     Else
                         Registrar_Movimiento()
                     End If

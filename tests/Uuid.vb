@@ -43,6 +43,22 @@ Public Class Uuid
                      Filas(modstrBDCnt, "SELECT CONCAT(TRIM(CntCdx_Cta),'|',CntCdx_Deb,'|',CntCdx_Hab,'|',CntCdx_Rfc,'|',CntCdx_Uuid) FROM CntCdx ORDER BY CntCdx_Con"))
     End Sub
 
+    ' J44: en la póliza tomada de la consulta, el folio de otro renglón tecleado en un renglón nuevo se rechaza cada vez.
+    <Fact> Public Sub J44_Folio_ya_asignado_se_rechaza()
+        J01_Cargo_y_abono_con_UUID()
+        Con_Forma(Of frmCnt_ManModPol)("mniModPol_Click",
+            Sub(f)
+                Al_Manejar(Of frmCnt_ConsultaPol)(Sub(c) Boton(c, 4))
+                Boton(f, 2)
+                f.txtCc1.Text = "5101" : f.txtCc2.Text = "0001" : Tecla(f, f.txtCc3, Keys.Enter)
+                f.txtConc.Text = "TONER" : f.txtDebe.Text = "1160"
+                Dialogo(Of frmCnt_ConsultarProv)(f, "ToolStripMenuItem11_Click", Sub(c) Boton(c, 4))
+                f.txtUuid.Text = "11111111-2222-3333-4444-555555555555"
+                f.txtUuid.Text = "11111111-2222-3333-4444-555555555555"
+            End Sub)
+        Assert.Equal(2, Mensajes.Where(Function(m) m = "El folio fiscal 11111111-2222-3333-4444-555555555555," & vbCr & "ya está asignado a la póliza CO01000001.").Count)
+    End Sub
+
     ' J01f: el archivo importado graba la póliza con sus dos renglones de UUID, cada uno con el RFC y el folio del archivo.
     <Fact> Public Sub J01f_Importar_cargo_y_abono_con_UUID()
         Tipo_y_cuentas_con_UUID()
