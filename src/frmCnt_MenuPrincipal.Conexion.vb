@@ -344,7 +344,7 @@ Partial Public Class frmCnt_MenuPrincipal
     Private Sub ModificaPasswordSql()
 
         Try
-            cnnBDCnt.ConnectionString = strcnnBDCnt
+            cnnBDCnt.ConnectionString = modstrcnnBDCnt
             cnnBDCnt.Open()
 
             strParametros = "EXEC sp_password @old, @new, @loginame"
