@@ -187,6 +187,7 @@ Public Class frmCnt_CierreAnual
     Dim strNuevoAno As String
     Dim strRepLoc As String
     Dim bolCierreAnual As Boolean
+    Dim bolEnProceso As Boolean
     Dim bolExisteTipPol As Boolean
     Dim strVec As String
     Dim decSaldo As Decimal
@@ -268,6 +269,8 @@ Public Class frmCnt_CierreAnual
                     intMax = 5
                     Parametros_ProgressBar()
                     Cursor.Current = Cursors.WaitCursor
+                    tbaPrincipal.Buttons(3).Enabled = False
+                    bolEnProceso = True
 
                     Dim trdHiloCierre As New System.Threading.Thread(AddressOf Proceso_CierreAnual)
                     trdHiloCierre.Start()
@@ -290,7 +293,7 @@ Public Class frmCnt_CierreAnual
     End Sub
 
     Private Sub Proceso_CierreAnual()
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Calcular_CtasOrden()
         If Math.Abs(decOrd) > 0 Then
             If Mid(modVecCnt, 16, 1) = "1" Then
@@ -302,7 +305,7 @@ Public Class frmCnt_CierreAnual
                             + vbCr + vbCr + "Confirmar cierre....", "No autorizado...", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
                 If Respuesta = MsgBoxResult.No Then
                     bolCierreAnual = False
-                    Fin_DeProceso()
+                    Me.Invoke(New MethodInvoker(AddressOf Fin_DeProceso))
                     Exit Sub
                 End If
             Else
@@ -313,12 +316,12 @@ Public Class frmCnt_CierreAnual
                                  + vbCr + vbCr + "El saldo de las cuentas de orden debe ser cero." _
                                   + "Capture una póliza de ajuste para continuar...", "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 bolCierreAnual = False
-                Fin_DeProceso()
+                Me.Invoke(New MethodInvoker(AddressOf Fin_DeProceso))
                 Exit Sub
             End If
         End If
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Calcular_decResEje()
         If Math.Abs(decResEje) > 0 Then
             Respuesta = MessageBox.Show("Hay saldo en la cuenta de Resultado del Ejercicio " + modCtaRes.Trim _
@@ -330,7 +333,7 @@ Public Class frmCnt_CierreAnual
                             + vbCr + "Desea continuar ?", "Confirmar...", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
             If Respuesta = MsgBoxResult.No Then
                 bolCierreAnual = False
-                Fin_DeProceso()
+                Me.Invoke(New MethodInvoker(AddressOf Fin_DeProceso))
                 Exit Sub
             End If
         End If
@@ -340,7 +343,7 @@ Public Class frmCnt_CierreAnual
         strBD = "BDCnt"
         strPath = modPathBD + "\Cnt"
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         strNuevoAno = Format(Val(modAno) + 1, "0000")
         strBDNva = Mid(modstrBDCnt, 1, 13) + strNuevoAno
         Select Case modCnx
@@ -356,11 +359,11 @@ Public Class frmCnt_CierreAnual
             MessageBox.Show("El cierre ya fué realizado " _
                  + vbCr + "La Base de Datos " + strBDNva + ", ya existe", "Proceso no autorizado... ", MessageBoxButtons.OK, MessageBoxIcon.Error)
             bolCierreAnual = False
-            Fin_DeProceso()
+            Me.Invoke(New MethodInvoker(AddressOf Fin_DeProceso))
             Exit Sub
         End If
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
 
         Asignar_conexion()
         strConecBDant = strConecBD
@@ -368,69 +371,69 @@ Public Class frmCnt_CierreAnual
         strCnnBDant = strCnnBD
         Usuarios_conectados()
         If Not bolCierreAnual Then
-            Fin_DeProceso()
+            Me.Invoke(New MethodInvoker(AddressOf Fin_DeProceso))
             Exit Sub
         End If
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Valida_BD()
 
         intMax = 11
-        Parametros_ProgressBar()
+        Me.Invoke(New MethodInvoker(AddressOf Parametros_ProgressBar))
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Calcular_Resultados() '***********************************************************
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         strTipo = "P"
         strActividad = "Proceso automático Contabilidad: Cierre anual. Se creó el " + strNuevoAno + "."
         Registra_seguridad()
         Registra_seguridadChp()
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Separar_BD()
         If Not bolCierreAnual Then
-            Fin_DeProceso()
+            Me.Invoke(New MethodInvoker(AddressOf Fin_DeProceso))
             Exit Sub
         End If
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Copiar_BaseDatos()
         If Not bolCierreAnual Then
-            Fin_DeProceso()
+            Me.Invoke(New MethodInvoker(AddressOf Fin_DeProceso))
             Exit Sub
         End If
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Asignar_conexion()
         Adjuntar_BD()
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Mid(strVectorAnos, (4 * (modSistema - 1)) + 1, 4) = strNuevoAno.ToString
         Mid(strVectorAnos, 5, 4) = strNuevoAno.ToString
         modAno = strNuevoAno
         modVectorAnos = strVectorAnos
         Grabar_VectorAnos()
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Borrar_InfoBD()
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         strConecBDnva = strConecBD
         strConecBD = strConecBDant
         strCnnBDnva = strCnnBD
         Adjuntar_BD()
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Crear_PolizaApertura()
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         strDatos = "DBCC SHRINKDATABASE ([" + Replace(strBDNva, "]", "]]") + "], 0)"
         Actualiza_Datos()
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Beep()
-        lblFinProceso.Text = "Fin de proceso..."
+        Me.Invoke(New MethodInvoker(Sub() lblFinProceso.Text = "Fin de proceso..."))
         MessageBox.Show("Listo para trabajar con el año " + modAno _
                   + vbCr + "Se cerrará la aplicación...", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
         bolCierreAnual = True
@@ -453,6 +456,7 @@ Public Class frmCnt_CierreAnual
     End Sub
 
     Private Sub Fin_DeProceso()
+        bolEnProceso = False
         Cursor.Current = Cursors.Default
         pbar1.Dispose()
 
@@ -464,6 +468,10 @@ Public Class frmCnt_CierreAnual
             mCieAnu = 1
             Me.Close()
         End If
+    End Sub
+
+    Private Sub frmCnt_CierreAnual_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        e.Cancel = bolEnProceso
     End Sub
 
     Private Sub Calcular_CtasOrden()
@@ -1297,10 +1305,10 @@ Public Class frmCnt_CierreAnual
 
         strPolAnt = ""
         intMax = davCdx.Count
-        Parametros_ProgressBar()
+        Me.Invoke(New MethodInvoker(AddressOf Parametros_ProgressBar))
         'Auditoria indez de cuentas
         For intI = 0 To davCdx.Count - 1
-            pbar1.PerformStep()
+            Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
             Inicia_Validacion()
             Aud0()
         Next
@@ -1308,11 +1316,11 @@ Public Class frmCnt_CierreAnual
         If davCdx2.Count > 0 Then Proceso_Corregir()
 
         intMax = davCdx.Count
-        Parametros_ProgressBar()
+        Me.Invoke(New MethodInvoker(AddressOf Parametros_ProgressBar))
         'Auditoria longitud de pólizas
         For intI = 0 To davCdx.Count - 1
 
-            pbar1.PerformStep()
+            Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
             Inicia_Validacion()
             Aud1()
         Next
@@ -1320,9 +1328,9 @@ Public Class frmCnt_CierreAnual
         If davCdx2.Count > 0 Then Proceso_Corregir()
 
         intMax = davCdx.Count
-        Parametros_ProgressBar()
+        Me.Invoke(New MethodInvoker(AddressOf Parametros_ProgressBar))
         For intI = 0 To davCdx.Count - 1
-            pbar1.PerformStep()
+            Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
             Inicia_Validacion()
             Aud2()
         Next
