@@ -1016,6 +1016,7 @@ Public Class frmCnt_CierreAnual
         Catch oErr As System.Exception
             MessageBox.Show(oErr.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             bolCierreAnual = False
+            Adjuntar_BD()
         End Try
     End Sub
 
