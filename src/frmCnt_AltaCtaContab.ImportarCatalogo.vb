@@ -203,8 +203,8 @@ Partial Public Class frmCnt_AltaCtaContab
                     strStaUuidX = ""
                 End Try
 
-                strTip = ""
-                strNat = ""
+                strTip = cmbTip.SelectedIndex.ToString
+                strNat = cmbNat.SelectedIndex.ToString
                 Try
                     strMonX = txtMon.Text.Trim
                 Catch ex As Exception

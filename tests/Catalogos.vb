@@ -409,6 +409,13 @@ Public Class Catalogos
         Assert.Equal("BANAMEX  CHEQUES|102.01", Valor(bd, "SELECT CONCAT(CntCat_Nombre,'|',CntCat_CodAgr) FROM CntCat WHERE CntCat_Clave='1102 0001 0001'"))
     End Sub
 
+    ' J02: las subcuentas importadas toman el tipo y la naturaleza que la forma muestra y confirma (los de 1102).
+    <Fact> Public Sub J02_Importacion_con_tipo_y_naturaleza()
+        Importar_Cuentas("cuentas39.csv", "Cuenta,Nombre,Codigo", "1102001001,BANAMEX CHEQUES,102.01")
+        Assert.Contains(Mensajes, Function(m) m.Contains("Tipo de cuenta: Balance" & vbCr & "Naturaleza: Deudora"))
+        Assert.Equal("0|0", Valor(bd, "SELECT CONCAT(CntCat_Tip,'|',CntCat_Nat) FROM CntCat WHERE CntCat_Clave='1102 0001 0001'"))
+    End Sub
+
     ' J09: el catálogo de cuentas listado, filtrado por resultados e impreso; tomado como consulta desde la forma de cuentas.
     <Fact> Public Sub J09_Listado_de_cuentas()
         Alta_Catalogo()
