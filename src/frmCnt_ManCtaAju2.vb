@@ -225,7 +225,7 @@ Public Class frmCnt_ManCtaAju2
                     ' Column 26 is read by position from SELECT *, so this depends on the column
                     ' order of CntPrm. A column added or moved ahead of it changes which value is
                     ' read.
-                    strCtaContab = darCnt.GetString(26).Trim
+                    strCtaContab = If(darCnt.IsDBNull(26), "", darCnt.GetString(26).Trim)
                     strCtaContabX = strCtaContab
                     ' Setting each box raises its TextChanged, which looks up that level's name
                     ' once the box holds 4 characters. Boxes are filled top level first, so each

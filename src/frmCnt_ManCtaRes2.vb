@@ -227,9 +227,9 @@ Public Class frmCnt_ManCtaRes2
             If darCnt.HasRows AndAlso darCnt.Read Then
                 Try
                     ' Reads the account by column position 10 of SELECT *, so a change in CntPrm's
-                    ' column order changes what is loaded. A NULL there makes GetString throw; the
-                    ' message is shown, the boxes stay empty and bolExisteRegistro stays False.
-                    strCtaContab = darCnt.GetString(10).Trim
+                    ' column order changes what is loaded. A NULL there, as saved with all four
+                    ' boxes empty, reads as no account.
+                    strCtaContab = If(darCnt.IsDBNull(10), "", darCnt.GetString(10).Trim)
                     strCtaContabX = strCtaContab
                     ' Setting these texts raises TextChanged, which looks up each completed level
                     ' and shows its name.

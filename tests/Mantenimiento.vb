@@ -37,6 +37,23 @@ Public Class Mantenimiento
         Assert.Equal("5101 0002", Valor(bd, "SELECT CntPrm_CtaAju FROM CntPrm"))
     End Sub
 
+    ' J40 y J41: grabadas con las cajas vacías (NULL), la cuenta de resultados y la de ajuste se leen de nuevo sin error.
+    <Fact> Public Sub J40_J41_Cuentas_grabadas_vacias()
+        Con_Forma(Of frmCnt_ManCtaRes2)("mnuManCtaRes_Click",
+            Sub(f)
+                f.txtCc1.Text = "3101" : f.txtCc1.Text = "" : Boton(f, 4)
+            End Sub)
+        Con_Forma(Of frmCnt_ManCtaAju2)("mnuManCtaAju_Click",
+            Sub(f)
+                f.txtCc1.Text = "5101" : f.txtCc1.Text = "" : Boton(f, 4)
+            End Sub)
+        Assert.Equal("0", Valor(bd, "SELECT COUNT(*) FROM CntPrm WHERE CntPrm_CtaRes IS NOT NULL OR CntPrm_CtaAju IS NOT NULL"))
+        Mensajes.Clear()
+        Con_Forma(Of frmCnt_ManCtaRes2)("mnuManCtaRes_Click", Sub(f) Assert.Equal("", f.lblDesc.Text))
+        Con_Forma(Of frmCnt_ManCtaAju2)("mnuManCtaAju_Click", Sub(f) Assert.Equal("", f.lblDesc.Text))
+        Assert.Empty(Mensajes)
+    End Sub
+
     ' J42: cuentas de compras y de pagos para la DIOT, listadas e impresas con su consulta, una cambiada de tipo.
     <Fact> Public Sub J42_Cuentas_DIOT()
         Dim rpt = Reporte()
