@@ -296,7 +296,7 @@ Public Class frmCnt_ManCtaAju2
             ' Actualiza_datos runs whatever SQL is in strDatos, binding @Cta to strCtaContab.
             strDatos = strPrm
             Actualiza_datos()
-            Beep()
+            If bolErrorGrabar = False Then Beep()
         Catch Exc As Exception
             MessageBox.Show(Exc.Message.ToString, _
             "Status", MessageBoxButtons.OK, MessageBoxIcon.Stop)

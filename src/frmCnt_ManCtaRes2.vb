@@ -292,7 +292,7 @@ Public Class frmCnt_ManCtaRes2
             dapCnt.UpdateCommand = New SqlClient.SqlCommand(strPrm, cnnBDCnt)
             strDatos = strPrm
             Actualiza_datos()
-            Beep()
+            If bolErrorGrabar = False Then Beep()
 
         Catch Ex As Exception
             MessageBox.Show(Ex.Message.ToString, "Status", _
