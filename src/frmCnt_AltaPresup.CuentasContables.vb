@@ -161,7 +161,7 @@ Partial Public Class frmCnt_AltaPresup
                         Proceso_cancelar()
                     End If
 
-                Case 14   ''''''(1-4)(6-9)(11-14)
+                Case 14, 19   ''''''(1-4)(6-9)(11-14)(16-19)
 
                     Call Verifica_Cc()
                     Call Calcular_Saldo()
