@@ -158,6 +158,10 @@ Public Class frmCnt_BalAnual
                 intMax = davCta.Count
                 Parametros_ProgressBar()
                 btnCancelar.Visible = True
+                ' The grid stays unbound and unsortable while the worker writes into its table;
+                ' Bw1_RunWorkerCompleted binds it again.
+                DataGridTableStyle2.AllowSorting = False
+                grdCta.DataSource = Nothing
                 Bw1.WorkerReportsProgress = True
                 Bw1.WorkerSupportsCancellation = True
                 ' Balances are computed on the worker. Completion is handled in
@@ -812,7 +816,6 @@ Public Class frmCnt_BalAnual
             cnnBDCntCdx.Open()
             'Valor de los meses anteriores al actual
             strMes = CInt(modMesOpe).ToString()
-            DataGridTableStyle2.AllowSorting = False
             For intI = 0 To davCta.Count - 1 Step 1
                 ' Rows are taken in table order while the count comes from the view. This only
                 ' lines up while the view is unfiltered and unsorted. The filter controls stay
@@ -851,7 +854,6 @@ Public Class frmCnt_BalAnual
                     MessageBox.Show(ex.Message.ToString())
                 End Try
             Next
-            DataGridTableStyle2.AllowSorting = True
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
             cnnBDCntCdx.Close()
@@ -884,6 +886,8 @@ Public Class frmCnt_BalAnual
             Beep()
         End If
         PBar1.Value = 0
+        DataGridTableStyle2.AllowSorting = True
+        grdCta.DataSource = davCta
     End Sub
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click

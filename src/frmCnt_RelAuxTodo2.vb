@@ -253,6 +253,10 @@ Partial Public Class frmCnt_RelAuxTodo2
                 intMax = davCta.Count
                 Parametros_ProgressBar()
                 btnCancelar.Visible = True
+                ' The grid stays unbound and unsortable while the worker writes into its table;
+                ' Bw1_RunWorkerCompleted binds it again.
+                DataGridTableStyle2.AllowSorting = False
+                grdCta.DataSource = Nothing
 
                 Bw1.WorkerReportsProgress = True
                 Bw1.WorkerSupportsCancellation = True
@@ -999,8 +1003,8 @@ Partial Public Class frmCnt_RelAuxTodo2
 
     ''' <summary>
     ''' Runs on the worker thread. It takes rows from the table by position from 0 to davCta.Count -
-    ''' 1 and writes the four amounts back into them. The grid shows the same table through its
-    ''' DefaultView.
+    ''' 1 and writes the four amounts back into them. The grid, which shows the same table through
+    ''' its DefaultView, is unbound for the run.
     ''' </summary>
     Private Sub Bw1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles Bw1.DoWork
         If davCta.Count > 0 Then
@@ -1011,7 +1015,6 @@ Partial Public Class frmCnt_RelAuxTodo2
 
             strMes = CInt(modMesOpe).ToString
 
-            DataGridTableStyle2.AllowSorting = False
             For intI = 0 To davCta.Count - 1
                 dr1 = dasCta.Tables("grdCta").Rows(intI)
 
@@ -1055,7 +1058,6 @@ Partial Public Class frmCnt_RelAuxTodo2
                 End Try
             Next
 
-            DataGridTableStyle2.AllowSorting = True
             cnnBDCnt.Close()
             cnnBDCnt.Dispose()
             cnnBDCntCdx.Close()
@@ -1094,6 +1096,8 @@ Partial Public Class frmCnt_RelAuxTodo2
         End If
 
         PBar1.Value = 0
+        DataGridTableStyle2.AllowSorting = True
+        grdCta.DataSource = davCta
     End Sub
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
