@@ -668,15 +668,6 @@ Public Class frmCnt_RepCompAnual
                 End If
             End If
         Next
-        If chkRcc.Checked = True Then
-            Try
-                ' Applied after all years, so an account with a positive amount in any year stays
-                ' visible.
-                davCdx.RowFilter = "(aSta = " & PreparaStr(1) & ")"
-                Bw1.ReportProgress(intK)
-            Catch Err As Exception
-            End Try
-        End If
     End Sub
     Private Sub Bw1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles Bw1.ProgressChanged
         PBar1.Value = e.ProgressPercentage
@@ -714,6 +705,15 @@ Public Class frmCnt_RepCompAnual
             Beep()
         End If
         PBar1.Value = 0
+        If chkRcc.Checked = True AndAlso e.Error Is Nothing Then
+            Try
+                ' Applied after all years, on this thread and before the grid is bound again, so
+                ' an account with a positive amount in any year stays visible.
+                davCdx.RowFilter = "(aSta = " & PreparaStr(1) & ")"
+                lblReg.Text = davCdx.Count.ToString
+            Catch Err As Exception
+            End Try
+        End If
         grdCdx.DataSource = davCdx
     End Sub
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
@@ -996,8 +996,8 @@ Public Class frmCnt_RepCompAnual
             Case 5
                 davCdx.Item(intI).Item("May") = decSum2
         End Select
-        ' aSta marks accounts with a positive amount in at least one year. The worker then filters
-        ' on aSta = 1, hiding accounts that never had one.
+        ' aSta marks accounts with a positive amount in at least one year. Bw1_RunWorkerCompleted
+        ' then filters on aSta = 1, hiding accounts that never had one.
         If decSum2 > 0 Then
             davCdx.Item(intI).Item("aSta") = "1"
         End If
