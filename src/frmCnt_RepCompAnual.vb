@@ -1328,6 +1328,9 @@ Public Class frmCnt_RepCompAnual
             datCdx = dasCdx.Tables("tblGrid")
             davCdx = New DataView
             davCdx = dasCdx.Tables("tblGrid").DefaultView
+            ' The DefaultView keeps the aSta filter of an account comparison; a new load shows all
+            ' its rows.
+            davCdx.RowFilter = ""
             grdCdx.DataSource = davCdx
             If davCdx.Count > 0 Then
                 grdCdx.Select(0) : Asigna_Campos()

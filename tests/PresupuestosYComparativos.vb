@@ -104,6 +104,25 @@ Public Class ComparativoAnual
         Assert.Equal({1460D, 250D}, Numeros(rpt(), "May"))
         Assert.Equal({0D, 0D}, Numeros(rpt(), "Mar"))
     End Sub
+
+    ' J33 por cuenta: tras comparar 5101 (de sus dos subcuentas sólo papelería tiene cargos), la subcuenta de 1101
+    ' se ve al elegirla.
+    <Fact> Public Sub J33_Comparativo_de_una_cuenta_tras_otra()
+        Dim v As New List(Of String)
+        Con_Forma(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
+            Sub(f)
+                f.cmbAno.SelectedItem = "2026"
+                f.chkRcc.Checked = True
+                For Each strCta In {"5101", "1101"}
+                    Dialogo(Of frmCnt_CatCtaDesMay)(f, "ConsultarCatálogoDeCuentasToolStripMenuItem_Click", Sub(c)
+                                                                                                             c.txtCve.Text = strCta : Boton(c, 4)
+                                                                                                         End Sub)
+                    v.Add(f.lblReg.Text)
+                    If strCta = "5101" Then Calcular(f, 6, "Bw1") : v.Add(f.lblReg.Text)
+                Next
+            End Sub)
+        Assert.Equal({"2", "1", "1"}, v)
+    End Sub
 End Class
 
 ' J33a: el reporte de auditoría anual (frmCnt_RepAudAnual, que el botón 8 del comparativo abre con ShowDialog; la
