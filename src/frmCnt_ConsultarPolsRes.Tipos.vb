@@ -156,7 +156,7 @@ Partial Public Class frmCnt_ConsultarPolsRes
                         Try
                             mUuid = darRfc.GetString(7).Trim
                         Catch ex As Exception
-                            mUuid = 0
+                            mUuid = ""
                         End Try
                         bolExisteFac = True
                     End If
