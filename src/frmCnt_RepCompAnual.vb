@@ -481,6 +481,9 @@ Public Class frmCnt_RepCompAnual
                     ' the combo.
                     intMesCom = cmbMesCom.SelectedIndex
                     lblReg.Text = ""
+                    ' Closes the edit the grid holds on its current row; else the worker's amounts
+                    ' and aSta on that row stay pending and the aSta filter hides it.
+                    Me.BindingContext(davCdx).EndCurrentEdit()
                     grdCdx.DataSource = Nothing
                     Bw1.WorkerReportsProgress = True
                     Bw1.WorkerSupportsCancellation = True
