@@ -106,25 +106,7 @@ Public Class ComparativoAnual
     End Sub
 
     ' J33 por cuenta: tras comparar 5101 (de sus dos subcuentas sólo papelería tiene cargos), la subcuenta de 1101
-    ' se ve al elegirla.
-    <Fact> Public Sub J33_Comparativo_de_una_cuenta_tras_otra()
-        Dim v As New List(Of String)
-        Con_Forma(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
-            Sub(f)
-                f.cmbAno.SelectedItem = "2026"
-                f.chkRcc.Checked = True
-                For Each strCta In {"5101", "1101"}
-                    Dialogo(Of frmCnt_CatCtaDesMay)(f, "ConsultarCatálogoDeCuentasToolStripMenuItem_Click", Sub(c)
-                                                                                                             c.txtCve.Text = strCta : Boton(c, 4)
-                                                                                                         End Sub)
-                    v.Add(f.lblReg.Text)
-                    If strCta = "5101" Then Calcular(f, 6, "Bw1") : v.Add(f.lblReg.Text)
-                Next
-            End Sub)
-        Assert.Equal({"2", "1", "1"}, v)
-    End Sub
-
-    ' J33 por cuenta: tras comparar 5101, el cálculo de 1101 deja ver caja general con sus cargos de 2025 y 2026.
+    ' se ve al elegirla, y su cálculo deja ver caja general con sus cargos de 2025 y 2026.
     <Fact> Public Sub J33_Calcular_una_cuenta_tras_otra()
         Dim v As New List(Of String)
         Con_Forma(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
@@ -135,13 +117,14 @@ Public Class ComparativoAnual
                     Dialogo(Of frmCnt_CatCtaDesMay)(f, "ConsultarCatálogoDeCuentasToolStripMenuItem_Click", Sub(c)
                                                                                                              c.txtCve.Text = strCta : Boton(c, 4)
                                                                                                          End Sub)
+                    v.Add(f.lblReg.Text)
                     Calcular(f, 6, "Bw1")
+                    v.Add(f.lblReg.Text)
                 Next
                 Dim dav = CType(f.grdCdx.DataSource, DataView)
-                v.Add(f.lblReg.Text)
                 If dav.Count > 0 Then v.AddRange({dav(0)("aClave").ToString.Trim, CDec(dav(0)("Abr")).ToString("0"), CDec(dav(0)("May")).ToString("0")})
             End Sub)
-        Assert.Equal({"1", "1101 0001", "1160", "1460"}, v)
+        Assert.Equal({"2", "1", "1", "1", "1101 0001", "1160", "1460"}, v)
     End Sub
 End Class
 
