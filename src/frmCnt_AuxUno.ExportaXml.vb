@@ -85,7 +85,7 @@ Namespace TeldeLio
             xtwXml.WriteEndAttribute()
 
             ' Leer_Movs filters by strNumPol, so it must follow Asignar_VariablesPol. It also
-            ' rebinds grdCdx and davCdx to this voucher's movements.
+            ' rebinds grdCdx and davCdx to this voucher's movements, or to none when its query fails.
             Leer_Movs()
             For intK = 0 To davCdx.Count - 1
                 ' intTipComp is set to 0 for each movement, so every movement here is written as a
@@ -195,6 +195,8 @@ Namespace TeldeLio
                 grdCdx.DataSource = davCdx
             End If
         Catch exCdx As Exception
+            davCdx = New DataView(New DataTable)
+            grdCdx.DataSource = davCdx
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
