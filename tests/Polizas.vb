@@ -250,7 +250,8 @@ Public Class Polizas
     End Sub
 
 
-    ' En la captura, el renglón al que se da doble clic es el que se cambia (Modificar) o se borra (Borrar).
+    ' En la captura, el renglón al que se da doble clic es el que se cambia (Modificar) o se borra (Borrar);
+    ' un importe que no es número, como un «-» solo, se rechaza con su mensaje.
     <Fact> Public Sub Captura_cambia_y_borra_el_renglon_elegido()
         Con_Forma(Of frmCnt_Poliza)("mnuAltPol_Click",
             Sub(f)
@@ -266,6 +267,9 @@ Public Class Polizas
                 Llamar(f, "btnBorrar_Click")
                 f.grdCdx.CurrentRowIndex = 1 : Llamar(f, "grdCdx_DoubleClick")
                 Assert.Equal("PAGO", f.txtConc.Text)
+                f.txtHaber.Text = "-" : Llamar(f, "btnModificar_Click")
+                Assert.Contains("Importe inválido. ", Mensajes)
+                f.txtHaber.Text = "100"
                 f.txtConc.Text = "PAGO EN CAJA" : Llamar(f, "btnModificar_Click")
                 Boton(f, 22)
             End Sub)
