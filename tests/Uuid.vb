@@ -43,7 +43,8 @@ Public Class Uuid
                      Filas(modstrBDCnt, "SELECT CONCAT(TRIM(CntCdx_Cta),'|',CntCdx_Deb,'|',CntCdx_Hab,'|',CntCdx_Rfc,'|',CntCdx_Uuid) FROM CntCdx ORDER BY CntCdx_Con"))
     End Sub
 
-    ' J44: en la póliza tomada de la consulta, el folio de otro renglón tecleado en un renglón nuevo se rechaza cada vez.
+    ' J44: en la póliza tomada de la consulta, el folio de otro renglón tecleado en un renglón nuevo se rechaza cada vez;
+    ' con la opción 15, el renglón cuyo folio se da con Enter en el nombre del beneficiario se registra.
     <Fact> Public Sub J44_Folio_ya_asignado_se_rechaza()
         J01_Cargo_y_abono_con_UUID()
         Con_Forma(Of frmCnt_ManModPol)("mniModPol_Click",
@@ -55,6 +56,11 @@ Public Class Uuid
                 Dialogo(Of frmCnt_ConsultarProv)(f, "ToolStripMenuItem11_Click", Sub(c) Boton(c, 4))
                 f.txtUuid.Text = "11111111-2222-3333-4444-555555555555"
                 f.txtUuid.Text = "11111111-2222-3333-4444-555555555555"
+                f.txtUuid.Text = "AAAAAAAA-2222-3333-4444-555555555555"
+                f.txtCc1.Text = "5101" : f.txtCc2.Text = "0001" : Tecla(f, f.txtCc3, Keys.Enter)
+                f.txtConc.Text = "TONER" : f.txtDebe.Text = "1160"
+                f.txtUuid.Text = "BBBBBBBB-2222-3333-4444-555555555555" : Tecla(f, f.txtNomBenef, Keys.Enter)
+                Assert.Equal("4", f.lblReg.Text)
             End Sub)
         Assert.Equal(2, Mensajes.Where(Function(m) m = "El folio fiscal 11111111-2222-3333-4444-555555555555," & vbCr & "ya está asignado a la póliza CO01000001.").Count)
     End Sub
