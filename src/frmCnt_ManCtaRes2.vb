@@ -119,6 +119,11 @@ Public Class frmCnt_ManCtaRes2
                 txtCc1.Focus()
             Case 4  'grabar
                 Try
+                    ' A typed account must exist and be of last level; all four boxes empty clear it.
+                    If (txtCc1.Text + txtCc2.Text + txtCc3.Text + txtCc4.Text) <> "" AndAlso ValidaCtaContab() = False Then
+                        txtCc1.Focus()
+                        Exit Sub
+                    End If
                     modCtaRes = (txtCc1.Text + " " + txtCc2.Text + " " + txtCc3.Text + " " + txtCc4.Text).Trim
                     modNomCtaCntDep = lblDesc.Text
                     bolErrorGrabar = False
@@ -136,8 +141,9 @@ Public Class frmCnt_ManCtaRes2
                     Registra_seguridad()
 
 
-                    ' bolExisteRegistro is True only when Leer_Parametros found the row at load.
-                    ' In that case the form closes after saving; otherwise it stays open.
+                    ' bolExisteRegistro is True when Leer_Parametros found the row at load or
+                    ' ValidaCtaContab accepted the typed account. In that case the form closes after
+                    ' saving; otherwise it stays open.
                     If bolExisteRegistro = True Then
                         Me.Close()
                     Else

@@ -13,6 +13,8 @@ Public Class Mantenimiento
     <Fact> Public Sub J40_Cuenta_de_resultados()
         Con_Forma(Of frmCnt_ManCtaRes2)("mnuManCtaRes_Click",
             Sub(f)
+                f.txtCc1.Text = "3101" : f.txtCc2.Text = "00" : Boton(f, 4)   ' un nivel a medias no se graba
+                Assert.Equal("", Valor(bd, "SELECT CntPrm_CtaRes FROM CntPrm"))
                 Al_Manejar(Of frmCnt_CatCtaDesMay)(Sub(c)
                                                        c.txtCve.Text = "3101 0001" : Boton(c, 4)
                                                    End Sub)
