@@ -117,6 +117,11 @@ Public Class frmCnt_ManCtaAju2
 
             Case 4 'Boton de Grabar
                 Try
+                    ' A typed account must exist and be of last level; all four boxes empty clear it.
+                    If (txtCc1.Text & txtCc2.Text & txtCc3.Text & txtCc4.Text) <> "" AndAlso ValidaCtaContab() = False Then
+                        txtCc1.Focus()
+                        Exit Sub
+                    End If
                     ' Trimmed so a partial code doesn't keep trailing separators: "1101 0002" with
                     ' two empty boxes gives "1101 0002", not "1101 0002  ".
                     modCtaAju = (txtCc1.Text & " " & txtCc2.Text & _
@@ -130,8 +135,9 @@ Public Class frmCnt_ManCtaAju2
                     strTipo = "M"
                     strActividad = "Modificación: Cuenta de Ajuste. " & modCtaAju
                     Registra_seguridad()
-                    ' bolExisteRegistro here reflects whether Leer_Parametros read the CntPrm row.
-                    ' The form closes after saving only in that case.
+                    ' bolExisteRegistro here reflects whether Leer_Parametros read the CntPrm row or
+                    ' ValidaCtaContab accepted the typed account. The form closes after saving only
+                    ' in that case.
                     If bolExisteRegistro Then
                         Me.Close()
                     Else

@@ -32,7 +32,9 @@ Public Class Mantenimiento
     <Fact> Public Sub J41_Cuenta_de_ajuste()
         Con_Forma(Of frmCnt_ManCtaAju2)("mnuManCtaAju_Click",
             Sub(f)
-                f.txtCc1.Text = "5101" : f.txtCc2.Text = "0002"
+                f.txtCc1.Text = "5101" : Boton(f, 4)   ' una cuenta de mayor no se graba
+                Assert.Equal("", Valor(bd, "SELECT CntPrm_CtaAju FROM CntPrm"))
+                f.txtCc2.Text = "0002"
                 Assert.Equal("DIFERENCIAS POR REDONDEO", f.lblDesc.Text)
                 Tecla(f, f.txtCc3, Keys.Enter) : Boton(f, 4)
             End Sub)
