@@ -338,8 +338,8 @@ Partial Public Class frmCnt_MenuPrincipal
 
     ''' <summary>
     ''' Runs sp_password with parameters. If(x, "") sends an empty string when a value is Nothing,
-    ''' so each of the three parameters is always supplied. Any exception is caught and discarded,
-    ''' so the caller gets no signal of success or failure.
+    ''' so each of the three parameters is always supplied. Any exception is caught and its message
+    ''' shown, so the user learns that the password was not changed.
     ''' </summary>
     Private Sub ModificaPasswordSql()
 
@@ -356,7 +356,7 @@ Partial Public Class frmCnt_MenuPrincipal
             cmdParametros.ExecuteNonQuery()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapParametros.Dispose()
             cmdParametros.Dispose()
