@@ -154,6 +154,7 @@ Public Class frmCnt_ManPolSalIni
     Dim strAnoPasado As String
     Private strRepLoc As String
     Private bolCierreAnual As Boolean
+    Private bolEnProceso As Boolean
     Private bolExisteTipPol As Boolean
     Dim strVec, strClave As String
     Private decSaldo As Decimal
@@ -218,6 +219,8 @@ Public Class frmCnt_ManPolSalIni
                     intMax = 6
                     Parametros_ProgressBar()
                     Cursor.Current = Cursors.WaitCursor
+                    tbaPrincipal.Buttons.Item(3).Enabled = False
+                    bolEnProceso = True
                     ' Saved before the thread starts so Fin_deProceso can restore the database
                     ' name however the run ends.
                     StrModStrBDcnt = modstrBDCnt
@@ -234,7 +237,7 @@ Public Class frmCnt_ManPolSalIni
         strBD = "BDCnt"
         strPath = modPathBD & "\Cnt"
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         strAnoPasado = Format(Val(modAno) - 1, "0000")
         ' Example: modAno "2024" gives strAnoPasado "2023", and the name is the first 13
         ' characters of modstrBDCnt followed by "2023".
@@ -256,7 +259,7 @@ Public Class frmCnt_ManPolSalIni
                                        "La Base de Datos " & strBDAnoPasado & ", no existe", "No existe... ", _
                                         MessageBoxButtons.OK, MessageBoxIcon.Error)
             bolCierreAnual = False
-            Fin_deProceso()
+            Me.Invoke(New MethodInvoker(AddressOf Fin_deProceso))
             Exit Sub
         End If
         If PruebaConexion_BDCnt() <> "" Then
@@ -264,23 +267,23 @@ Public Class frmCnt_ManPolSalIni
                                        "Debe adjuntar la Base de Datos " & strBDAnoPasado & "No hay conexión", _
                                        "No hay conexión... ", MessageBoxButtons.OK, MessageBoxIcon.Error)
             bolCierreAnual = False
-            Fin_deProceso()
+            Me.Invoke(New MethodInvoker(AddressOf Fin_deProceso))
             Exit Sub
         End If
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         'Asigna conexion para adjuntar BDs del año actual
         Call Asignar_conexion()
         'respaldar conexiones de BD actual
         strConecBDactual = strConecBD
         strDesconecBDactual = strDesconecBD
         strCnnBDactual = strCnnBD
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         'cambia la conexion y desconeccion para adjuntar Año Pasado
         strCnnBD = strConecBDactual
         ' Deletes any earlier header and lines with key strClavePol, so running again replaces the
         ' opening entry instead of adding a second copy.
         Borrar_InfoBD()
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         ' From here the shared module state points at last year's database. Asignar_conexion must
         ' run after this line to build last year's strings. Fin_deProceso restores the name saved
         ' in StrModStrBDcnt on every exit path.
@@ -293,7 +296,7 @@ Public Class frmCnt_ManPolSalIni
         strConecBDanoPasado = strConecBD
         strDesconecBDanoPasado = strDesconecBD
         strCnnBDanoPasado = strCnnBD
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Calcular_CtasOrden()
         If Math.Abs(decOrd) > 0 Then
             ' Position 16 of modVecCnt (1-based, as Mid counts) lets the user accept a
@@ -311,7 +314,7 @@ Public Class frmCnt_ManPolSalIni
                                      MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
                 If Respuesta = MsgBoxResult.No Then
                     bolCierreAnual = False
-                    Fin_deProceso()
+                    Me.Invoke(New MethodInvoker(AddressOf Fin_deProceso))
                     Exit Sub
                 End If
             Else
@@ -323,31 +326,31 @@ Public Class frmCnt_ManPolSalIni
                                      "Capture una póliza de ajuste para continuar...", _
                                      "No autorizado...", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 bolCierreAnual = False
-                Fin_deProceso()
+                Me.Invoke(New MethodInvoker(AddressOf Fin_deProceso))
                 Exit Sub
             End If
         End If
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         'valida y repara base de datos si no ha sido cerrado el año anterior
         If Mid(modVecCnt, 13, 1) <> "1" Then
             Call Valida_BD()
             intMax = 3
-            Parametros_ProgressBar()
+            Me.Invoke(New MethodInvoker(AddressOf Parametros_ProgressBar))
         End If
 
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         'Generar cargas en tablas temporales
         Call Validar_CatalogoCtas()
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
 
         Call Crear_PolizaApertura()
-        pbar1.PerformStep()
+        Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
         Module1.modstrBDCnt = strBDactual
         Beep()
-        lblFinProceso.Text = "Fin de proceso..."
+        Me.Invoke(New MethodInvoker(Sub() lblFinProceso.Text = "Fin de proceso..."))
         MessageBox.Show("Póliza de saldos iniciales generada ", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
         bolCierreAnual = True
-        Fin_deProceso()
+        Me.Invoke(New MethodInvoker(AddressOf Fin_deProceso))
         ' The override flag is cleared and saved after a completed run, so the next run with
         ' unbalanced memo accounts asks again or stops.
         Mid(modVecCnt, 16, 1) = "0"
@@ -358,6 +361,7 @@ Public Class frmCnt_ManPolSalIni
     ''' of the form.
     ''' </summary>
     Private Sub Fin_deProceso()
+        bolEnProceso = False
         Module1.modstrBDCnt = StrModStrBDcnt
         Cursor.Current = Cursors.Default
         pbar1.Dispose()
@@ -365,6 +369,9 @@ Public Class frmCnt_ManPolSalIni
         If bolCierreAnual = False Then
             lblFinProceso.Text = "Proceso abortado."
         End If
+    End Sub
+    Private Sub frmCnt_ManPolSalIni_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        e.Cancel = bolEnProceso
     End Sub
     ''' <summary>
     ''' Saves the whole modVecCnt vector through Actualiza_Datos. Any error is ignored.
@@ -1276,11 +1283,11 @@ Public Class frmCnt_ManPolSalIni
 
         strPolAnt = ""
         intMax = davCdx.Count
-        Parametros_ProgressBar()
+        Me.Invoke(New MethodInvoker(AddressOf Parametros_ProgressBar))
         ' Every pass walks the same lines loaded once by Carga_Cdx. Lines deleted by an earlier
         ' pass are still checked in later passes.
         For intI = 0 To davCdx.Count - 1
-            pbar1.PerformStep()
+            Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
             Call Inicia_Validacion()
             Call Aud0()
         Next
@@ -1291,10 +1298,10 @@ Public Class frmCnt_ManPolSalIni
         End If
 
         intMax = davCdx.Count
-        Parametros_ProgressBar()
+        Me.Invoke(New MethodInvoker(AddressOf Parametros_ProgressBar))
 
         For intI = 0 To davCdx.Count - 1
-            pbar1.PerformStep()
+            Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
             Call Inicia_Validacion()
             Call Aud1()
         Next
@@ -1303,10 +1310,10 @@ Public Class frmCnt_ManPolSalIni
         End If
 
         intMax = davCdx.Count
-        Parametros_ProgressBar()
+        Me.Invoke(New MethodInvoker(AddressOf Parametros_ProgressBar))
 
         For intI = 0 To davCdx.Count - 1
-            pbar1.PerformStep()
+            Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
             Call Inicia_Validacion()
             Call Aud2()
         Next
@@ -1548,9 +1555,9 @@ Public Class frmCnt_ManPolSalIni
         intKonPol = 0
         intKonMes = 0
         intMax = davCdx2.Count
-        Parametros_ProgressBar()
+        Me.Invoke(New MethodInvoker(AddressOf Parametros_ProgressBar))
         For intI = 0 To davCdx2.Count - 1
-            pbar1.PerformStep()
+            Me.Invoke(New MethodInvoker(AddressOf pbar1.PerformStep))
 
             Try
                 dr1 = dasCdx2.Tables("tabCdx2").Rows(intI)
@@ -1605,7 +1612,7 @@ Public Class frmCnt_ManPolSalIni
                 MessageBox.Show(exEx.Message.ToString)
             End Try
         Next
-        pbar1.Visible = False
+        Me.Invoke(New MethodInvoker(Sub() pbar1.Visible = False))
         ' A log entry is written only for a kind of correction that happened at least once.
         If bolAudCta = True Then
             strTipo = "R"
