@@ -917,7 +917,7 @@ Public Class frmCnt_ManPolSalIni
         strCtaM123 = ""
         Try
             cmdNomCta = New SqlCommand(strNomCta, cnnBDCntNomCta)
-            strCtaM123 = cmdNomCta.ExecuteScalar
+            strCtaM123 = If(cmdNomCta.ExecuteScalar, "")
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         Finally
