@@ -380,7 +380,7 @@ Public Class frmCnt_ManPolSalIni
         Try
             strPrm = "UPDATE CntPrm SET " & _
                      "CntPrm_VecCnt = " & PreparaStr(modVecCnt) & " WHERE " & _
-                     "CntPrm_Cve = " & PreparaStr(strClave)
+                     "CntPrm_Cve = " & PreparaStr(strClaveParametros)
             dapCnt.UpdateCommand = New SqlCommand(strPrm, cnnBDCnt)
             strDatos = strPrm
             Actualiza_Datos()
