@@ -829,6 +829,7 @@ Public Class frmCnt_CierreAnual
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show("Error al actualizar datos: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
             cnnBDCnt.Close()
@@ -840,6 +841,7 @@ Public Class frmCnt_CierreAnual
             cmdDatos = New SqlCommand(strDatos, cnnBDCnt)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
+            MessageBox.Show("Error al actualizar datos: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             cmdDatos.Dispose()
         End Try
