@@ -598,6 +598,8 @@ Partial Public Class frmCnt_ConsultarPolsRes
             End If
 
         Catch ex As Exception
+            davCdx = New DataView(New DataTable)
+            grdCdx.DataSource = davCdx
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCdx.Dispose()
