@@ -782,15 +782,14 @@ Public Class frmCnt_BalGrl
     End Sub
 
     ''' <summary>
-    ''' The result is credits minus debits on the result account. ExecuteScalar reads only the first
-    ''' row of each query.
+    ''' The result is credits minus debits on the result account, summed over all its posting rows.
     ''' </summary>
     Private Sub Calcular_DecResAct()
 
-        strSum = "SELECT CntCdx_Deb FROM CntCdx WHERE  CntCdx_Cta = " & PreparaStr(modCtaRes)
+        strSum = "SELECT SUM(CntCdx_Deb) FROM CntCdx WHERE  CntCdx_Cta = " & PreparaStr(modCtaRes)
         Calcular_DecSum()
         decDeb = decSum
-        strSum = "SELECT CntCdx_Hab FROM CntCdx WHERE  CntCdx_Cta = " & PreparaStr(modCtaRes)
+        strSum = "SELECT SUM(CntCdx_Hab) FROM CntCdx WHERE  CntCdx_Cta = " & PreparaStr(modCtaRes)
         Calcular_DecSum()
         decHab = decSum
         decResAct = decHab - decDeb

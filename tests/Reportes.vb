@@ -65,12 +65,20 @@ Public Class Reportes
     <Fact> Public Sub J18_Estado_de_situacion_financiera()
         Dim rep As ReportDocument = Nothing, graf As ReportDocument = Nothing, lbl As New List(Of String)
         modMesOpe = "02"
-        Contabilidad.Menu_Abrir(Of frmCnt_BalGrl)("mnuRepBalAut_Click",
-            Sub(f)
-                lbl.AddRange({f.lblAct.Text, f.lblPas.Text, f.lblCap.Text, f.lblRes.Text, f.lblPasCap.Text})
-                rep = Contabilidad.Imprimir(f, 2)
-                graf = Contabilidad.Imprimir(f, 4)
-            End Sub)
+        ' Un traspaso de 100 dentro de la cuenta de resultados (un cargo y un abono) no cambia nada.
+        For Each strImp In {"100, 0", "0, 100"}
+            Ejecutar(modstrBDCnt, "INSERT INTO CntCdx (CntCdx_Clave, CntCdx_Cta, CntCdx_Deb, CntCdx_Hab) SELECT MAX(CntPol_Clave), '3102 0001', " & strImp & " FROM CntPol")
+        Next
+        Try
+            Contabilidad.Menu_Abrir(Of frmCnt_BalGrl)("mnuRepBalAut_Click",
+                Sub(f)
+                    lbl.AddRange({f.lblAct.Text, f.lblPas.Text, f.lblCap.Text, f.lblRes.Text, f.lblPasCap.Text})
+                    rep = Contabilidad.Imprimir(f, 2)
+                    graf = Contabilidad.Imprimir(f, 4)
+                End Sub)
+        Finally
+            Ejecutar(modstrBDCnt, "DELETE FROM CntCdx WHERE CntCdx_Cta = '3102 0001'")
+        End Try
         ' El capital se muestra con el resultado del ejercicio (ventas 13,000 - gastos 3,000).
         Assert.Equal({"68,000.00", "18,000.00", "50,000.00", "10,000.00", "68,000.00"}, lbl)
         Assert.Equal({18000D, 50000D, 68000D}, Columna(rep, "aTot1", 3))
