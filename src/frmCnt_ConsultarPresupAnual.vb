@@ -288,9 +288,10 @@ Public Class frmCnt_ConsultarPresupAnual
 
     Private Sub Procesa_grid()
         Ejecuta_Proceso()
-        grdCuenta.DataSource = davCuenta
+        ' Bound anew: Mono's DataGrid keeps the rows it had before the filter otherwise.
+        grdCuenta.DataSource = Nothing : grdCuenta.DataSource = davCuenta
         lblReg.Text = davCuenta.Count.ToString
-        If grdCuenta.CurrentRowIndex <> -1 Then grdCuenta.Select(0)
+        If davCuenta.Count > 0 Then grdCuenta.Select(0)
         Habilita_Botones()
     End Sub
     ''' <summary>

@@ -239,6 +239,7 @@ Public Class ReglasPresupuestosYComparativos
         Con_Forma(Of frmCnt_ConsultarPresupAnual)("mnuRepPresupAnual_Click",
             Sub(f)
                 Assert.False(f.tbaPrincipal.Buttons(4).Enabled)
+                f.txtCta.Text = "1" : Assert.Equal("0", f.lblReg.Text)
                 f.txtCta.Text = "4101" : Assert.Equal("1", f.lblReg.Text)
                 f.txtCc.Text = "999"
                 Assert.Equal("No existe el centro de costo", f.ErrorProv.GetError(f.txtCc))
