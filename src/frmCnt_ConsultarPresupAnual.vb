@@ -208,6 +208,14 @@ Public Class frmCnt_ConsultarPresupAnual
                 Parametros_ProgressBar()
                 btnCancelar.Visible = True
 
+                ' While the worker reads the view and fills its rows, the grid is unbound and the
+                ' filters and toolbar are locked; Bw1_RunWorkerCompleted releases them.
+                grdCuenta.DataSource = Nothing
+                tbaPrincipal.Enabled = False
+                txtCta.Enabled = False
+                txtNombre.Enabled = False
+                txtCc.Enabled = False
+                cmbMay.Enabled = False
                 Bw1.WorkerReportsProgress = True
                 Bw1.WorkerSupportsCancellation = True
                 Bw1.RunWorkerAsync()
@@ -787,8 +795,15 @@ Public Class frmCnt_ConsultarPresupAnual
             cnnBDCntCdx.Dispose()
             Beep()
         End If
-        ' This runs after every outcome, so the next calculation starts the bar at 0.
+        ' This runs after every outcome, so the next calculation starts the bar at 0, and the grid,
+        ' filters and toolbar locked by Calcular are released.
         PBar1.Value = 0
+        grdCuenta.DataSource = davCuenta
+        tbaPrincipal.Enabled = True
+        txtCta.Enabled = True
+        txtNombre.Enabled = True
+        txtCc.Enabled = True
+        cmbMay.Enabled = True
     End Sub
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
         Bw1.CancelAsync()

@@ -58,7 +58,11 @@ Public Class Presupuestos
         Con_Forma(Of frmCnt_ConsultarPresupAnual)("mnuRepPresupAnual_Click",
             Sub(f)
                 Assert.Equal("2", f.lblReg.Text)
-                Calcular(f, 6, "Bw1")
+                Boton(f, 6)
+                ' Elegir "Balance" mientras calcula: al terminar, la lista sigue a la caja (ninguna cuenta de balance).
+                If f.cmbMay.Enabled Then f.cmbMay.SelectedIndex = 1
+                Contabilidad.Esperar(Function() Not f.Bw1.IsBusy)
+                Assert.Equal(If(f.cmbMay.SelectedIndex = 1, "0", "2"), f.lblReg.Text)
                 Boton(f, 4)
             End Sub)
         Assert.Equal("cyrPresupAnual", rpt().GetType.Name)
