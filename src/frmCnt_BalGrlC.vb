@@ -592,10 +592,10 @@ Public Class frmCnt_BalGrlC
         cnnBDCntTot.Dispose()
     End Sub
     Private Sub Calcular_DecResAct()
-        strSum = "SELECT CntCdx_Deb FROM CntCdx WHERE  CntCdx_Cta = " & PreparaStr(modCtaRes)
+        strSum = "SELECT SUM(CntCdx_Deb) FROM CntCdx WHERE  CntCdx_Cta = " & PreparaStr(modCtaRes)
         Calcular_DecSum()
         decDeb = decSum
-        strSum = "SELECT CntCdx_Hab FROM CntCdx WHERE  CntCdx_Cta = " & PreparaStr(modCtaRes)
+        strSum = "SELECT SUM(CntCdx_Hab) FROM CntCdx WHERE  CntCdx_Cta = " & PreparaStr(modCtaRes)
         Calcular_DecSum()
         decHab = decSum
         ' This is credits minus debits: 500 credited and 200 debited give 300.

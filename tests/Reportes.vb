@@ -88,14 +88,22 @@ Public Class Reportes
 
     <Fact> Public Sub J19_Estado_de_situacion_financiera_personalizado()
         Dim rep As ReportDocument = Nothing, graf As ReportDocument = Nothing
-        Contabilidad.Menu_Abrir(Of frmCnt_BalGrlC)("mnuRepBalPer_Click",
-            Sub(f)
-                f.cmbMes.SelectedIndex = 0
-                Boton(f, 6)
-                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
-                rep = Contabilidad.Imprimir(f, 2)
-                graf = Contabilidad.Imprimir(f, 4)
-            End Sub)
+        ' Un traspaso de 100 dentro de la cuenta de resultados (un cargo y un abono) no cambia nada.
+        For Each strImp In {"100, 0", "0, 100"}
+            Ejecutar(modstrBDCnt, "INSERT INTO CntCdx (CntCdx_Clave, CntCdx_Cta, CntCdx_Deb, CntCdx_Hab) SELECT MAX(CntPol_Clave), '3102 0001', " & strImp & " FROM CntPol")
+        Next
+        Try
+            Contabilidad.Menu_Abrir(Of frmCnt_BalGrlC)("mnuRepBalPer_Click",
+                Sub(f)
+                    f.cmbMes.SelectedIndex = 0
+                    Boton(f, 6)
+                    Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                    rep = Contabilidad.Imprimir(f, 2)
+                    graf = Contabilidad.Imprimir(f, 4)
+                End Sub)
+        Finally
+            Ejecutar(modstrBDCnt, "DELETE FROM CntCdx WHERE CntCdx_Cta = '3102 0001'")
+        End Try
         ' Enero: Caja 18,000, Bancos 47,000; Proveedores 20,000, Capital 40,000, resultado 5,000.
         Assert.Equal({18000D, 47000D, 65000D}, Columna(rep, "aTot1", 3))
         Assert.Equal({20000D, 40000D, 5000D, 65000D}, Columna(rep, "aTot2", 4))
