@@ -61,24 +61,28 @@ Public Class Reportes
         Return rep.Datos.Select("aCta LIKE '" & strCta & "*' AND aMes = '" & strMes & "'")(0)
     End Function
 
-    ' Formato de J49: Caja | Proveedores, Bancos | Capital, TOTAL ACTIVO | Resultados, - | TOTAL PASIVO Y CAPITAL.
-    <Fact> Public Sub J18_Estado_de_situacion_financiera()
-        Dim rep As ReportDocument = Nothing, graf As ReportDocument = Nothing, lbl As New List(Of String)
-        modMesOpe = "02"
-        ' Un traspaso de 100 dentro de la cuenta de resultados (un cargo y un abono) no cambia nada.
+    ' Un traspaso de 100 dentro de la cuenta de resultados (un cargo y un abono), que no cambia nada.
+    Private Sub Con_Traspaso_en_resultados(ByVal accion As Action)
         For Each strImp In {"100, 0", "0, 100"}
             Ejecutar(modstrBDCnt, "INSERT INTO CntCdx (CntCdx_Clave, CntCdx_Cta, CntCdx_Deb, CntCdx_Hab) SELECT MAX(CntPol_Clave), '3102 0001', " & strImp & " FROM CntPol")
         Next
         Try
-            Contabilidad.Menu_Abrir(Of frmCnt_BalGrl)("mnuRepBalAut_Click",
-                Sub(f)
-                    lbl.AddRange({f.lblAct.Text, f.lblPas.Text, f.lblCap.Text, f.lblRes.Text, f.lblPasCap.Text})
-                    rep = Contabilidad.Imprimir(f, 2)
-                    graf = Contabilidad.Imprimir(f, 4)
-                End Sub)
+            accion()
         Finally
             Ejecutar(modstrBDCnt, "DELETE FROM CntCdx WHERE CntCdx_Cta = '3102 0001'")
         End Try
+    End Sub
+
+    ' Formato de J49: Caja | Proveedores, Bancos | Capital, TOTAL ACTIVO | Resultados, - | TOTAL PASIVO Y CAPITAL.
+    <Fact> Public Sub J18_Estado_de_situacion_financiera()
+        Dim rep As ReportDocument = Nothing, graf As ReportDocument = Nothing, lbl As New List(Of String)
+        modMesOpe = "02"
+        Con_Traspaso_en_resultados(Sub() Contabilidad.Menu_Abrir(Of frmCnt_BalGrl)("mnuRepBalAut_Click",
+            Sub(f)
+                lbl.AddRange({f.lblAct.Text, f.lblPas.Text, f.lblCap.Text, f.lblRes.Text, f.lblPasCap.Text})
+                rep = Contabilidad.Imprimir(f, 2)
+                graf = Contabilidad.Imprimir(f, 4)
+            End Sub))
         ' El capital se muestra con el resultado del ejercicio (ventas 13,000 - gastos 3,000).
         Assert.Equal({"68,000.00", "18,000.00", "50,000.00", "10,000.00", "68,000.00"}, lbl)
         Assert.Equal({18000D, 50000D, 68000D}, Columna(rep, "aTot1", 3))
@@ -88,22 +92,14 @@ Public Class Reportes
 
     <Fact> Public Sub J19_Estado_de_situacion_financiera_personalizado()
         Dim rep As ReportDocument = Nothing, graf As ReportDocument = Nothing
-        ' Un traspaso de 100 dentro de la cuenta de resultados (un cargo y un abono) no cambia nada.
-        For Each strImp In {"100, 0", "0, 100"}
-            Ejecutar(modstrBDCnt, "INSERT INTO CntCdx (CntCdx_Clave, CntCdx_Cta, CntCdx_Deb, CntCdx_Hab) SELECT MAX(CntPol_Clave), '3102 0001', " & strImp & " FROM CntPol")
-        Next
-        Try
-            Contabilidad.Menu_Abrir(Of frmCnt_BalGrlC)("mnuRepBalPer_Click",
-                Sub(f)
-                    f.cmbMes.SelectedIndex = 0
-                    Boton(f, 6)
-                    Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
-                    rep = Contabilidad.Imprimir(f, 2)
-                    graf = Contabilidad.Imprimir(f, 4)
-                End Sub)
-        Finally
-            Ejecutar(modstrBDCnt, "DELETE FROM CntCdx WHERE CntCdx_Cta = '3102 0001'")
-        End Try
+        Con_Traspaso_en_resultados(Sub() Contabilidad.Menu_Abrir(Of frmCnt_BalGrlC)("mnuRepBalPer_Click",
+            Sub(f)
+                f.cmbMes.SelectedIndex = 0
+                Boton(f, 6)
+                Contabilidad.Esperar(Function() Not f.btnCancelar.Visible)
+                rep = Contabilidad.Imprimir(f, 2)
+                graf = Contabilidad.Imprimir(f, 4)
+            End Sub))
         ' Enero: Caja 18,000, Bancos 47,000; Proveedores 20,000, Capital 40,000, resultado 5,000.
         Assert.Equal({18000D, 47000D, 65000D}, Columna(rep, "aTot1", 3))
         Assert.Equal({20000D, 40000D, 5000D, 65000D}, Columna(rep, "aTot2", 4))
