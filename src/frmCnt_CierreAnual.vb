@@ -638,7 +638,7 @@ Public Class frmCnt_CierreAnual
             End If
 
         Catch oErr As System.Exception
-
+            MessageBox.Show(oErr.Message.ToString)
         Finally
             dapPolApe.Dispose()
             dasPolApe.Dispose()
