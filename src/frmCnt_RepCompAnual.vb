@@ -671,6 +671,8 @@ Public Class frmCnt_RepCompAnual
                 End If
             End If
         Next
+        ' A cancel that stopped Calcular_Saldos in the last year is not seen by the check above.
+        If Bw1.CancellationPending Then e.Cancel = True
     End Sub
     Private Sub Bw1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles Bw1.ProgressChanged
         PBar1.Value = e.ProgressPercentage

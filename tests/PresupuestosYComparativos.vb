@@ -130,6 +130,49 @@ Public Class ComparativoAnual
             End Sub)
         Assert.Equal({"2", "1", "1", "1", "1101 0001", "1160", "1460"}, v)
     End Sub
+
+    ' J33 cancelado en el último año: Cancelar se oprime en cuanto el trabajador avisa que empieza 2026 (el aviso
+    ' lo espera); la cuenta se deja a medias, así que la corrida se da por cancelada y no se puede imprimir.
+    <Fact> Public Sub J33_Cancelar_en_el_ultimo_año()
+        Con_Forma(Of frmCnt_RepCompAnual)("mnuRepCompAnual_Click",
+            Sub(f)
+                f.cmbAno.SelectedItem = "2026"
+                f.chkRcc.Checked = True
+                Dialogo(Of frmCnt_CatCtaDesMay)(f, "ConsultarCatálogoDeCuentasToolStripMenuItem_Click", Sub(c)
+                                                                                                         c.txtCve.Text = "5101" : Boton(c, 4)
+                                                                                                     End Sub)
+                ' Sin que una forma nueva (la pregunta por los años sin base) ponga otro contexto en su lugar.
+                Dim ui = Threading.SynchronizationContext.Current
+                WindowsFormsSynchronizationContext.AutoInstall = False
+                Threading.SynchronizationContext.SetSynchronizationContext(New Al_Avisar(ui, 5, Sub() f.btnCancelar.PerformClick()))
+                Try
+                    Calcular(f, 6, "Bw1")
+                Finally
+                    Threading.SynchronizationContext.SetSynchronizationContext(ui)
+                    WindowsFormsSynchronizationContext.AutoInstall = True
+                End Try
+                Assert.Equal("Proceso Cancelado...", Mensajes.Last)
+                Assert.False(f.tbaPrincipal.Buttons(2).Enabled)
+            End Sub)
+    End Sub
+
+    ' El contexto de la pantalla, salvo que el aviso de avance con ese valor primero hace, en la pantalla y con el
+    ' trabajador esperando, lo que se le indique.
+    Private Class Al_Avisar
+        Inherits Threading.SynchronizationContext
+        Private ReadOnly ui As Threading.SynchronizationContext, intAvance As Integer
+        Private accion As Action
+
+        Public Sub New(ByVal ui As Threading.SynchronizationContext, ByVal intAvance As Integer, ByVal accion As Action)
+            Me.ui = ui : Me.intAvance = intAvance : Me.accion = accion
+        End Sub
+
+        Public Overrides Sub Post(ByVal d As Threading.SendOrPostCallback, ByVal state As Object)
+            Dim e = TryCast(state, ComponentModel.ProgressChangedEventArgs)
+            If e IsNot Nothing AndAlso e.ProgressPercentage = intAvance AndAlso accion IsNot Nothing Then ui.Send(Sub(o) accion(), Nothing) : accion = Nothing
+            ui.Post(d, state)
+        End Sub
+    End Class
 End Class
 
 ' J33a: el reporte de auditoría anual (frmCnt_RepAudAnual, que el botón 8 del comparativo abre con ShowDialog; la
